@@ -1,0 +1,61 @@
+Partial Class frmInspections
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblRecords As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents fraSelect As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdFind As System.Windows.Forms.Button
+    Friend WithEvents cmdReset As System.Windows.Forms.Button
+    Friend WithEvents fraView As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdExport As System.Windows.Forms.Button
+    Friend WithEvents cmdPrint As System.Windows.Forms.Button
+    Friend WithEvents fraUpdate As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
+    Friend WithEvents cmdEdit As System.Windows.Forms.Button
+    Friend WithEvents cmdAdd As System.Windows.Forms.Button
+    Friend WithEvents cmdSelectDetails As System.Windows.Forms.Button
+    Friend WithEvents FaNameDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GeGenusNameDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PlSpeciesDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PlSubSpeciesDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PlCultivarDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PlCommonNameDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents lblpicInspections As System.Windows.Forms.Label
+    Friend WithEvents cboTimeframe As System.Windows.Forms.ComboBox
+    Friend WithEvents pnlSidebar As System.Windows.Forms.Panel
+    Friend WithEvents lblUnregistered As System.Windows.Forms.Label
+    Friend WithEvents cmdReqWork As System.Windows.Forms.Button
+    Friend WithEvents Combos As ArboretumDB.Combos
+    Friend WithEvents VComboBlockBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_Combo_BlockTableAdapter As ArboretumDB.CombosTableAdapters.v_Combo_BlockTableAdapter
+    Friend WithEvents VComboFamilyBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_Combo_FamilyTableAdapter As ArboretumDB.CombosTableAdapters.v_Combo_FamilyTableAdapter
+    Friend WithEvents VComboGeneraBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_Combo_GeneraTableAdapter As ArboretumDB.CombosTableAdapters.v_Combo_GeneraTableAdapter
+    Friend WithEvents VComboCollectionBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_Combo_CollectionTableAdapter As ArboretumDB.CombosTableAdapters.v_Combo_CollectionTableAdapter
+    Friend WithEvents VComboAgeClassBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_Combo_AgeClassTableAdapter As ArboretumDB.CombosTableAdapters.v_Combo_AgeClassTableAdapter
+    Friend WithEvents VComboConditionBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_Combo_ConditionTableAdapter As ArboretumDB.CombosTableAdapters.v_Combo_ConditionTableAdapter
+    Friend WithEvents VComboTimeframeBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_Combo_TimeframeTableAdapter As ArboretumDB.CombosTableAdapters.v_Combo_TimeframeTableAdapter
+    Friend WithEvents VListInspectionLatestOnlyBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents Lists As ArboretumDB.Lists
+    Friend WithEvents VListInspectionWithCollectionsLatestOnlyBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_List_InspectionWithCollectionsLatestOnlyTableAdapter As ArboretumDB.ListsTableAdapters.v_List_InspectionWithCollectionsLatestOnlyTableAdapter
+    Friend WithEvents VListInspectionWithCollectionsBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_List_InspectionWithCollectionsTableAdapter As ArboretumDB.ListsTableAdapters.v_List_InspectionWithCollectionsTableAdapter
+    Friend WithEvents V_List_InspectionLatestOnlyTableAdapter As ArboretumDB.ListsTableAdapters.v_List_InspectionLatestOnlyTableAdapter
+    Friend WithEvents VListInspectionBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents V_List_InspectionTableAdapter As ArboretumDB.ListsTableAdapters.v_List_InspectionTableAdapter
+    Friend WithEvents grdData As System.Windows.Forms.DataGridView
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents tabSelect As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents cboBlock As System.Windows.Forms.ComboBox
+    Friend WithEvents cboFamily As System.Windows.Forms.ComboBox
+    Friend WithEvents txtPlantCode As System.Windows.Forms.TextBox
+    Friend WithEvents txtPlantSubCode As System.Windows.Forms.TextBox
+
+End Class

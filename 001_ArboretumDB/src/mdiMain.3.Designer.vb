@@ -1,0 +1,4 @@
+Partial Class mdiMain
+    Inherits System.Windows.Forms.Form
+
+End Class
