@@ -123,7 +123,7 @@ Partial Public Class frmPlants
         Try
             Dim objRegKey As Microsoft.Win32.RegistryKey
             ' Opened read-only; a missing key means the mapping tool is not installed.
-            objRegKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\PearTechnology\PT-MapLink", False)
+            objRegKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\BelleRen\PT-MapLink", False)
             If IsNothing(objRegKey) Then
                 MessageBox.Show("This option is only available if PT-MapLink is installed on your computer." _
                                 & vbCrLf & "Please see www.peartechnology.co.uk", My.Application.Info.Description, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)

@@ -1,0 +1,79 @@
+Imports System.IO
+Imports System.Data.OleDb
+Imports ICSharpCode.SharpZipLib.Zip
+
+''' <summary>
+''' Makes a database template for File > New Database: runs Jet SQL scripts through the Jet
+''' provider into a new .mdb and zips it, with the .mdb at the root of the zip.
+''' Usage: DatabaseBuilder.exe ZipFile MdbName Script [Script ...]
+''' e.g. DatabaseBuilder.exe bin/Sample.dat Sample.mdb Empty.sql Sample.sql
+''' </summary>
+Module DatabaseBuilder
+
+    Function Main(ByVal args() As String) As Integer
+        If args.Length < 3 Then
+            Console.Error.WriteLine("Usage: DatabaseBuilder ZipFile MdbName Script [Script ...]")
+            Return 2
+        End If
+
+        Dim strZip As String = Path.GetFullPath(args(0))
+        Dim strMdbName As String = args(1)
+        Dim strFolder As String = Path.Combine(Path.GetTempPath, "DatabaseBuilder_" & Guid.NewGuid.ToString("N"))
+        Dim strMdb As String = Path.Combine(strFolder, strMdbName)
+        Directory.CreateDirectory(strFolder)
+
+        Try
+            Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strMdb)
+                cn.Open()
+                For i As Integer = 2 To args.Length - 1
+                    For Each strSQL As String In ReadStatements(args(i))
+                        Try
+                            Call New OleDbCommand(strSQL, cn).ExecuteNonQuery()
+                        Catch ex As Exception
+                            Console.Error.WriteLine(Path.GetFileName(args(i)) & ": " & ex.Message)
+                            Console.Error.WriteLine(strSQL)
+                            Return 1
+                        End Try
+                    Next
+                Next
+                cn.Close()
+            End Using
+
+            'the program extracts the zip and expects the .mdb at its root
+            Using zip As New ZipOutputStream(File.Create(strZip))
+                Dim entry As New ZipEntry(strMdbName)
+                entry.DateTime = Now
+                zip.PutNextEntry(entry)
+                Dim data() As Byte = File.ReadAllBytes(strMdb)
+                zip.Write(data, 0, data.Length)
+                zip.CloseEntry()
+            End Using
+            Console.WriteLine("DatabaseBuilder: " & strZip)
+            Return 0
+        Finally
+            Directory.Delete(strFolder, True)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The statements of a script: a statement ends with ; at the end of a line (the ; is not
+    ''' passed on), and lines starting with -- are comments.
+    ''' </summary>
+    Private Function ReadStatements(ByVal ScriptFile As String) As List(Of String)
+        Dim lstStatements As New List(Of String)
+        Dim strStatement As String = ""
+        For Each strLine As String In File.ReadAllLines(ScriptFile)
+            Dim strTrimmed As String = strLine.Trim
+            If strTrimmed = "" OrElse strTrimmed.StartsWith("--") Then Continue For
+            If strTrimmed.EndsWith(";") Then
+                lstStatements.Add(strStatement & strTrimmed.Substring(0, strTrimmed.Length - 1))
+                strStatement = ""
+            Else
+                strStatement &= strTrimmed & " "
+            End If
+        Next
+        If strStatement.Trim <> "" Then lstStatements.Add(strStatement.Trim)
+        Return lstStatements
+    End Function
+
+End Module

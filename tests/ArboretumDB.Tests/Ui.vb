@@ -1,0 +1,74 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs test bodies on one UI thread and answers the program's message boxes, so that a test can
+''' drive the forms as a user would and read what they said.
+''' </summary>
+Public Module Ui
+
+    Private _thread As Thread
+    Private _queue As New System.Collections.Concurrent.BlockingCollection(Of Action)
+
+    ''' <summary>Texts of the message boxes shown while the last Run was going on.</summary>
+    Public Messages As New List(Of String)
+
+    ''' <summary>The answer given to the next message boxes (OK/Yes by default).</summary>
+    Public Answers As New Queue(Of DialogResult)
+
+    Public Sub Run(ByVal body As Action)
+        If _thread Is Nothing Then
+            _thread = New Thread(AddressOf Pump)
+            _thread.IsBackground = True
+            _thread.SetApartmentState(ApartmentState.STA)
+            _thread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim(False)
+        _queue.Add(Sub()
+                       Messages.Clear()
+                       Dim answerer As New System.Windows.Forms.Timer With {.Interval = 200}
+                       AddHandler answerer.Tick, AddressOf AnswerDialogs
+                       answerer.Start()
+                       Try
+                           body()
+                       Catch ex As Exception
+                           failure = ex
+                       Finally
+                           answerer.Stop()
+                           answerer.Dispose()
+                           Answers.Clear()
+                           done.Set()
+                       End Try
+                   End Sub)
+        If Not done.Wait(TimeSpan.FromMinutes(5)) Then Throw New TimeoutException("UI test did not finish")
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Lets the forms handle their messages for a while.</summary>
+    Public Sub Pump(ByVal milliseconds As Integer)
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        Do While Now < until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Private Sub Pump()
+        For Each work As Action In _queue.GetConsumingEnumerable()
+            work()
+        Next
+    End Sub
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If frm.Modal AndAlso frm.GetType.Name.Contains("MessageBox") Then
+                Messages.Add(String.Join(" ", frm.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
+                Dim button As Button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer)
+                If button Is Nothing Then button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes)
+                If button IsNot Nothing Then button.PerformClick() Else frm.Close()
+            End If
+        Next
+    End Sub
+
+End Module
