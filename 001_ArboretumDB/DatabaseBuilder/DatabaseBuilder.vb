@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Data.OleDb
 Imports ICSharpCode.SharpZipLib.Zip
+Imports Mono.Data.Sqlite
 
 ''' <summary>
 ''' Makes a database template for File > New Database: runs Jet SQL scripts through the Jet
@@ -23,6 +24,8 @@ Module DatabaseBuilder
         Directory.CreateDirectory(strFolder)
 
         Try
+            'the Jet stand-in opens an existing SQLite file; a new one starts empty
+            SqliteConnection.CreateFile(strMdb)
             Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strMdb)
                 cn.Open()
                 For i As Integer = 2 To args.Length - 1
@@ -41,9 +44,7 @@ Module DatabaseBuilder
 
             'the program extracts the zip and expects the .mdb at its root
             Using zip As New ZipOutputStream(File.Create(strZip))
-                Dim entry As New ZipEntry(strMdbName)
-                entry.DateTime = Now
-                zip.PutNextEntry(entry)
+                zip.PutNextEntry(New ZipEntry(strMdbName))
                 Dim data() As Byte = File.ReadAllBytes(strMdb)
                 zip.Write(data, 0, data.Length)
                 zip.CloseEntry()

@@ -28,7 +28,7 @@ Public Class clsRecentFiles
 
     End Sub
 
-    Friend Property RecentDatabases(ByVal idx As Integer) As String
+    Friend Property Item(ByVal idx As Integer) As String
         Get
             Return _RecentDatabases(idx)
         End Get

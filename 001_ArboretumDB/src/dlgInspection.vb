@@ -763,14 +763,14 @@ Public Class dlgInspection
         ' accepts a padded code, so "00042" is checked as 42.
         If CheckForPlant(CInt(cboBlock.SelectedValue.ToString), CInt(txtPlantCode.Text), _
                          txtPlantSubCode.Text) = 0 Then
-          Dim intSource As Integer = MessageBoxIcon.Exclamation
+          Dim intSource As MessageBoxIcon = MessageBoxIcon.Exclamation
           MessageBox.Show("There is no Plant for these details.", _
             My.Application.Info.Description, MessageBoxButtons.OK, intSource, MessageBoxDefaultButton.Button1)
           txtPlantCode.Focus()
           My.Application.DoEvents()
           Return False
         ElseIf CheckForExistingInspection(_intPlantID, dtpInspectionDate.Value) > 0 Then
-          Dim intSource As Integer = MessageBoxIcon.Exclamation
+          Dim intSource As MessageBoxIcon = MessageBoxIcon.Exclamation
           MessageBox.Show("There is already an inspection for this Plant on this date.", _
             My.Application.Info.Description, MessageBoxButtons.OK, intSource, MessageBoxDefaultButton.Button1)
           dtpInspectionDate.Focus()
@@ -791,7 +791,7 @@ Public Class dlgInspection
           End If
         Next
         If blnToDo And cboTimeframe.Text.Length = 0 Then
-          Dim intSource As Integer = MessageBoxIcon.Exclamation
+          Dim intSource As MessageBoxIcon = MessageBoxIcon.Exclamation
           MessageBox.Show("You must select a Timeframe for this Required Work.", _
             My.Application.Info.Description, MessageBoxButtons.OK, intSource, MessageBoxDefaultButton.Button1)
           ' Index 2 is the Work Required tab, which holds cboTimeframe.
@@ -800,7 +800,7 @@ Public Class dlgInspection
           My.Application.DoEvents()
           Return False
         ElseIf blnToDo = False And cboTimeframe.Text.Length > 0 Then
-          Dim intSource As Integer = MessageBoxIcon.Exclamation
+          Dim intSource As MessageBoxIcon = MessageBoxIcon.Exclamation
           MessageBox.Show("There is no Required Work and so no Timeframe is needed.", _
             My.Application.Info.Description, MessageBoxButtons.OK, intSource, MessageBoxDefaultButton.Button1)
           TabControl1.SelectTab(2)
@@ -826,7 +826,7 @@ Public Class dlgInspection
     'ask if sure to delete
 
     Try
-      Dim intSource As Integer = MessageBoxIcon.Question
+      Dim intSource As MessageBoxIcon = MessageBoxIcon.Question
       Dim result As DialogResult
       result = MessageBox.Show("Are you sure you want to delete this Inspection?", _
                      My.Application.Info.Description, _

@@ -94,7 +94,7 @@ Public Class frmFamily
         Try
             Me.Icon = My.Resources.arboicon
             pnlSidebar.BackgroundImage = My.Resources.Sidebar
-            If gobjSettings.RegisteredLevel = enumRegistered.Unregistered Then
+            If gobjSettings.RegisteredLevel = RegistrationLevel.Unregistered Then
                 lblUnregistered.Text = gstrUnregisteredLabel
                 lblUnregistered.Visible = True
             End If

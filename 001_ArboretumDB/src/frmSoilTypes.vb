@@ -115,7 +115,7 @@ Public Class frmSoilTypes
             Me.Icon = My.Resources.arboicon
 
             pnlSidebar.BackgroundImage = My.Resources.Sidebar
-            If gobjSettings.RegisteredLevel = RegisteredLevels.Unregistered Then lblUnregistered.Visible = True
+            If gobjSettings.RegisteredLevel = RegistrationLevel.Unregistered Then lblUnregistered.Visible = True
 
             lblRecords.Text = ""
             ' Must be set here in Load, before the first Fill in the Shown handler.

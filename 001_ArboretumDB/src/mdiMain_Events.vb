@@ -581,7 +581,7 @@ Partial Public Class mdiMain
     ''' MdiChildren returns an array, so closing forms while looping over it does not disturb the
     ''' loop. A form that cancels its close stays open.
     ''' </summary>
-    Private Sub CloseAllChildForms()
+    Private Sub CloseAllChildForms() Handles CloseAllToolStripMenuItem.Click
 
         My.Application.DoEvents()
 

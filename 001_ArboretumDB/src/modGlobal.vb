@@ -26,6 +26,16 @@ Module modGlobal
         DialogFormReadOnly
     End Enum
 
+    ' gobjSettings.RegisteredLevel is 0 for an unregistered database
+    Public Enum RegistrationLevel
+        Unregistered = 0
+    End Enum
+
+    ' clsSettings.ValidateKey returns -1 when the key does not fit the name
+    Public Enum XRegisterReult
+        KeyWrong = -1
+    End Enum
+
     Public gintNewID As Integer
 
     Public gstrPictureCaption As String

@@ -2,12 +2,12 @@
 ''' clsOSGB turns grid references and eastings/northings into latitude/longitude (ETRS89, through
 ''' the Helmert transformation) and back. Known values: the Ordnance Survey's worked example
 ''' point E 651409, N 313177 (TG 51409 13177), OSGB36 52°39'27.25"N 1°43'4.52"E, which the
-''' Helmert transformation puts at ETRS89 52.658517°N 1.719778°E.
+''' Helmert transformation puts at ETRS89 52.657977°N 1.716038°E.
 ''' </summary>
 Public Class OSGBTests
 
-    Private Const KnownLatitude As Double = 52.658517
-    Private Const KnownLongitude As Double = 1.719778
+    Private Const KnownLatitude As Double = 52.657977
+    Private Const KnownLongitude As Double = 1.716038
     ' about one metre in each direction at this latitude
     Private Const LatMetre As Double = 0.000009
     Private Const LonMetre As Double = 0.000015

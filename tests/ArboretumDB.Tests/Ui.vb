@@ -15,6 +15,9 @@ Public Module Ui
     ''' <summary>The answer given to the next message boxes (OK/Yes by default).</summary>
     Public Answers As New Queue(Of DialogResult)
 
+    ''' <summary>The paths typed into the next open/save file dialogs.</summary>
+    Public FileAnswers As New Queue(Of String)
+
     Public Sub Run(ByVal body As Action)
         If _thread Is Nothing Then
             _thread = New Thread(AddressOf Pump)
@@ -37,6 +40,7 @@ Public Module Ui
                            answerer.Stop()
                            answerer.Dispose()
                            Answers.Clear()
+                           FileAnswers.Clear()
                            done.Set()
                        End Try
                    End Sub)
@@ -62,11 +66,17 @@ Public Module Ui
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
             If frm.Modal AndAlso frm.GetType.Name.Contains("MessageBox") Then
-                Messages.Add(String.Join(" ", frm.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                ' Mono's message box keeps its text in a field of its own
+                Dim textField As Reflection.FieldInfo = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                Messages.Add(If(textField Is Nothing, frm.Text, CStr(textField.GetValue(frm))))
                 Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
                 Dim button As Button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer)
                 If button Is Nothing Then button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes)
                 If button IsNot Nothing Then button.PerformClick() Else frm.Close()
+            ElseIf frm.Modal AndAlso frm.GetType.FullName = "System.Windows.Forms.CommonDialog+DialogForm" AndAlso FileAnswers.Count > 0 Then
+                ' Mono's file dialog: the second combo box holds the file name
+                frm.Controls.OfType(Of ComboBox).ElementAt(1).Text = FileAnswers.Dequeue
+                frm.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
             End If
         Next
     End Sub
