@@ -13,6 +13,8 @@ Public Class StartTests
 
     <Fact>
     Public Sub ArboretumDB_StartsWithNoDatabaseSelected()
+        ' no database registered yet
+        SaveSetting("ArboretumDB", "Settings", "Database", "")
         Ui.Run(Sub()
                    Dim frm As Form = CreateMainForm(New ArboretumDB.My.MyApplication)
                    Assert.IsType(Of ArboretumDB.mdiMain)(frm)

@@ -45,7 +45,7 @@ Public Module Ui
                        End Try
                    End Sub)
         If Not done.Wait(TimeSpan.FromMinutes(5)) Then Throw New TimeoutException("UI test did not finish")
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        If failure IsNot Nothing Then Throw New Exception(failure.Message & " (messages: " & String.Join(" | ", Messages) & ")", failure)
     End Sub
 
     ''' <summary>Lets the forms handle their messages for a while.</summary>
@@ -70,8 +70,9 @@ Public Module Ui
                 Dim textField As Reflection.FieldInfo = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
                 Messages.Add(If(textField Is Nothing, frm.Text, CStr(textField.GetValue(frm))))
                 Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
-                Dim button As Button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer)
-                If button Is Nothing Then button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes)
+                ' its buttons are known by their text (Yes, No, OK, Cancel)
+                Dim button As Button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = answer.ToString)
+                If button Is Nothing Then button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
                 If button IsNot Nothing Then button.PerformClick() Else frm.Close()
             ElseIf frm.Modal AndAlso frm.GetType.FullName = "System.Windows.Forms.CommonDialog+DialogForm" AndAlso FileAnswers.Count > 0 Then
                 ' Mono's file dialog: the second combo box holds the file name

@@ -1,0 +1,57 @@
+Imports System.Reflection
+
+''' <summary>
+''' Starts ArboretumDB as its own start does (My.Application's OnCreateMainForm) and makes databases
+''' through its File menu, as a user would.
+''' </summary>
+Public Module Program
+
+    ''' <summary>Creates and shows the main window; answers the start-up message boxes.</summary>
+    Public Function Start() As ArboretumDB.mdiMain
+        Dim application As New ArboretumDB.My.MyApplication
+        application.GetType.GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(application, Nothing)
+        Dim main As ArboretumDB.mdiMain = CType(application.GetType.GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(application), ArboretumDB.mdiMain)
+        main.Show()
+        Ui.Pump(1000)
+        Return main
+    End Function
+
+    ''' <summary>A new file name in a folder of its own.</summary>
+    Public Function NewPath(ByVal name As String) As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath, "arbo-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Return IO.Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>
+    ''' File > New Database > Empty (or Sample) Database, saved as a new file; returns its path once
+    ''' the Plants window shows it.
+    ''' </summary>
+    Public Function NewDatabase(ByVal main As ArboretumDB.mdiMain, Optional ByVal sample As Boolean = False) As String
+        Dim path As String = NewPath(If(sample, "Sample.mdb", "Empty.mdb"))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.FileAnswers.Enqueue(path)
+        If sample Then main.mnuFile_SampleDatabase.PerformClick() Else main.mnuFile_EmptyDatabase.PerformClick()
+        Ui.Pump(500)
+        Return path
+    End Function
+
+    ''' <summary>The open child window of the given type.</summary>
+    Public Function Child(Of T As Form)(ByVal main As ArboretumDB.mdiMain) As T
+        Return main.MdiChildren.OfType(Of T).FirstOrDefault
+    End Function
+
+    ''' <summary>Runs a query on a database file through the Jet stand-in and returns its first value.</summary>
+    Public Function Scalar(ByVal path As String, ByVal sql As String) As Object
+        Using cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
+            cn.Open()
+            Using cmd As New OleDb.OleDbCommand(sql, cn)
+                Using dr As OleDb.OleDbDataReader = cmd.ExecuteReader
+                    If Not dr.Read Then Return Nothing
+                    Return dr(0)
+                End Using
+            End Using
+        End Using
+    End Function
+
+End Module
