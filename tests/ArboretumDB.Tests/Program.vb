@@ -29,7 +29,8 @@ Public Module Program
     ''' </summary>
     Public Function NewDatabase(ByVal main As ArboretumDB.mdiMain, Optional ByVal sample As Boolean = False) As String
         Dim path As String = NewPath(If(sample, "Sample.mdb", "Empty.mdb"))
-        Ui.Answers.Enqueue(DialogResult.Yes)
+        ' the empty database asks first (registration needed beyond 50 plants)
+        If Not sample Then Ui.Answers.Enqueue(DialogResult.Yes)
         Ui.FileAnswers.Enqueue(path)
         If sample Then main.mnuFile_SampleDatabase.PerformClick() Else main.mnuFile_EmptyDatabase.PerformClick()
         Ui.Pump(500)
