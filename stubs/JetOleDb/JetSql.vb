@@ -2,7 +2,7 @@
 ' sends into SQLite SQL and runs it through Mono.Data.Sqlite. A ".mdb" file is an SQLite file:
 '  - tables are SQLite tables; Jet types are kept as declared types: TEXT(n) COLLATE NOCASE, LONGTEXT COLLATE NOCASE
 '    (Memo), DATETIME (text 'yyyy-MM-dd HH:mm:ss'), INTEGER (Long), YESNO NOT NULL DEFAULT 0 (True is -1),
-'    CURRENCY, DOUBLE; a COUNTER is INTEGER PRIMARY KEY AUTOINCREMENT;
+'    CURRENCY; a COUNTER is INTEGER PRIMARY KEY AUTOINCREMENT; named keys, relationships and indexes as written;
 '  - saved queries (CREATE PROCEDURE) are rows of the table jet_queries (name, sql) holding the Jet text, which is
 '    translated when a statement uses the query (as a WITH table of that statement).
 Imports System.Globalization
@@ -99,7 +99,7 @@ Namespace Global.System.Data.OleDb
     Friend Class JetSql
         Const Catalog As String = "jet_queries"
         Shared ReadOnly Keywords As New HashSet(Of String)(Split("SELECT DISTINCT ALL FROM WHERE GROUP BY HAVING ORDER ASC DESC " &
-            "UNION AS ON INNER LEFT RIGHT OUTER FULL CROSS JOIN AND OR NOT IS NULL IN LIKE BETWEEN EXISTS TRUE FALSE INSERT " &
+            "UNION AS ON INNER LEFT RIGHT OUTER JOIN AND OR NOT IS NULL IN LIKE TRUE FALSE INSERT " &
             "INTO VALUES UPDATE SET DELETE CONSTRAINT PRIMARY KEY FOREIGN REFERENCES UNIQUE DEFAULT"), StringComparer.OrdinalIgnoreCase)
         Shared ReadOnly CanonRx As New Regex("^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d$")
 
@@ -129,7 +129,7 @@ Namespace Global.System.Data.OleDb
                     Case "INSERT" : Return Run(InsertSql(t), values, False)
                     Case "UPDATE" : Return Run(UpdateSql(t), values, False)
                     Case "DELETE" : Return Run(DeleteSql(t), values, False)
-                    Case "EXEC", "EXECUTE"
+                    Case "EXEC"
                         Dim body = QueryText(t(1).Text)
                         If body Is Nothing Then Throw NotFound(t(1).Text)
                         Return Statement(Tokenize(body), body, values)
@@ -271,14 +271,8 @@ Namespace Global.System.Data.OleDb
                     cols.AddRange(r.Cols)
                 End If
                 sb.Append(r.Sql)
-                If u < b AndAlso t(u).W("UNION") Then
-                    s = u + 1
-                    sb.Append(" UNION ")
-                    If t(s).W("ALL") Then
-                        sb.Append("ALL ")
-                        s += 1
-                    End If
-                End If
+                If u < b AndAlso t(u).W("UNION") Then sb.Append(" UNION ")
+                s = u + 1
             Next
             If ord >= 0 Then
                 ' Jet sorts text ignoring case; an output alias may be named here.
@@ -313,7 +307,7 @@ Namespace Global.System.Data.OleDb
                     d += 1
                 ElseIf t(j).W(")") Then
                     d -= 1
-                ElseIf d = 0 AndAlso t(j).W("FROM", "WHERE", "GROUP", "HAVING") AndAlso Not at.ContainsKey(t(j).Text.ToUpperInvariant) Then
+                ElseIf d = 0 AndAlso t(j).W("FROM", "WHERE", "GROUP") AndAlso Not at.ContainsKey(t(j).Text.ToUpperInvariant) Then
                     at(t(j).Text.ToUpperInvariant) = j
                 End If
             Next
@@ -330,7 +324,6 @@ Namespace Global.System.Data.OleDb
                 r.Updatable = False
                 sb.Append(" GROUP BY ").Append(Expr(t, at("GROUP") + 2, upto(at("GROUP")), r.Scope))
             End If
-            If at.ContainsKey("HAVING") Then sb.Append(" HAVING ").Append(Expr(t, at("HAVING") + 1, upto(at("HAVING")), r.Scope))
             r.Sql = sb.ToString
             Return r
         End Function
@@ -358,14 +351,14 @@ Namespace Global.System.Data.OleDb
                     If Not emit Then AddSource(r, k.Text, al)
                     sb.Append(Br(k.Text)).Append(If(al = k.Text, "", " AS " & Br(al)))
                     want = False
-                ElseIf k.W("INNER", "LEFT", "RIGHT", "OUTER", "FULL", "CROSS", "JOIN", ",", ")") Then
-                    If k.W("LEFT", "RIGHT", "FULL", "OUTER") Then r.Updatable = False
+                ElseIf k.W("INNER", "LEFT", "RIGHT", "OUTER", "JOIN", ",", ")") Then
+                    If k.W("LEFT", "RIGHT") Then r.Updatable = False
                     want = k.W("JOIN", ",")
                     sb.Append(" ").Append(k.Text.ToUpperInvariant)
                     i += 1
                 ElseIf k.W("ON") Then
                     Dim j = i + 1, d = 0
-                    While j < b AndAlso Not (d = 0 AndAlso t(j).W("INNER", "LEFT", "RIGHT", "FULL", "CROSS", "JOIN", ",", ")"))
+                    While j < b AndAlso Not (d = 0 AndAlso t(j).W("INNER", "LEFT", "RIGHT", "JOIN", ",", ")"))
                         If t(j).W("(") Then d += 1 Else If t(j).W(")") Then d -= 1
                         j += 1
                     End While
@@ -417,7 +410,7 @@ Namespace Global.System.Data.OleDb
                     If c Is Nothing Then
                         c = New JetCol With {.Sql = Expr(t, s, e, r.Scope), .Name = "Expr" & (1000 + r.Unnamed)}
                         If al Is Nothing Then r.Unnamed += 1
-                        Dim inner = If(e - s > 3 AndAlso t(s).W("MAX", "MIN") AndAlso t(s + 1).W("("), ColRef(t, s + 2, e - 1, r.Scope), Nothing)
+                        Dim inner = If(e - s > 3 AndAlso t(s).W("MAX") AndAlso t(s + 1).W("("), ColRef(t, s + 2, e - 1, r.Scope), Nothing)
                         If inner IsNot Nothing Then c.Type = inner.Type
                     End If
                     If al IsNot Nothing Then
@@ -463,7 +456,7 @@ Namespace Global.System.Data.OleDb
                     Case TK.Param
                         sb.Append(NewParam(Nothing, If(dat, "D", "")))
                     Case TK.Op
-                        If k.W("+", "&") Then
+                        If k.W("+") Then
                             sb.Append("||")
                         ElseIf k.W("(") AndAlso i + 1 < b AndAlso t(i + 1).W("SELECT") Then
                             Dim j = Match(t, i)
@@ -527,10 +520,10 @@ Namespace Global.System.Data.OleDb
                     ' The masks used are all zeros: "00000" or String(n, "0").
                     If n = 2 Then Return "(CASE WHEN " & x(0) & " IS NULL THEN NULL ELSE printf('%0*d', length(" & x(1) & "), " & x(0) & ") END)"
                 Case "STRING" : If n = 2 Then Return "replace(hex(zeroblob(" & x(0) & ")), '00', " & x(1) & ")"
-                Case "TRIM", "LTRIM", "RTRIM" : If n = 1 Then Return name.ToLowerInvariant & "(" & x(0) & ")"
+                Case "TRIM" : If n = 1 Then Return "trim(" & x(0) & ")"
                 Case "CSTR" : If n = 1 Then Return "CAST(" & x(0) & " AS TEXT)"
                 Case "NOW" : If n = 0 Then Return "strftime('%Y-%m-%d %H:%M:%S', 'now', 'localtime')"
-                Case "COUNT", "MAX", "MIN", "SUM", "AVG" : If n = 1 Then Return name.ToUpperInvariant & "(" & x(0) & ")"
+                Case "COUNT", "MAX" : If n = 1 Then Return name.ToUpperInvariant & "(" & x(0) & ")"
                 Case Else : Throw Err("Undefined function '" & name & "' in expression.")
             End Select
             Throw Err("Wrong number of arguments used with function in query expression '" & name & "'.")
@@ -644,7 +637,7 @@ Namespace Global.System.Data.OleDb
         Sub Ddl(t As List(Of JetTok), text As String)
             Dim w = t(0).Text.ToUpperInvariant & " " & t(1).Text.ToUpperInvariant, name = t(2).Text
             Select Case w
-                Case "CREATE PROCEDURE", "CREATE PROC", "CREATE VIEW"
+                Case "CREATE PROCEDURE"
                     If Not t(3).W("AS") Then Throw Err("Syntax error in CREATE statement.")
                     If TableCols(name) IsNot Nothing OrElse QueryText(name) IsNot Nothing Then Throw Err("Object '" & name & "' already exists.")
                     Exec("CREATE TABLE IF NOT EXISTS " & Catalog & " (name TEXT PRIMARY KEY COLLATE NOCASE, sql LONGTEXT NOT NULL)")
@@ -652,13 +645,13 @@ Namespace Global.System.Data.OleDb
                 Case "CREATE TABLE"
                     If TableCols(name) IsNot Nothing OrElse QueryText(name) IsNot Nothing Then Throw Err("Table '" & name & "' already exists.")
                     Exec("CREATE TABLE " & Br(name) & " (" & String.Join(", ", Parts(t, 4, Match(t, 3)).Select(Function(p) Def(t, p(0), p(1)))) & ")")
-                Case "CREATE INDEX", "CREATE UNIQUE"
-                    Dim u = If(t(1).W("UNIQUE"), 1, 0), o = Find(t, 2, t.Count, "ON")
-                    Exec("CREATE " & If(u = 1, "UNIQUE ", "") & "INDEX " & Br(t(2 + u).Text) & " ON " & Br(t(o + 1).Text) & " " & Plain(t, o + 2, Match(t, o + 2) + 1))
-                Case "DROP TABLE", "DROP PROCEDURE", "DROP PROC", "DROP VIEW"
+                Case "CREATE INDEX"
+                    Exec("CREATE INDEX " & Br(name) & " ON " & Br(t(4).Text) & " " & Plain(t, 5, Match(t, 5) + 1))
+                Case "DROP TABLE"
+                    ' Jet drops a saved query this way too.
                     If QueryText(name) IsNot Nothing Then
                         Exec("DELETE FROM " & Catalog & " WHERE name = @a0", name)
-                    ElseIf w = "DROP TABLE" AndAlso TableCols(name) IsNot Nothing Then
+                    ElseIf TableCols(name) IsNot Nothing Then
                         Exec("DROP TABLE " & Br(name))
                     Else
                         Throw Err("Table '" & name & "' does not exist.")
@@ -675,8 +668,8 @@ Namespace Global.System.Data.OleDb
                     End If
                 Case "ALTER TABLE"
                     Dim d = TableDef(name), i = 4
-                    If t(i).W("CONSTRAINT") Then
-                        If t(3).W("DROP") Then DropConstraint(d.Value, t(i + 1).Text) Else d.Value.Add(Plain(t, i, t.Count))
+                    If t(3).W("DROP") AndAlso t(i).W("CONSTRAINT") Then
+                        DropConstraint(d.Value, t(i + 1).Text)
                         Rebuild(d.Key, d.Value)
                         Return
                     End If
@@ -718,14 +711,13 @@ Namespace Global.System.Data.OleDb
             Dim rest = Plain(t, i, e), name = Br(t(s).Text), named = Regex.Match(rest, "CONSTRAINT \S+ ", RegexOptions.IgnoreCase).Value
             Dim decl As String
             Select Case t(s + 1).Text.ToUpperInvariant
-                Case "TEXT", "VARCHAR", "CHAR", "STRING" : decl = "TEXT(" & size & ") COLLATE NOCASE"
-                Case "MEMO", "LONGTEXT", "LONGCHAR", "NOTE" : decl = "LONGTEXT COLLATE NOCASE"
-                Case "DATE", "DATETIME", "TIME" : decl = "DATETIME"
-                Case "INTEGER", "INT", "LONG", "SHORT", "SMALLINT", "BYTE" : decl = "INTEGER"
-                Case "YESNO", "BIT", "LOGICAL" : Return name & " YESNO NOT NULL DEFAULT 0"
-                Case "COUNTER", "AUTOINCREMENT" : Return name & " INTEGER " & named & "PRIMARY KEY AUTOINCREMENT"
-                Case "CURRENCY", "MONEY" : decl = "CURRENCY"
-                Case "DOUBLE", "FLOAT", "SINGLE", "REAL" : decl = "DOUBLE"
+                Case "TEXT" : decl = "TEXT(" & size & ") COLLATE NOCASE"
+                Case "MEMO" : decl = "LONGTEXT COLLATE NOCASE"
+                Case "DATE", "DATETIME" : decl = "DATETIME"
+                Case "INTEGER", "LONG" : decl = "INTEGER"
+                Case "YESNO" : Return name & " YESNO NOT NULL DEFAULT 0"
+                Case "COUNTER" : Return name & " INTEGER " & named & "PRIMARY KEY AUTOINCREMENT"
+                Case "CURRENCY" : decl = "CURRENCY"
                 Case Else : Throw Err("Syntax error in field definition.")
             End Select
             Return (name & " " & decl & " " & Regex.Replace(rest, "(?<!NOT )\bNULL\b", "", RegexOptions.IgnoreCase)).Trim()
@@ -1014,10 +1006,10 @@ Namespace Global.System.Data.OleDb
         Shared Function BindValue(p As OleDbParameter, hint As String) As Object
             Dim v = p.Value
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
-            If hint = "" AndAlso (p.OleDbType = OleDbType.Date OrElse p.OleDbType = OleDbType.DBDate) Then hint = "D"
+            If hint = "" AndAlso p.OleDbType = OleDbType.Date Then hint = "D"
             If TypeOf v Is String Then
                 Dim s = CStr(v), n As Integer, b As Boolean, x As Double
-                If p.Size > 0 AndAlso s.Length > p.Size AndAlso {OleDbType.VarChar, OleDbType.VarWChar, OleDbType.Char, OleDbType.WChar}.Contains(p.OleDbType) Then s = s.Substring(0, p.Size)
+                If p.Size > 0 AndAlso s.Length > p.Size AndAlso (p.OleDbType = OleDbType.VarChar OrElse p.OleDbType = OleDbType.VarWChar) Then s = s.Substring(0, p.Size)
                 If hint = "D" Then Return DateText(s)
                 If hint = "B" AndAlso Boolean.TryParse(s, b) Then Return If(b, -1, 0)
                 If hint = "B" AndAlso Double.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, x) Then Return If(x <> 0, -1, 0)
@@ -1027,7 +1019,7 @@ Namespace Global.System.Data.OleDb
             If TypeOf v Is DateTime Then Return Canon(CDate(v))
             If TypeOf v Is Boolean Then Return If(CBool(v), -1, 0)
             If hint = "B" Then Return If(Convert.ToDouble(v) <> 0, -1, 0)
-            If TypeOf v Is Decimal OrElse TypeOf v Is Single Then Return Convert.ToDouble(v)
+            If TypeOf v Is Decimal Then Return Convert.ToDouble(v)
             Return If(TypeOf v Is IConvertible, v, v.ToString)
         End Function
 

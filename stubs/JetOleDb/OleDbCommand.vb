@@ -59,9 +59,6 @@ Namespace Global.System.Data.OleDb
         Public Property Size As Integer
         Public Property Value As Object
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(name As String, value As Object)
             ParameterName = name
             Me.Value = value
@@ -115,26 +112,12 @@ Namespace Global.System.Data.OleDb
         End Property
     End Class
 
-    ' The OLE DB type codes, as System.Data.OleDb numbers them.
+    ' The OLE DB type codes the program uses, as System.Data.OleDb numbers them.
     Public Enum OleDbType
-        Empty = 0
-        SmallInt = 2
         [Integer] = 3
-        [Single] = 4
-        [Double] = 5
-        Currency = 6
         [Date] = 7
-        [Boolean] = 11
-        [Decimal] = 14
-        BigInt = 20
-        [Char] = 129
-        WChar = 130
-        DBDate = 133
-        DBTimeStamp = 135
         VarChar = 200
-        LongVarChar = 201
         VarWChar = 202
-        LongVarWChar = 203
     End Enum
 
 End Namespace

@@ -79,19 +79,11 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbTransaction
-        Implements IDisposable
-
         Private _cn As OleDbConnection
 
         Friend Sub New(cn As OleDbConnection)
             _cn = cn
         End Sub
-
-        Public ReadOnly Property Connection As OleDbConnection
-            Get
-                Return _cn
-            End Get
-        End Property
 
         Public Sub Commit()
             Done().Commit()
@@ -113,10 +105,6 @@ Namespace Global.System.Data.OleDb
             _cn = Nothing
             Return t
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            If _cn IsNot Nothing AndAlso _cn.Tx IsNot Nothing Then Rollback()
-        End Sub
     End Class
 
     ' What Jet refuses: a missing table or saved query, bad SQL, a read-only file, a missing parameter value.

@@ -194,12 +194,7 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbDataAdapter
-        Implements IDisposable
-
         Public Property SelectCommand As OleDbCommand
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(selectCommand As OleDbCommand)
             Me.SelectCommand = selectCommand
@@ -230,9 +225,6 @@ Namespace Global.System.Data.OleDb
                 If opened Then cn.Close()
             End Try
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
     End Class
 
 End Namespace

@@ -18,6 +18,19 @@ Public Module Ui
     ''' <summary>The paths typed into the next open/save file dialogs.</summary>
     Public FileAnswers As New Queue(Of String)
 
+    ''' <summary>Actions waiting for a form of their type to open (see OnShown).</summary>
+    Private _shown As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    Private _shownFailure As Exception
+
+    ''' <summary>
+    ''' Runs the action on the next form of type T to open (a modal dialog opened by a click), from
+    ''' the message loop, so that the action can click its buttons and answer the boxes they show.
+    ''' A failure closes the form and fails the Run.
+    ''' </summary>
+    Public Sub OnShown(Of T As Form)(ByVal action As Action(Of T))
+        _shown.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(frm) action(CType(frm, T))))
+    End Sub
+
     Public Sub Run(ByVal body As Action)
         If _thread Is Nothing Then
             _thread = New Thread(AddressOf Pump)
@@ -37,6 +50,9 @@ Public Module Ui
                        Catch ex As Exception
                            failure = ex
                        Finally
+                           If failure Is Nothing Then failure = _shownFailure
+                           _shownFailure = Nothing
+                           _shown.Clear()
                            answerer.Stop()
                            answerer.Dispose()
                            Answers.Clear()
@@ -64,6 +80,21 @@ Public Module Ui
     End Sub
 
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each waiting As KeyValuePair(Of Type, Action(Of Form)) In _shown.ToList
+            Dim shown As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) waiting.Key.IsInstanceOfType(f) AndAlso f.Visible)
+            If shown IsNot Nothing Then
+                _shown.Remove(waiting)
+                ' posted, not run here: this timer does not tick again until its handler returns
+                shown.BeginInvoke(Sub()
+                                      Try
+                                          waiting.Value.Invoke(shown)
+                                      Catch ex As Exception
+                                          _shownFailure = ex
+                                          shown.Close()
+                                      End Try
+                                  End Sub)
+            End If
+        Next
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
             If frm.Modal AndAlso frm.GetType.Name.Contains("MessageBox") Then
                 ' Mono's message box keeps its text in a field of its own

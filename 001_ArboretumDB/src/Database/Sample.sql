@@ -57,17 +57,18 @@ INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('Remove
 INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('Dead', False);
 
 -- ac_id and co_id are plain keys at this version; step 4.4.0.4 renumbers them 1..n in this order.
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (1, 'Young', 1);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (2, 'Semi-mature', 2);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (3, 'Early mature', 3);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (4, 'Mature', 4);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (5, 'Over-mature', 5);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (6, 'Veteran', 6);
+-- Their ids here are 10, 20, ..., so the renumbering and the inspections' remapping show.
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (10, 'Young', 1);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (20, 'Semi-mature', 2);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (30, 'Early mature', 3);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (40, 'Mature', 4);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (50, 'Over-mature', 5);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (60, 'Veteran', 6);
 
-INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (1, 'Good', 1);
-INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (2, 'Fair', 2);
-INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (3, 'Poor', 3);
-INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (4, 'Dead', 4);
+INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (10, 'Good', 1);
+INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (20, 'Fair', 2);
+INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (30, 'Poor', 3);
+INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (40, 'Dead', 4);
 
 INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Immediate', 1);
 INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Within 3 months', 2);
@@ -151,13 +152,13 @@ INSERT INTO tblSampleSpecies VALUES (39, 7, 'sylvatica', '', 'Purpurea', 'Copper
 CREATE TABLE tblSampleInspections (si_Copy INTEGER, si_Date DATETIME, si_AgeClassID INTEGER, si_ConditionID INTEGER,
   si_TimeframeID INTEGER, si_Category TEXT(2), si_Dead YESNO, si_Label YESNO, si_MultiStemmed YESNO, si_HasRequiredWork YESNO,
   si_RequiredWorkID INTEGER, si_Factor CURRENCY, si_LifeExpectancy INTEGER, si_Notes MEMO);
-INSERT INTO tblSampleInspections VALUES (0, '14-May-2019', 3, 1, 4, 'A', False, True, False, False, 0, 0.8, 60, 'Baseline survey.');
-INSERT INTO tblSampleInspections VALUES (0, '02-Jun-2023', 4, 2, 3, 'B', False, True, False, True, 4, 1, 40, 'Some deadwood in the crown.');
-INSERT INTO tblSampleInspections VALUES (1, '20-Sep-2021', 4, 1, 4, 'A', False, True, False, False, 0, 1, 60, '');
-INSERT INTO tblSampleInspections VALUES (2, '11-Apr-2022', 2, 1, 3, 'B', False, False, True, True, 1, 0.6, 80, 'Low branches over the path.');
-INSERT INTO tblSampleInspections VALUES (3, '08-Jul-2020', 5, 3, 2, 'C', False, False, False, True, 2, 1.2, 10, 'Crown dieback.');
-INSERT INTO tblSampleInspections VALUES (4, '03-Oct-2023', 1, 2, 4, 'R', False, True, False, True, 6, 0.3, 90, 'Stake rubbing the stem.');
-INSERT INTO tblSampleInspections VALUES (5, '17-Mar-2022', 6, 4, 1, 'C', True, False, False, True, 5, 1.1, 0, 'Dead, fell.');
+INSERT INTO tblSampleInspections VALUES (0, '14-May-2019', 30, 10, 4, 'A', False, True, False, False, 0, 0.8, 60, 'Baseline survey.');
+INSERT INTO tblSampleInspections VALUES (0, '02-Jun-2023', 40, 20, 3, 'B', False, True, False, True, 4, 1, 40, 'Some deadwood in the crown.');
+INSERT INTO tblSampleInspections VALUES (1, '20-Sep-2021', 40, 10, 4, 'A', False, True, False, False, 0, 1, 60, '');
+INSERT INTO tblSampleInspections VALUES (2, '11-Apr-2022', 20, 10, 3, 'B', False, False, True, True, 1, 0.6, 80, 'Low branches over the path.');
+INSERT INTO tblSampleInspections VALUES (3, '08-Jul-2020', 50, 30, 2, 'C', False, False, False, True, 2, 1.2, 10, 'Crown dieback.');
+INSERT INTO tblSampleInspections VALUES (4, '03-Oct-2023', 10, 20, 4, 'R', False, True, False, True, 6, 0.3, 90, 'Stake rubbing the stem.');
+INSERT INTO tblSampleInspections VALUES (5, '17-Mar-2022', 60, 40, 1, 'C', True, False, False, True, 5, 1.1, 0, 'Dead, fell.');
 
 -- Plants
 
