@@ -11,7 +11,7 @@ export MONO_IOMAP=all
 export HOME=$(mktemp -d)
 export MONO_EVENTLOG_TYPE=local:$HOME/eventlog
 out=$(mktemp)
-xvfb-run -a mono "$runner" tests/ArboretumDB.Tests/bin/Debug/net48/ArboretumDB.Tests.dll -parallel none -noshadow 2>&1 | tee "$out"
+timeout 3600 xvfb-run -a mono "$runner" tests/ArboretumDB.Tests/bin/Debug/net48/ArboretumDB.Tests.dll -parallel none -noshadow 2>&1 | tee "$out"
 rc=${PIPESTATUS[0]}
 total=$(grep -oE "Total: [0-9]+" "$out" | tail -1 | grep -oE "[0-9]+")
 failed=$(grep -oE "Failed: [0-9]+" "$out" | tail -1 | grep -oE "[0-9]+")

@@ -33,7 +33,8 @@ Public Module Ui
 
     Public Sub Run(ByVal body As Action)
         If _thread Is Nothing Then
-            _thread = New Thread(AddressOf Pump)
+            Dim queue As System.Collections.Concurrent.BlockingCollection(Of Action) = _queue
+            _thread = New Thread(Sub() Pump(queue))
             _thread.IsBackground = True
             _thread.SetApartmentState(ApartmentState.STA)
             _thread.Start()
@@ -60,7 +61,12 @@ Public Module Ui
                            done.Set()
                        End Try
                    End Sub)
-        If Not done.Wait(TimeSpan.FromMinutes(5)) Then Throw New TimeoutException("UI test did not finish")
+        If Not done.Wait(TimeSpan.FromMinutes(2)) Then
+            ' the stuck thread is left behind; the next test gets a UI thread of its own
+            _thread = Nothing
+            _queue = New System.Collections.Concurrent.BlockingCollection(Of Action)
+            Throw New TimeoutException("UI test did not finish (messages: " & String.Join(" | ", Messages) & ")")
+        End If
         If failure IsNot Nothing Then Throw New Exception(failure.Message & " (messages: " & String.Join(" | ", Messages) & ")", failure)
     End Sub
 
@@ -73,8 +79,8 @@ Public Module Ui
         Loop
     End Sub
 
-    Private Sub Pump()
-        For Each work As Action In _queue.GetConsumingEnumerable()
+    Private Sub Pump(ByVal queue As System.Collections.Concurrent.BlockingCollection(Of Action))
+        For Each work As Action In queue.GetConsumingEnumerable()
             work()
         Next
     End Sub
