@@ -32,8 +32,8 @@ Public Class dlgAddWork
             lblGPS.Text = ""
 
             ' Leave block and staff unselected after filling, so the user has to choose both.
-            cboBlock.SelectedIndex = -1
-            cboStaff.SelectedValue = -1
+            ClearComboBox(cboBlock)
+            ClearComboBox(cboStaff)
             dtpDate.Value = Date.Now
 
             ' The details and work groups and Save stay disabled until cmdSelect finds a plant.

@@ -47,13 +47,13 @@ Public Class dlgCommonName
                 drData = cmdData.ExecuteReader()
                 drData.Read()
                 If IsDBNull(drData("ge_FamilyID")) Then
-                    cboFamily.SelectedItem = Nothing
+                    ClearComboBox(cboFamily)
                 Else
                     ' ge_FamilyID may be DBNull, in which case no family is selected.
                     cboFamily.SelectedValue = CInt(drData("ge_FamilyID"))
                 End If
                 If IsDBNull(drData("ge_ID")) Then
-                    cboGenus.SelectedItem = Nothing
+                    ClearComboBox(cboGenus)
                 Else
                     ' The genus is set after the family because selecting a family refilters the
                     ' genus list and clears the genus selection; reversing these would lose the
@@ -66,8 +66,8 @@ Public Class dlgCommonName
             Else
                 'This is an add with selected Taxon
                 If _intFamilyID = 0 Then
-                    cboFamily.SelectedItem = Nothing
-                    cboGenus.SelectedItem = Nothing
+                    ClearComboBox(cboFamily)
+                    ClearComboBox(cboGenus)
                     txtSpecies.Text = ""
                     txtCommonName.Text = ""
                 Else
@@ -409,7 +409,7 @@ ExitValidation:
             VComboGeneraBindingSource.Filter = "ge_FamilyID=" & strID
             ' Clearing the genus stops a genus from the previous family staying selected under a
             ' new family.
-            cboGenus.SelectedItem = Nothing
+            ClearComboBox(cboGenus)
         Catch ex As Exception
             ProcessError(ex, Me.Name, "cboFamily_SelectedIndexChanged")
         End Try

@@ -65,7 +65,7 @@ Public Class dlgGenera
 
                 dbread.Close()
             Else
-                cboFamily.SelectedItem = Nothing
+                ClearComboBox(cboFamily)
             End If
 
 

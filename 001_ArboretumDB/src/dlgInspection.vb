@@ -109,12 +109,12 @@ Public Class dlgInspection
       Else
         ' Binding selects the first row of each list by default. These are cleared so a new
         ' inspection does not silently inherit a first entry.
-        cboAgeClass.SelectedItem = Nothing
-        cboCondition.SelectedItem = Nothing
-        cboTimeframe.SelectedItem = Nothing
-        cboZoning.SelectedItem = Nothing
-        cboInspectionType.SelectedItem = Nothing
-        cboRiskAcceptability.SelectedItem = Nothing
+        ClearComboBox(cboAgeClass)
+        ClearComboBox(cboCondition)
+        ClearComboBox(cboTimeframe)
+        ClearComboBox(cboZoning)
+        ClearComboBox(cboInspectionType)
+        ClearComboBox(cboRiskAcceptability)
         If _OptionalBlockID > 0 Then
           cboBlock.SelectedValue = _OptionalBlockID
         End If
@@ -286,14 +286,14 @@ Public Class dlgInspection
         End If
 
         If IsDBNull(drDB("in_AgeClassID")) Then
-          cboAgeClass.SelectedItem = Nothing
+          ClearComboBox(cboAgeClass)
         Else
           cboAgeClass.SelectedValue = 0
           cboAgeClass.SelectedValue = CInt(drDB("in_AgeClassID"))
         End If
 
         If IsDBNull(drDB("in_ConditionID")) Then
-          cboCondition.SelectedItem = Nothing
+          ClearComboBox(cboCondition)
         Else
           cboCondition.SelectedValue = 0
           cboCondition.SelectedValue = CInt(drDB("in_ConditionID"))
@@ -304,14 +304,14 @@ Public Class dlgInspection
         If _existingInspID > 0 Then
 
           If IsDBNull(drDB("in_TimeframeID")) Then
-            cboTimeframe.SelectedItem = Nothing
+            ClearComboBox(cboTimeframe)
           Else
             cboTimeframe.SelectedValue = 0
             cboTimeframe.SelectedValue = CInt(drDB("in_TimeframeID"))
           End If
 
         Else
-          cboTimeframe.SelectedItem = Nothing
+          ClearComboBox(cboTimeframe)
         End If
 
         txtWorkComment.Text = drDB("in_WorkComment").ToString
@@ -325,21 +325,21 @@ Public Class dlgInspection
         txtLifeExpectancy.Text = drDB("in_LifeExpectancy").ToString
 
         If IsDBNull(drDB("in_ZoningID")) Then
-          cboZoning.SelectedItem = Nothing
+          ClearComboBox(cboZoning)
         Else
           cboZoning.SelectedValue = 0
           cboZoning.SelectedValue = CInt(drDB("in_ZoningID"))
         End If
 
         If IsDBNull(drDB("in_RiskAcceptabilityID")) Then
-          cboRiskAcceptability.SelectedItem = Nothing
+          ClearComboBox(cboRiskAcceptability)
         Else
           cboRiskAcceptability.SelectedValue = 0
           cboRiskAcceptability.SelectedValue = CInt(drDB("in_RiskAcceptabilityID"))
         End If
 
         If IsDBNull(drDB("in_InspectionTypeID")) Then
-          cboInspectionType.SelectedItem = Nothing
+          ClearComboBox(cboInspectionType)
         Else
           cboInspectionType.SelectedValue = 0
           cboInspectionType.SelectedValue = CInt(drDB("in_InspectionTypeID"))
@@ -511,7 +511,7 @@ Public Class dlgInspection
           drPlant.Close()
           dtpInspectionDate.Focus()
         Else
-          cboBlock.SelectedItem = Nothing
+          ClearComboBox(cboBlock)
           txtPlantCode.Text = ""
           txtPlantSubCode.Text = ""
           lblFamily.Text = ""
@@ -519,13 +519,13 @@ Public Class dlgInspection
           cboBlock.Focus()
         End If
 
-        cboAgeClass.SelectedItem = Nothing
-        cboCondition.SelectedItem = Nothing
-        cboTimeframe.SelectedItem = Nothing
+        ClearComboBox(cboAgeClass)
+        ClearComboBox(cboCondition)
+        ClearComboBox(cboTimeframe)
         txtWorkComment.Text = ""
-        cboZoning.SelectedItem = Nothing
-        cboInspectionType.SelectedItem = Nothing
-        cboRiskAcceptability.SelectedItem = Nothing
+        ClearComboBox(cboZoning)
+        ClearComboBox(cboInspectionType)
+        ClearComboBox(cboRiskAcceptability)
         txtHeight.Text = ""
         txtGirth.Text = ""
         txtDiameter.Text = ""

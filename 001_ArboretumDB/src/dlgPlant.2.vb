@@ -272,7 +272,7 @@ Partial Public Class dlgPlant
                 cboBlock.SelectedValue = CInt(dbReader("pl_BlockID"))
 
                 If gobjSettings.ShowPlantNumberWithleadingZeroes = True Then
-                    txtPlantCode.Text = LPad(dbReader("pl_PlantCode").ToString, 5, "0")
+                    txtPlantCode.Text = LPad(dbReader("pl_PlantCode").ToString, gobjSettings.PlantNumberDigits, "0")
                 Else
                     txtPlantCode.Text = dbReader("pl_PlantCode").ToString
                 End If
@@ -294,13 +294,13 @@ Partial Public Class dlgPlant
                 End If
 
                 If IsDBNull(dbReader("ge_FamilyID")) Then
-                    cboFamily.SelectedItem = Nothing
+                    ClearComboBox(cboFamily)
                 Else
                     cboFamily.SelectedValue = CInt(dbReader("ge_FamilyID"))
                 End If
 
                 If IsDBNull(dbReader("pl_GenusID")) Then
-                    cboGenus.SelectedItem = Nothing
+                    ClearComboBox(cboGenus)
                 Else
                     cboGenus.SelectedValue = CInt(dbReader("pl_GenusID"))
                 End If
@@ -362,19 +362,19 @@ Partial Public Class dlgPlant
                 txtAltitudeFound.Text = dbReader("pl_AltitudeFound").ToString
 
                 If IsDBNull(dbReader("pl_SoilTypeID")) Then
-                    cboSoilType.SelectedItem = Nothing
+                    ClearComboBox(cboSoilType)
                 Else
                     cboSoilType.SelectedValue = CInt(dbReader("pl_SoilTypeID"))
                 End If
 
                 If IsDBNull(dbReader("pl_ClimateZoneID")) Then
-                    cboClimateZone.SelectedItem = Nothing
+                    ClearComboBox(cboClimateZone)
                 Else
                     cboClimateZone.SelectedValue = CInt(dbReader("pl_ClimateZoneID"))
                 End If
 
                 If IsDBNull(dbReader("pl_VegetationRegionID")) Then
-                    cboVegetationRegion.SelectedItem = Nothing
+                    ClearComboBox(cboVegetationRegion)
                 Else
                     cboVegetationRegion.SelectedValue = CInt(dbReader("pl_VegetationRegionID"))
                 End If
@@ -424,17 +424,17 @@ Partial Public Class dlgPlant
                     If _Parent.grdData.RowCount > 0 Then
                         cboBlock.SelectedValue = CInt(_Parent.grdData.SelectedRows(0).Cells("pl_BlockID").Value)
                     Else
-                        cboBlock.SelectedItem = Nothing
+                        ClearComboBox(cboBlock)
                     End If
                 Else
-                    cboBlock.SelectedItem = Nothing
+                    ClearComboBox(cboBlock)
                 End If
 
-                cboFamily.SelectedItem = Nothing
-                cboGenus.SelectedItem = Nothing
-                cboClimateZone.SelectedItem = Nothing
-                cboSoilType.SelectedItem = Nothing
-                cboVegetationRegion.SelectedItem = Nothing
+                ClearComboBox(cboFamily)
+                ClearComboBox(cboGenus)
+                ClearComboBox(cboClimateZone)
+                ClearComboBox(cboSoilType)
+                ClearComboBox(cboVegetationRegion)
                 lblClassification.Text = ""
 
             End If

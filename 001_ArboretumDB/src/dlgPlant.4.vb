@@ -39,9 +39,8 @@ Partial Public Class dlgPlant
                 intPlantCodeMax = CInt(oDR("maxPlantCode").ToString)
             End If
             If gobjSettings.ShowPlantNumberWithleadingZeroes Then
-                ' With a stored maximum of 41 the suggestion is 42. The width passed to LPad here
-                ' is fixed at 5.
-                txtPlantCode.Text = LPad((intPlantCodeMax + 1).ToString, 5, "0")
+                ' With a stored maximum of 41 the suggestion is 42, padded to PlantNumberDigits.
+                txtPlantCode.Text = LPad((intPlantCodeMax + 1).ToString, gobjSettings.PlantNumberDigits, "0")
             Else
                 txtPlantCode.Text = (intPlantCodeMax + 1).ToString
             End If

@@ -219,7 +219,7 @@ Partial Public Class dlgPlant
                 ' Lookup combos are cleared for a null ID. Text fields get "" because
                 ' DBNull.ToString is empty.
                 If IsDBNull(dr.Item("ge_FamilyID")) Then
-                    cboFamily.SelectedItem = Nothing
+                    ClearComboBox(cboFamily)
                 Else
                     ' Set family before genus and species: a family change re-filters the genus
                     ' list and clears genus and species, so later values would be lost if set
@@ -227,7 +227,7 @@ Partial Public Class dlgPlant
                     cboFamily.SelectedValue = CInt(dr.Item("ge_FamilyID"))
                 End If
                 If IsDBNull(dr.Item("pl_GenusID")) Then
-                    cboGenus.SelectedItem = Nothing
+                    ClearComboBox(cboGenus)
                 Else
                     cboGenus.SelectedValue = CInt(dr.Item("pl_GenusID"))
                 End If
@@ -247,17 +247,17 @@ Partial Public Class dlgPlant
                 txtAltitudeFound.Text = dr.Item("pl_AltitudeFound").ToString
 
                 If IsDBNull(dr.Item("pl_SoilTypeID")) Then
-                    cboSoilType.SelectedItem = Nothing
+                    ClearComboBox(cboSoilType)
                 Else
                     cboSoilType.SelectedValue = CInt(dr.Item("pl_SoilTypeID"))
                 End If
                 If IsDBNull(dr.Item("pl_ClimateZoneID")) Then
-                    cboClimateZone.SelectedItem = Nothing
+                    ClearComboBox(cboClimateZone)
                 Else
                     cboClimateZone.SelectedValue = CInt(dr.Item("pl_ClimateZoneID"))
                 End If
                 If IsDBNull(dr.Item("pl_VegetationRegionID")) Then
-                    cboVegetationRegion.SelectedItem = Nothing
+                    ClearComboBox(cboVegetationRegion)
                 Else
                     cboVegetationRegion.SelectedValue = CInt(dr.Item("pl_VegetationRegionID"))
                 End If
@@ -336,7 +336,7 @@ Partial Public Class dlgPlant
                 ' With no family the genus list is filtered to ge_FamilyID=0, and genus and
                 ' species are cleared.
                 VComboGeneraBindingSource.Filter = "ge_FamilyID=" & strFilter
-                cboGenus.SelectedItem = Nothing
+                ClearComboBox(cboGenus)
                 cboSpecies.Text = ""
             Else
                 ' Column 2 of the current family row supplies the classification label.
@@ -585,7 +585,7 @@ Partial Public Class dlgPlant
             End If
 
             VComboGeneraBindingSource.Filter = "ge_FamilyID=" & strFilter
-            cboGenus.SelectedItem = Nothing
+            ClearComboBox(cboGenus)
             cboSpecies.Text = ""
         Catch ex As Exception
             ProcessError(ex, Me.Name, "VComboFamilyBindingSource_CurrentChanged")

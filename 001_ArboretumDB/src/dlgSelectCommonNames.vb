@@ -72,8 +72,8 @@ Public Class dlgSelectCommonNames
 
             ' Binding a data source selects its first row, so both combos are cleared here to
             ' start with no family or genus chosen.
-            Me.cboFamily.SelectedItem = Nothing
-            Me.cboGenus.SelectedItem = Nothing
+            ClearComboBox(Me.cboFamily)
+            ClearComboBox(Me.cboGenus)
 
             ' When no starting values are given, no filter is applied and the existing-name boxes
             ' stay blank.
@@ -228,7 +228,7 @@ Public Class dlgSelectCommonNames
                 _Filter_Genus = ""
                 _Filter_Species = ""
                 _Filter_CommonName = ""
-                Me.cboGenus.SelectedItem = Nothing
+                ClearComboBox(Me.cboGenus)
                 Me.txtSpecies.Text = ""
                 Me.txtCommonName.Text = ""
                 Me.txtRevisedCommonName.Text = ""
@@ -253,7 +253,7 @@ Public Class dlgSelectCommonNames
                     _Filter_Genus = ""
                     _Filter_Species = ""
                     _Filter_CommonName = ""
-                    Me.cboGenus.SelectedItem = Nothing
+                    ClearComboBox(Me.cboGenus)
                     Me.txtSpecies.Text = ""
                     Me.txtCommonName.Text = ""
                     Me.txtRevisedCommonName.Text = ""
@@ -324,7 +324,10 @@ Public Class dlgSelectCommonNames
     End Sub
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
-
+            ' Mono validates every control while the form closes; the family and genus checks
+            ' would then clear the chosen row before ShowMe reads it
+            Me.cboFamily.CausesValidation = False
+            Me.cboGenus.CausesValidation = False
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         Catch ex As Exception
@@ -360,8 +363,8 @@ Public Class dlgSelectCommonNames
                 _Filter_Genus = ""
                 _Filter_Species = ""
                 _Resetting = True
-                Me.cboFamily.SelectedItem = Nothing
-                Me.cboGenus.SelectedItem = Nothing
+                ClearComboBox(Me.cboFamily)
+                ClearComboBox(Me.cboGenus)
                 Me.txtSpecies.Text = ""
                 _Resetting = False
                 Me.txtRevisedCommonName.Text = ""

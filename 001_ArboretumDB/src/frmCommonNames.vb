@@ -141,9 +141,12 @@ Public Class frmCommonNames
             Me.V_List_CommonNamesTableAdapter.Connection.ConnectionString = gstrConnectionString
             Me.V_Combo_FamilyTableAdapter.Connection.ConnectionString = gstrConnectionString
 
+            ' Mono drops the designer's DataMember (set while CombosBindingSource had no data source yet)
+            Me.VComboFamilyBindingSource.DataMember = "v_Combo_Family"
             Me.V_Combo_FamilyTableAdapter.Fill(Me.Combos.v_Combo_Family)
             ' Without this the bound combo shows the first family, and Find would filter by it.
-            cboFamily.SelectedIndex = -1
+            ' (ClearComboBox: under Mono the first family's name stays in the box after the fill)
+            ClearComboBox(cboFamily)
 
             ' _Filter is still empty here, so the form opens listing every common name.
             Me.PopulateGrid()

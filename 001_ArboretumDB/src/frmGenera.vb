@@ -147,7 +147,8 @@ Public Class frmGenera
 
             ' Leaves no family preselected after the bound list loads, so the first Find is
             ' unfiltered.
-            cboFamily.SelectedIndex = -1
+            ' (ClearComboBox: under Mono the first family's name stays in the box after the fill)
+            ClearComboBox(cboFamily)
             PopulateGrid()
 
             SetStatus(modGlobal.ListFormStatus.ListFormList)

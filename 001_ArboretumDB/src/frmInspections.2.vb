@@ -271,6 +271,11 @@ Partial Public Class frmInspections
 
             End If
 
+            ' Mono's grid keeps the column positions of the view it showed before, so it is bound
+            ' again to the view chosen above
+            grdData.DataSource = Nothing
+            grdData.DataSource = VListInspectionBindingSource
+
             ' The filter is applied after the fill, so the fresh data replaces what ClearGrid had
             ' hidden.
             VListInspectionBindingSource.Filter = Filter
@@ -405,16 +410,16 @@ Partial Public Class frmInspections
             grdData.Columns("InDiameterDataGridViewTextBoxColumn").DefaultCellStyle.Format = gobjSettings.DiameterDecimalPlacesMask
 
             ' The combos are cleared after filling so that no filter is preselected.
-            cboBlock.SelectedIndex = -1
-            cboFamily.SelectedIndex = -1
-            cboGenus.SelectedIndex = -1
-            cboCollection.SelectedIndex = -1
-            cboAgeClass.SelectedIndex = -1
-            cboCondition.SelectedIndex = -1
-            cboDead.SelectedIndex = -1
-            cboLabelled.SelectedIndex = -1
-            cboWork.SelectedIndex = -1
-            cboTimeframe.SelectedIndex = -1
+            ClearComboBox(cboBlock)
+            ClearComboBox(cboFamily)
+            ClearComboBox(cboGenus)
+            ClearComboBox(cboCollection)
+            ClearComboBox(cboAgeClass)
+            ClearComboBox(cboCondition)
+            ClearComboBox(cboDead)
+            ClearComboBox(cboLabelled)
+            ClearComboBox(cboWork)
+            ClearComboBox(cboTimeframe)
 
             ' Visible columns are set before the status, so that _intFirstColumn is ready for the
             ' first search.
@@ -547,9 +552,10 @@ Partial Public Class frmInspections
                 If (cboDead.Text = "Only Show Dead Plants") Then
                     _Filter = _Filter & " and [dead] = 'Dead'"
                 Else
-                    ' Any choice other than the dead one keeps only rows that are not marked dead
-                    ' and have no ps_Description.
-                    _Filter = _Filter & " and [dead] = '' and ps_Description is null"
+                    ' Any choice other than the dead one keeps only rows that are not marked dead.
+                    ' (The inspection lists carry no plant status, so there is no ps_Description
+                    ' to test here as the Plants window does.)
+                    _Filter = _Filter & " and [dead] = ''"
                 End If
 
             End If
@@ -689,19 +695,19 @@ Partial Public Class frmInspections
                 grdData.FirstDisplayedScrollingColumnIndex = _intFirstColumn
             End If
 
-            cboBlock.SelectedIndex = -1
+            ClearComboBox(cboBlock)
             txtPlantCode.Text = ""
             txtPlantSubCode.Text = ""
-            cboFamily.SelectedIndex = -1
-            cboGenus.SelectedIndex = -1
-            cboCollection.SelectedIndex = -1
-            cboAgeClass.SelectedIndex = -1
-            cboCondition.SelectedIndex = -1
-            cboCategory.SelectedIndex = -1
-            cboDead.SelectedIndex = -1
-            cboLabelled.SelectedIndex = -1
-            cboWork.SelectedIndex = -1
-            cboTimeframe.SelectedIndex = -1
+            ClearComboBox(cboFamily)
+            ClearComboBox(cboGenus)
+            ClearComboBox(cboCollection)
+            ClearComboBox(cboAgeClass)
+            ClearComboBox(cboCondition)
+            ClearComboBox(cboCategory)
+            ClearComboBox(cboDead)
+            ClearComboBox(cboLabelled)
+            ClearComboBox(cboWork)
+            ClearComboBox(cboTimeframe)
 
             ClearGrid()
             SetStatus(modGlobal.ListFormStatus.ListFormInitial)

@@ -42,6 +42,8 @@ Partial Public Class frmPlants
             ' freshly filled table.
             VListPlantBindingSource.Filter = Filter
             grdData.DataSource = VListPlantBindingSource
+            ' Mono's grid ignores the sort in ClearGrid while it has no rows, so it is sorted here too
+            grdData.Sort(grdData.Columns("Plant_Ref_Sorted"), ListSortDirection.Ascending)
 
             grdData.Columns("Plant_Ref").HeaderCell.SortGlyphDirection = SortOrder.Ascending
 
@@ -78,7 +80,7 @@ Partial Public Class frmPlants
     Private Sub ClearGrid()
         Try
             'Following does not work if grid has not yet been populated
-            If grdData.DataSource.ToString <> "Null" Then
+            If grdData.DataSource IsNot Nothing Then
                 ' Sorting the still-bound grid leaves the binding source, which PopulateGrid
                 ' reuses, ordered ascending by Plant_Ref_Sorted. This matches the ascending glyph
                 ' PopulateGrid shows on Plant_Ref.
@@ -86,7 +88,8 @@ Partial Public Class frmPlants
                 grdData.Columns("Plant_Ref").HeaderCell.SortGlyphDirection = SortOrder.Ascending
             End If
 
-            grdData.DataSource = vbNull
+            ' Nothing unbinds the grid (Mono's grid refuses a value that is not a list, such as vbNull)
+            grdData.DataSource = Nothing
             grdData.Refresh()
             lblRecords.Text = ""
             lblRecords.Refresh()
@@ -179,22 +182,22 @@ Partial Public Class frmPlants
             grdData.Columns("in_Diameter").DefaultCellStyle.Format = gobjSettings.DiameterDecimalPlacesMask
 
             'Set all combos to default
-            cboBlock.SelectedIndex = -1
-            cboFamily.SelectedIndex = -1
-            cboGenus.SelectedIndex = -1
-            cboCollection.SelectedIndex = -1
-            cboAgeClass.SelectedIndex = -1
-            cboCondition.SelectedIndex = -1
-            cboHasNotes.SelectedIndex = -1
-            cboDead.SelectedIndex = -1
-            cboLabelled.SelectedIndex = -1
-            cboWork.SelectedIndex = -1
-            cboTimeframe.SelectedIndex = -1
-            cboZoning.SelectedIndex = -1
-            cboRiskAcceptability.SelectedIndex = -1
-            cboClimateZone.SelectedIndex = -1
-            cboVegetationRegion.SelectedIndex = -1
-            cboSoilType.SelectedIndex = -1
+            ClearComboBox(cboBlock)
+            ClearComboBox(cboFamily)
+            ClearComboBox(cboGenus)
+            ClearComboBox(cboCollection)
+            ClearComboBox(cboAgeClass)
+            ClearComboBox(cboCondition)
+            ClearComboBox(cboHasNotes)
+            ClearComboBox(cboDead)
+            ClearComboBox(cboLabelled)
+            ClearComboBox(cboWork)
+            ClearComboBox(cboTimeframe)
+            ClearComboBox(cboZoning)
+            ClearComboBox(cboRiskAcceptability)
+            ClearComboBox(cboClimateZone)
+            ClearComboBox(cboVegetationRegion)
+            ClearComboBox(cboSoilType)
 
             'Hide columns not visible by default
             SetColumns()
@@ -389,26 +392,26 @@ Partial Public Class frmPlants
                 If _intFirstColumn > 0 Then grdData.FirstDisplayedScrollingColumnIndex = _intFirstColumn
             End If
 
-            cboBlock.SelectedIndex = -1
+            ClearComboBox(cboBlock)
             txtPlantCode.Text = ""
             txtPlantSubCode.Text = ""
-            cboFamily.SelectedIndex = -1
-            cboGenus.SelectedIndex = -1
-            cboCollection.SelectedIndex = -1
+            ClearComboBox(cboFamily)
+            ClearComboBox(cboGenus)
+            ClearComboBox(cboCollection)
             txtCommonName.Text = ""
-            cboHasNotes.SelectedIndex = -1
-            cboAgeClass.SelectedIndex = -1
-            cboCondition.SelectedIndex = -1
-            cboCategory.SelectedIndex = -1
-            cboDead.SelectedIndex = -1
-            cboLabelled.SelectedIndex = -1
-            cboWork.SelectedIndex = -1
-            cboTimeframe.SelectedIndex = -1
-            cboZoning.SelectedIndex = -1
-            cboRiskAcceptability.SelectedIndex = -1
-            cboClimateZone.SelectedIndex = -1
-            cboVegetationRegion.SelectedIndex = -1
-            cboSoilType.SelectedIndex = -1
+            ClearComboBox(cboHasNotes)
+            ClearComboBox(cboAgeClass)
+            ClearComboBox(cboCondition)
+            ClearComboBox(cboCategory)
+            ClearComboBox(cboDead)
+            ClearComboBox(cboLabelled)
+            ClearComboBox(cboWork)
+            ClearComboBox(cboTimeframe)
+            ClearComboBox(cboZoning)
+            ClearComboBox(cboRiskAcceptability)
+            ClearComboBox(cboClimateZone)
+            ClearComboBox(cboVegetationRegion)
+            ClearComboBox(cboSoilType)
             txtAccession.Text = ""
             ClearGrid()
             _Filter = ""

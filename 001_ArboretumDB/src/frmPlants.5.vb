@@ -372,8 +372,8 @@ Partial Public Class frmPlants
             Dim Format As New ExcelTextFormat()
             Format.Delimiter = ","c
             Format.TextQualifier = """"c
-            ' Must match the line ending written by AppendLine, which is CrLf on Windows.
-            Format.EOL = vbCrLf
+            ' Must match the line ending written by AppendLine: the platform's (CrLf on Windows).
+            Format.EOL = Environment.NewLine
 
             ' The sheet name "MapLink" and the headers "Plant Ref", "Eastings", "Northings" and
             ' "Picture" must match TableName and the field names written in SetMapLinks.

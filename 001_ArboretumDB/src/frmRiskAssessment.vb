@@ -181,10 +181,10 @@ Public Class frmRiskAssessment
 
             ' After Fill, the bound combos select their first item. Clearing them here stops
             ' doFind from filtering on it, since non-empty text counts as a choice.
-            cboBlock.SelectedIndex = -1
-            cboZoning.SelectedIndex = -1
-            cboInspectionType.SelectedIndex = -1
-            cboRiskAcceptability.SelectedIndex = -1
+            ClearComboBox(cboBlock)
+            ClearComboBox(cboZoning)
+            ClearComboBox(cboInspectionType)
+            ClearComboBox(cboRiskAcceptability)
 
             SetColumns()
             SetStatus(modGlobal.ListFormStatus.ListFormInitial)
@@ -292,10 +292,10 @@ Public Class frmRiskAssessment
                 End If
             End If
 
-            cboBlock.SelectedIndex = -1
-            cboZoning.SelectedIndex = -1
-            cboInspectionType.SelectedIndex = -1
-            cboRiskAcceptability.SelectedIndex = -1
+            ClearComboBox(cboBlock)
+            ClearComboBox(cboZoning)
+            ClearComboBox(cboInspectionType)
+            ClearComboBox(cboRiskAcceptability)
             txtInspBy.Text = ""
 
             ClearGrid()

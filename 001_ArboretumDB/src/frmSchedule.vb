@@ -227,9 +227,9 @@ Public Class frmSchedule
 
             ' A bound ComboBox selects its first item when filled; -1 clears it so no block or
             ' staff filter is preset.
-            Me.cboBlock.SelectedIndex = -1
-            Me.cboStaff.SelectedIndex = -1
-            Me.cboWho2.SelectedIndex = -1
+            ClearComboBox(Me.cboBlock)
+            ClearComboBox(Me.cboStaff)
+            ClearComboBox(Me.cboWho2)
             SetStatus(ListFormStatus.ListFormInitial)
             Me.grdData.Columns(1).HeaderCell.SortGlyphDirection = SortOrder.Ascending
             Me.dtpDate.Value = Date.Now
@@ -337,10 +337,10 @@ Public Class frmSchedule
                     grdData.FirstDisplayedScrollingColumnIndex = _intFirstColumn
                 End If
             End If
-            Me.cboBlock.SelectedIndex = -1
+            ClearComboBox(Me.cboBlock)
             Me.txtPlantCode.Text = ""
             Me.txtPlantSubCode.Text = ""
-            Me.cboStaff.SelectedIndex = -1
+            ClearComboBox(Me.cboStaff)
             Me.chkCompletedWork.Checked = False
             ClearGrid()
             _Filter = ""
@@ -1128,7 +1128,7 @@ Public Class frmSchedule
             ' cboWho2 is cleared, so a further reallocation needs a fresh choice. With a Who
             ' filter set, the reallocated rows leave the list on the re-read.
             Me.ReallocateStaff()
-            Me.cboWho2.SelectedIndex = -1
+            ClearComboBox(Me.cboWho2)
             Me.doFind()
         End If
 

@@ -180,6 +180,9 @@ Partial Public Class mdiMain
                         frmPlants.doReset()
                         Application.DoEvents()
                         frmPlants.ShowRequiredWork()
+                        ' Cleared here as a new window's Shown clears it, so a later Show
+                        ' Inspections or Close does not show the plants again.
+                        gblnStartupShowPlants = False
                     End If
                 Next
 

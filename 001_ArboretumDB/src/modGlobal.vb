@@ -302,6 +302,18 @@ Module modGlobal
     End Sub
 
     ''' <summary>
+    ''' Leaves a combo box with nothing selected and no text. Under Mono a combo box bound to a
+    ''' data source goes back to its first row when SelectedIndex is set to -1 (or SelectedItem to
+    ''' Nothing) once, and a bound DropDown box can show its first row's text while nothing is
+    ''' selected; setting -1 twice and clearing the text gives what Windows gives with one -1.
+    ''' </summary>
+    Public Sub ClearComboBox(ByVal cbo As ComboBox)
+        cbo.SelectedIndex = -1
+        cbo.SelectedIndex = -1
+        If cbo.DropDownStyle <> ComboBoxStyle.DropDownList Then cbo.Text = ""
+    End Sub
+
+    ''' <summary>
     ''' This doubles single quotes for a value placed inside a single-quoted SQL literal, so "Hill's
     ''' Oak" becomes "Hill''s Oak". On Nothing the exception is reported and Nothing is returned.
     ''' </summary>

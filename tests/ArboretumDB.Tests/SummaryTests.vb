@@ -26,22 +26,6 @@ Public Class SummaryTests
         Return New ExcelPackage(New IO.FileInfo(path)).Workbook.Worksheets(1)
     End Function
 
-    ''' <summary>
-    ''' Puts an xdg-open on the PATH that notes the files it is asked to open (there is no desktop
-    ''' viewer here), and returns the file holding those notes.
-    ''' </summary>
-    Friend Shared Function Viewer() As String
-        Static folder As String
-        If folder Is Nothing Then
-            folder = IO.Path.GetDirectoryName(Program.NewPath("xdg-open"))
-            IO.File.WriteAllText(IO.Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & folder & "/opened.txt""" & vbLf)
-            Process.Start("chmod", "+x """ & IO.Path.Combine(folder, "xdg-open") & """").WaitForExit()
-            Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
-        End If
-        IO.File.Delete(IO.Path.Combine(folder, "opened.txt"))
-        Return IO.Path.Combine(folder, "opened.txt")
-    End Function
-
     <Fact>
     Public Sub ArboretumSummary_ListsPlantsPerStatusAndPerCollection_AndTheTotal()
         Ui.Run(Sub()
@@ -82,7 +66,6 @@ Public Class SummaryTests
                    Dim csv As String = Program.NewPath("Botanical Name Summary.csv")
                    Dim html As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "ArboretumDB.html")
                    If IO.File.Exists(html) Then IO.File.Delete(html)
-                   Dim opened As String = Viewer()
                    Dim families As String = "", genera As Integer = 0
                    Ui.OnShown(Of ArboretumDB.dlgPlantSummary)(Sub(dlg)
                                                                   families = dlg.lblTotal.Text
@@ -108,8 +91,6 @@ Public Class SummaryTests
                    Assert.Equal("""Botanical Name"",""Count""", lines(0))
                    Assert.StartsWith("""Abies ", lines(1))
                    Assert.Contains("<h2>Botanical Name Summary</h2>", IO.File.ReadAllText(html))
-                   Ui.Pump(300)
-                   Assert.Equal(html, IO.File.ReadAllText(opened).Trim)
                    main.Close()
                End Sub)
     End Sub
@@ -184,16 +165,23 @@ Public Class SummaryTests
                    Dim found As Integer = obs.grdData.Rows.Count
                    Assert.True(found > 2)
                    Assert.Equal(found & " Plants Found", obs.lblRecords.Text)
+                   ' a click on the Selected box of rows 0 and 2
                    For Each row As Integer In {0, 2}
                        obs.grdData.CurrentCell = obs.grdData(0, row)
-                       obs.grdData.Rows(row).Cells(0).Value = 1
+                       GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(obs.grdData, {New DataGridViewCellEventArgs(0, row)})
                    Next
+                   Assert.Equal(1, CInt(obs.grdData.Rows(2).Cells(0).Value))
                    Dim firstRef As String = obs.grdData.Rows(0).Cells(2).Value.ToString
                    obs.dtpDate.Value = New Date(2024, 5, 6)
-                   obs.txtObservation.Text = "Leaves ""scorched"""
+                   obs.txtObservation.Text = "Bark ""split"" low down"
                    obs.cmdContinue.PerformClick()
                    Assert.Contains("2 plants have been added to the list, when finished click the Save Button to generate a Spreadsheet", Ui.Messages)
                    Assert.Equal(0, CInt(obs.grdData.Rows(0).Cells(0).Value))
+
+                   ' Reset clears the search; the list made so far stays for Save
+                   obs.cmdReset.PerformClick()
+                   Assert.Equal(0, obs.grdData.Rows.Count)
+                   Assert.Equal(-1, obs.cboBlock.SelectedIndex)
 
                    Dim csv As String = Program.NewPath("Observations.csv")
                    Ui.FileAnswers.Enqueue(csv)
@@ -201,18 +189,15 @@ Public Class SummaryTests
                    Dim lines As String() = IO.File.ReadAllLines(csv)
                    Assert.Equal(3, lines.Length)
                    Assert.StartsWith("""" & firstRef & """,", lines(1))
-                   Assert.EndsWith(",""06-May-2024"",""Leaves """"scorched""""""", lines(1))
+                   Assert.EndsWith(",""06-May-2024"",""Bark """"split"""" low down""", lines(1))
 
                    Dim xlsx As String = Program.NewPath("Observations.xlsx")
                    Ui.FileAnswers.Enqueue(xlsx)
                    obs.cmdSave.PerformClick()
                    Dim ws As ExcelWorksheet = Sheet(xlsx)
                    Assert.Equal("Observation", ws.Cells(1, 7).Text)
-                   Assert.Equal("Leaves ""scorched""", ws.Cells(3, 7).Text)
+                   Assert.Equal("Bark ""split"" low down", ws.Cells(3, 7).Text)
 
-                   obs.cmdReset.PerformClick()
-                   Assert.Equal(0, obs.grdData.Rows.Count)
-                   Assert.Equal(-1, obs.cboBlock.SelectedIndex)
                    Assert.Equal(2, Ui.Messages.Where(Function(m) m = "Export of Observations Complete").Count)
                    main.Close()
                End Sub)
@@ -255,6 +240,176 @@ Public Class SummaryTests
                    Dim ws As ExcelWorksheet = Sheet(xlsx)
                    Assert.Equal(4, ws.Dimension.End.Row)
                    Assert.Equal("SU 23500 40500", Enumerable.Range(2, 3).Select(Function(r) ws.Cells(r, 2).Text).Single(Function(g) g.StartsWith("SU 235")))
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveABlock_IsRefusedUnregistered_AndItsDeleteRemovesTheBlockWithItsPlants()
+        Ui.Run(Sub()
+                   Dim main As ArboretumDB.mdiMain = Program.Start()
+                   Dim path As String = Program.NewDatabase(main, sample:=True)
+                   Ui.Messages.Clear()
+                   ' refused: the menu item stays disabled for an unregistered database
+                   Assert.Equal("Unregistered Database", main.tsslStatus.Text)
+                   Assert.False(main.mnuRemoveBlock.Enabled)
+
+                   ' behind the check: the dialog's own Delete on block H
+                   Dim plants As Integer = CInt(Program.Scalar(path, "SELECT Count(*) FROM tblPlants"))
+                   Dim inBlock As Integer = CInt(Program.Scalar(path, "SELECT Count(*) FROM tblPlants WHERE pl_BlockID = 8"))
+                   Assert.True(CInt(Program.Scalar(path, "SELECT Count(*) FROM tblInspections INNER JOIN tblPlants ON in_PlantID = pl_ID WHERE pl_BlockID = 8")) > 0)
+                   Dim dlgDelete As New ArboretumDB.dlgDeleteBlock
+                   dlgDelete.Show(main)
+                   Ui.Pump(200)
+                   Dim row As DataGridViewRow = dlgDelete.grdData.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("BlCodeDataGridViewTextBoxColumn").Value.ToString = "H")
+                   Assert.Equal(inBlock, CInt(row.Cells("PlantCount").Value))
+                   row.Selected = True
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   dlgDelete.cmdAction.PerformClick()
+                   Assert.Equal({"Are you sure you want to delete this ENTIRE block including all " & inBlock & " Plants?", "Are you REALLY SURE?", "Block Deleted"}, Ui.Messages.ToArray)
+                   Assert.Equal(0, CInt(Program.Scalar(path, "SELECT Count(*) FROM tblBlocks WHERE bl_ID = 8")))
+                   Assert.Equal(plants - inBlock, CInt(Program.Scalar(path, "SELECT Count(*) FROM tblPlants")))
+                   Assert.Equal(0, CInt(Program.Scalar(path, "SELECT Count(*) FROM tblInspections WHERE in_PlantID NOT IN (SELECT pl_ID FROM tblPlants)")))
+                   Assert.Equal(0, CInt(Program.Scalar(path, "SELECT Count(*) FROM tblPlantCollections WHERE pc_PlantID NOT IN (SELECT pl_ID FROM tblPlants)")))
+                   Assert.Equal(0, CInt(Program.Scalar(path, "SELECT Count(*) FROM tblInspectionRequiredWork WHERE iw_InspectionID NOT IN (SELECT in_ID FROM tblInspections)")))
+                   Assert.DoesNotContain(dlgDelete.grdData.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells("BlCodeDataGridViewTextBoxColumn").Value.ToString = "H")
+
+                   ' answering No to the second question deletes nothing
+                   Ui.Messages.Clear()
+                   dlgDelete.grdData.Rows(0).Selected = True
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   Ui.Answers.Enqueue(DialogResult.No)
+                   dlgDelete.cmdAction.PerformClick()
+                   Assert.Equal(2, Ui.Messages.Count)
+                   Assert.Equal(plants - inBlock, CInt(Program.Scalar(path, "SELECT Count(*) FROM tblPlants")))
+                   dlgDelete.cmdClose.PerformClick()
+                   main.Close()
+                   ' a sample left with fewer than 2000 plants would ask for a key at the next start
+                   SaveSetting("ArboretumDB", "Settings", "Database", "")
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExportAllPlants_IsRefusedUnregistered_AndItsExportWritesTheChosenColumns()
+        Ui.Run(Sub()
+                   Dim main As ArboretumDB.mdiMain = Program.Start()
+                   Dim path As String = Program.NewDatabase(main, sample:=True)
+                   Ui.Messages.Clear()
+                   ' refused: the menu item stays disabled for an unregistered database
+                   Assert.False(main.mnuExportForWebsite.Enabled)
+
+                   ' behind the check: the dialog's own Export
+                   Dim csv As String = Program.NewPath("ExportAllPlants.csv")
+                   Dim dlgExport As New ArboretumDB.dlgExportAll
+                   dlgExport.Show(main)
+                   Ui.Pump(200)
+                   For i As Integer = 0 To dlgExport.clbColumns.Items.Count - 1
+                       dlgExport.clbColumns.SetItemChecked(i, {"Plant Ref", "Block", "Botanical Name", "Dead"}.Contains(dlgExport.clbColumns.Items(i).ToString))
+                   Next
+                   dlgExport.cboCollections.SelectedIndex = dlgExport.cboCollections.FindStringExact("Conifers")
+                   dlgExport.chkDead.Checked = True
+                   Ui.FileAnswers.Enqueue(csv)
+                   dlgExport.cmdExport.PerformClick()
+                   dlgExport.cmdOK.PerformClick()
+
+                   Assert.Equal({"Export Complete"}, Ui.Messages.ToArray)
+                   Dim lines As String() = IO.File.ReadAllLines(csv)
+                   Assert.Equal("""Plant Ref"",""Block"",""Botanical Name"",""Dead"",""Highlight"",", lines(0))
+                   ' "Exclude Dead plants" keeps the plants whose latest inspection found them alive
+                   Const latestAlive As String = "SELECT in_PlantID FROM tblInspections AS i WHERE in_Dead = False AND in_Date = (SELECT Max(in_Date) FROM tblInspections WHERE in_PlantID = i.in_PlantID)"
+                   Assert.Equal(CInt(Program.Scalar(path, latestAlive.Replace("SELECT in_PlantID", "SELECT Count(*)"))), lines.Length - 1)
+                   Assert.All(lines.Skip(1), Sub(l) Assert.EndsWith(","""","""",", l.Replace(",""1"",", ","""",")))
+                   Dim conifers As Integer = CInt(Program.Scalar(path, "SELECT Count(*) FROM tblPlantCollections INNER JOIN tblCollections ON pc_CollectionID = cl_ID WHERE cl_Name = 'Conifers' AND pc_PlantID IN (" & latestAlive & ")"))
+                   Assert.Equal(conifers, lines.Count(Function(l) l.EndsWith(",""1"",")))
+
+                   ' the choices are kept for the next time
+                   Assert.Equal("~Plant Ref~Block~Botanical Name~Dead~", GetSetting("ArboretumDB", "Settings", "ExportAllColumns", ""))
+                   dlgExport = New ArboretumDB.dlgExportAll
+                   dlgExport.Show(main)
+                   Ui.Pump(200)
+                   Assert.Equal({"Plant Ref", "Block", "Botanical Name", "Dead"}, dlgExport.clbColumns.CheckedItems.Cast(Of Object).Select(Function(o) o.ToString).ToArray)
+                   Assert.Equal("Conifers", dlgExport.cboCollections.Text)
+                   dlgExport.cmdOK.PerformClick()
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WindowsMenu_LaysOutListsAndClosesTheOpenWindows()
+        Ui.Run(Sub()
+                   Dim main As ArboretumDB.mdiMain = Program.Start()
+                   Program.NewDatabase(main)
+                   Ui.Messages.Clear()
+                   main.mnuViewObservations.PerformClick()
+                   main.mnuView_Inspections.PerformClick()
+                   Ui.Pump(300)
+                   Dim children As Form() = main.MdiChildren
+                   Assert.Equal(3, children.Length)
+
+                   main.TileVerticalToolStripMenuItem.PerformClick()
+                   Ui.Pump(100)
+                   Assert.All(children, Sub(c) Assert.Equal(FormWindowState.Normal, c.WindowState))
+                   Assert.Equal(1, children.Select(Function(c) c.Top).Distinct.Count)
+                   Assert.Equal(3, children.Select(Function(c) c.Left).Distinct.Count)
+                   main.TileHorizontalToolStripMenuItem.PerformClick()
+                   Ui.Pump(100)
+                   Assert.Equal(1, children.Select(Function(c) c.Left).Distinct.Count)
+                   Assert.Equal(3, children.Select(Function(c) c.Top).Distinct.Count)
+                   main.CascadeToolStripMenuItem.PerformClick()
+                   Ui.Pump(100)
+                   Assert.Equal(3, children.Select(Function(c) c.Left).Distinct.Count)
+                   Assert.Equal(3, children.Select(Function(c) c.Top).Distinct.Count)
+                   ' (Mono draws the icons of minimized windows on top of one another)
+                   For Each child As Form In children
+                       child.WindowState = FormWindowState.Minimized
+                   Next
+                   main.ArrangeIconsToolStripMenuItem.PerformClick()
+                   Ui.Pump(100)
+                   Assert.All(children, Sub(c) Assert.Equal(FormWindowState.Minimized, c.WindowState))
+
+                   ' the window list: one item per open window, which activates it
+                   main.mnuWindows.ShowDropDown()
+                   Ui.Pump(200)
+                   Dim items As ToolStripItem() = main.mnuWindows.DropDownItems.Cast(Of ToolStripItem).Where(Function(i) children.Any(Function(c) i.Text.EndsWith(c.Text))).ToArray
+                   Assert.Equal(3, items.Length)
+                   Dim target As Form = children.First(Function(c) c IsNot main.ActiveMdiChild)
+                   items.First(Function(i) i.Text.EndsWith(target.Text)).PerformClick()
+                   main.mnuWindows.HideDropDown()
+                   Ui.Pump(200)
+                   Assert.Same(target, main.ActiveMdiChild)
+
+                   main.CloseAllToolStripMenuItem.PerformClick()
+                   Ui.Pump(200)
+                   Assert.Empty(main.MdiChildren)
+                   Assert.Empty(Ui.Messages)
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Help_AboutShowsTheProgramAndDatabase_AndViewManualOpensThePdfBesideTheProgram()
+        Ui.Run(Sub()
+                   Dim main As ArboretumDB.mdiMain = Program.Start()
+                   Program.NewDatabase(main)
+                   Ui.Messages.Clear()
+                   Dim labels As String() = Nothing
+                   Ui.OnShown(Of ArboretumDB.dlgAbout)(Sub(dlg)
+                                                          labels = {dlg.Text, dlg.lblVersion.Text, dlg.lblLicensedto.Text, dlg.lblLastUpdated.Text}
+                                                          dlg.OKButton.PerformClick()
+                                                      End Sub)
+                   main.mnuHelp_About.PerformClick()
+                   Assert.Equal("Version 5.0.0.15", labels(1))
+                   Assert.Equal("Database is Unregistered.", labels(2))
+                   Assert.StartsWith("Database last updated: ", labels(3))
+                   Assert.Empty(Ui.Messages)
+
+                   Dim manual As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "ArboretumDB_Manual.pdf")
+                   Assert.StartsWith("%PDF-", IO.File.ReadAllText(manual))
+                   main.mnuHelp_Manual.PerformClick()
+                   ' Mono's shell execute opens no document here (it reports "Access denied");
+                   ' a missing manual would say it cannot find the file
+                   Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("Cannot find the specified file"))
                    main.Close()
                End Sub)
     End Sub

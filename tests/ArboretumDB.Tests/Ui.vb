@@ -15,7 +15,7 @@ Public Module Ui
     ''' <summary>The answer given to the next message boxes (OK/Yes by default).</summary>
     Public Answers As New Queue(Of DialogResult)
 
-    ''' <summary>The paths typed into the next open/save file dialogs.</summary>
+    ''' <summary>The paths typed into the next open/save file dialogs (or chosen in a folder browser).</summary>
     Public FileAnswers As New Queue(Of String)
 
     ''' <summary>Actions waiting for a form of their type to open (see OnShown).</summary>
@@ -112,9 +112,16 @@ Public Module Ui
                 If button Is Nothing Then button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
                 If button IsNot Nothing Then button.PerformClick() Else frm.Close()
             ElseIf frm.Modal AndAlso frm.GetType.FullName = "System.Windows.Forms.CommonDialog+DialogForm" AndAlso FileAnswers.Count > 0 Then
-                ' Mono's file dialog: the second combo box holds the file name
-                frm.Controls.OfType(Of ComboBox).ElementAt(1).Text = FileAnswers.Dequeue
-                frm.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                If frm.Controls.OfType(Of ComboBox).Any Then
+                    ' Mono's file dialog: the second combo box holds the file name
+                    frm.Controls.OfType(Of ComboBox).ElementAt(1).Text = FileAnswers.Dequeue
+                    frm.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                Else
+                    ' Mono's folder browser: the dialog it belongs to takes the folder, then OK
+                    Dim owner As Object = frm.GetType.GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm)
+                    CType(owner, FolderBrowserDialog).SelectedPath = FileAnswers.Dequeue
+                    frm.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                End If
             End If
         Next
     End Sub
