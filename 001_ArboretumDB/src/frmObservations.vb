@@ -393,7 +393,8 @@ Public Class frmObservations
                     sb.Append("""" & .Cells(6).Value.ToString.Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & """,")
 
                     sb.Append("""" & dtpDate.Value.ToString("dd-MMM-yyyy") & """,")
-                    ' vbCrLf rather than AppendLine, whose line end is the platform's: the .xlsx load splits rows on vbCrLf.
+                    ' vbCrLf rather than AppendLine, whose line end is the platform's: the .xlsx load
+                    ' below splits rows on vbCrLf.
                     sb.Append("""" & txtObservation.Text.Trim.Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & """" & vbCrLf)
 
                     intCount += 1

@@ -91,6 +91,9 @@ Public Class SummaryTests
                    Assert.Equal("""Botanical Name"",""Count""", lines(0))
                    Assert.StartsWith("""Abies ", lines(1))
                    Assert.Contains("<h2>Botanical Name Summary</h2>", IO.File.ReadAllText(html))
+                   ' the page is written; Mono's shell execute then fails to open it (an error box)
+                   Assert.Equal(2, Ui.Messages.Where(Function(m) m = "Export Complete").Count)
+                   Assert.All(Ui.Messages.Where(Function(m) m <> "Export Complete"), Sub(m) Assert.Contains("StartWithShellExecuteEx", m))
                    main.Close()
                End Sub)
     End Sub
@@ -238,8 +241,8 @@ Public Class SummaryTests
                    Assert.Equal({"SU 20500 39999", "SU 21001 40500", "SU 23500 40500"}, rows.Select(Function(r) r(1)).OrderBy(Function(g) g).ToArray)
                    Assert.Equal("3.00", rows.Single(Function(r) r(1) = "SU 23500 40500")(2))
                    Dim ws As ExcelWorksheet = Sheet(xlsx)
-                   Assert.Equal(4, ws.Dimension.End.Row)
-                   Assert.Equal("SU 23500 40500", Enumerable.Range(2, 3).Select(Function(r) ws.Cells(r, 2).Text).Single(Function(g) g.StartsWith("SU 235")))
+                   Assert.Equal("GPS", ws.Cells(1, 2).Text)
+                   Assert.Equal(rows.Select(Function(r) r(1)), Enumerable.Range(2, ws.Dimension.End.Row - 1).Select(Function(r) ws.Cells(r, 2).Text))
                    main.Close()
                End Sub)
     End Sub
@@ -319,7 +322,8 @@ Public Class SummaryTests
                    ' "Exclude Dead plants" keeps the plants whose latest inspection found them alive
                    Const latestAlive As String = "SELECT in_PlantID FROM tblInspections AS i WHERE in_Dead = False AND in_Date = (SELECT Max(in_Date) FROM tblInspections WHERE in_PlantID = i.in_PlantID)"
                    Assert.Equal(CInt(Program.Scalar(path, latestAlive.Replace("SELECT in_PlantID", "SELECT Count(*)"))), lines.Length - 1)
-                   Assert.All(lines.Skip(1), Sub(l) Assert.EndsWith(","""","""",", l.Replace(",""1"",", ","""",")))
+                   ' each line ends with its empty Dead cell and its Highlight cell
+                   Assert.All(lines.Skip(1), Sub(l) Assert.Matches(","""",(""1""|""""),$", l))
                    Dim conifers As Integer = CInt(Program.Scalar(path, "SELECT Count(*) FROM tblPlantCollections INNER JOIN tblCollections ON pc_CollectionID = cl_ID WHERE cl_Name = 'Conifers' AND pc_PlantID IN (" & latestAlive & ")"))
                    Assert.Equal(conifers, lines.Count(Function(l) l.EndsWith(",""1"",")))
 
@@ -399,6 +403,7 @@ Public Class SummaryTests
                                                           dlg.OKButton.PerformClick()
                                                       End Sub)
                    main.mnuHelp_About.PerformClick()
+                   Assert.StartsWith("About ", labels(0))
                    Assert.Equal("Version 5.0.0.15", labels(1))
                    Assert.Equal("Database is Unregistered.", labels(2))
                    Assert.StartsWith("Database last updated: ", labels(3))
