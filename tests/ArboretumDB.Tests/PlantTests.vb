@@ -309,7 +309,7 @@ Public Class PlantTests
     End Sub
 
     <Fact>
-    Public Sub EditAPlant_ThenEditItsLatestInspection_AndViewItWhenTheDatabaseIsReadOnly()
+    Public Sub EditAPlant_AndItsCollections_ThenEditItsLatestInspection_AndViewItWhenTheDatabaseIsReadOnly()
         Ui.Run(Sub()
                    Dim path As String = ""
                    Dim main As ArboretumDB.mdiMain = PlantData.Start(path)
@@ -321,6 +321,7 @@ Public Class PlantTests
                                                            loaded = String.Join("|", d.Text, d.cboBlock.Text, d.txtPlantCode.Text, d.cboFamily.Text, d.cboGenus.Text, d.cboSpecies.Text, d.txtBotanicalName.Text, d.txtCommonName.Text, d.txtGPS.Text, d.cboSoilType.Text, String.Join(",", d.clbCollections.CheckedItems.Cast(Of Object)))
                                                            d.txtCommonName.Text = "Smooth Japanese maple"
                                                            d.txtNotes.Text = "By the gate"
+                                                           d.clbCollections.SetItemChecked(d.clbCollections.Items.IndexOf("Autumn Colour"), False)
                                                            d.cmdAction.PerformClick()
                                                            CloseIfOpen(d)
                                                        End Sub)
@@ -340,6 +341,7 @@ Public Class PlantTests
                    Assert.True(editOffered)
                    Assert.Equal(#6/1/2023#, inspectionDate)
                    Assert.Equal("Smooth Japanese maple|By the gate", Row(path, "SELECT pl_CommonName, pl_Notes FROM tblPlants WHERE pl_ID = 1"))
+                   Assert.Equal(0, CInt(Program.Scalar(path, "SELECT count(*) FROM tblPlantCollections WHERE pc_PlantID = 1")))
                    Assert.Equal("Leaning more", Program.Scalar(path, "SELECT in_Notes FROM tblInspections WHERE in_ID = 2"))
                    Assert.Equal("Smooth Japanese maple", p.grdData.CurrentRow.Cells("pl_CommonName").Value)
 
