@@ -87,7 +87,7 @@ Public Class InspectionTests
                    Dim path As String = ""
                    Dim main As ArboretumDB.mdiMain = PlantData.Start(path)
                    ' an inspection of A - 1 recorded later but dated before its latest one
-                   PlantData.Exec(path, "INSERT INTO tblInspections (in_ID, in_PlantID, in_Date, in_AgeClassID, in_ConditionID, in_Category) VALUES (5, 1, #3/1/2022#, 1, 2, 'B2')")
+                   Program.Exec(path, "INSERT INTO tblInspections (in_ID, in_PlantID, in_Date, in_AgeClassID, in_ConditionID, in_Category) VALUES (5, 1, #3/1/2022#, 1, 2, 'B2')")
                    Dim i As ArboretumDB.frmInspections = Open(main)
                    Assert.Equal({"A - 1 #2", "A - 2 #3", "B - 1 #4"}, Find(i, Sub() Return))
                    Assert.Equal(3, Find(i, Sub()
@@ -97,7 +97,7 @@ Public Class InspectionTests
                                            End Sub).Length)
 
                    ' a newer inspection becomes the latest, in this window and in the Plants window
-                   PlantData.Exec(path, "INSERT INTO tblInspections (in_ID, in_PlantID, in_Date, in_AgeClassID, in_ConditionID, in_Category) VALUES (6, 1, #4/1/2024#, 1, 2, 'C1')")
+                   Program.Exec(path, "INSERT INTO tblInspections (in_ID, in_PlantID, in_Date, in_AgeClassID, in_ConditionID, in_Category) VALUES (6, 1, #4/1/2024#, 1, 2, 'C1')")
                    Assert.Equal({"A - 1 #6", "A - 2 #3", "B - 1 #4"}, Find(i, Sub() i.cboInspections.Text = "Latest Insp. Only"))
                    Dim p As ArboretumDB.frmPlants = Program.Child(Of ArboretumDB.frmPlants)(main)
                    p.cmdFind.PerformClick()

@@ -9,16 +9,6 @@ Imports ArboretumDB
 ''' </summary>
 Public Class ListTests
 
-    ''' <summary>Runs a statement on a database file through the Jet stand-in (test set-up only).</summary>
-    Private Shared Sub Exec(ByVal path As String, ByVal sql As String)
-        Using cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
-            cn.Open()
-            Using cmd As New OleDb.OleDbCommand(sql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     Private Shared Function Find(Of T As Control)(ByVal frm As Form, ByVal name As String) As T
         Return CType(frm.Controls.Find(name, True)(0), T)
     End Function

@@ -14,18 +14,6 @@ Imports OfficeOpenXml
 ''' </summary>
 Friend Module PlantData
 
-    Public Sub Exec(ByVal path As String, ByVal sql As String, ParamArray values() As Object)
-        Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
-            cn.Open()
-            Using cmd As New OleDbCommand(sql, cn)
-                For Each value As Object In values
-                    cmd.Parameters.AddWithValue("?", value)
-                Next
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     Public Sub Fill(ByVal path As String)
         For Each sql As String In {
             "INSERT INTO tblBlocks (bl_ID, bl_Code, bl_Name) VALUES (1, 'A', 'Entrance Lawn')",
@@ -98,11 +86,6 @@ Friend Module PlantData
                 End Using
             End Using
         End Using
-    End Function
-
-    ''' <summary>The values of one column of a grid's rows, as text.</summary>
-    Public Function Column(ByVal grid As DataGridView, ByVal name As String) As String()
-        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(name).Value.ToString).ToArray
     End Function
 
     ''' <summary>Closes a dialog that a refused save left open, so that the test goes on.</summary>

@@ -8,12 +8,16 @@ Public Module Program
 
     ''' <summary>Creates and shows the main window; answers the start-up message boxes.</summary>
     Public Function Start() As ArboretumDB.mdiMain
-        Dim application As New ArboretumDB.My.MyApplication
-        application.GetType.GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(application, Nothing)
-        Dim main As ArboretumDB.mdiMain = CType(application.GetType.GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(application), ArboretumDB.mdiMain)
+        Dim main As ArboretumDB.mdiMain = CType(CreateMainForm(New ArboretumDB.My.MyApplication), ArboretumDB.mdiMain)
         main.Show()
         Ui.Pump(1000)
         Return main
+    End Function
+
+    ''' <summary>The main form a program's My.Application creates in OnCreateMainForm.</summary>
+    Public Function CreateMainForm(ByVal application As Object) As Form
+        application.GetType.GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(application, Nothing)
+        Return CType(application.GetType.GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(application), Form)
     End Function
 
     ''' <summary>A new file name in a folder of its own.</summary>
@@ -40,6 +44,24 @@ Public Module Program
     ''' <summary>The open child window of the given type.</summary>
     Public Function Child(Of T As Form)(ByVal main As ArboretumDB.mdiMain) As T
         Return main.MdiChildren.OfType(Of T).FirstOrDefault
+    End Function
+
+    ''' <summary>Runs a statement on a database file through the Jet stand-in (test set-up), values as parameters.</summary>
+    Public Sub Exec(ByVal path As String, ByVal sql As String, ByVal ParamArray values() As Object)
+        Using cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
+            cn.Open()
+            Using cmd As New OleDb.OleDbCommand(sql, cn)
+                For Each value As Object In values
+                    cmd.Parameters.AddWithValue("?", value)
+                Next
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>The values of one column of a grid's rows, as text.</summary>
+    Public Function Column(ByVal grid As DataGridView, ByVal name As String) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(name).Value.ToString).ToArray
     End Function
 
     ''' <summary>Runs a query on a database file through the Jet stand-in and returns its first value.</summary>

@@ -1,22 +1,15 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Both programs start as My.Application starts them: the main form named in
 ''' OnCreateMainForm is created and shown.
 ''' </summary>
 Public Class StartTests
 
-    Private Shared Function CreateMainForm(ByVal application As Object) As Form
-        application.GetType.GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(application, Nothing)
-        Return CType(application.GetType.GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(application), Form)
-    End Function
-
     <Fact>
     Public Sub ArboretumDB_StartsWithNoDatabaseSelected()
         ' no database registered yet
         SaveSetting("ArboretumDB", "Settings", "Database", "")
         Ui.Run(Sub()
-                   Dim frm As Form = CreateMainForm(New ArboretumDB.My.MyApplication)
+                   Dim frm As Form = Program.CreateMainForm(New ArboretumDB.My.MyApplication)
                    Assert.IsType(Of ArboretumDB.mdiMain)(frm)
                    frm.Show()
                    Ui.Pump(1500)
@@ -34,7 +27,7 @@ Public Class StartTests
     <Fact>
     Public Sub ArboretumDBSupport_StartsWithItsButtons()
         Ui.Run(Sub()
-                   Dim frm As Form = CreateMainForm(New ArboretumDB_Support.My.MyApplication)
+                   Dim frm As Form = Program.CreateMainForm(New ArboretumDB_Support.My.MyApplication)
                    Assert.IsType(Of ArboretumDB_Support.frmSupport)(frm)
                    frm.Show()
                    Ui.Pump(500)

@@ -7,16 +7,6 @@ Imports OfficeOpenXml
 ''' </summary>
 Public Class SummaryTests
 
-    ''' <summary>Runs a statement on a database file through the Jet stand-in (to set up data).</summary>
-    Friend Shared Sub Execute(ByVal path As String, ByVal sql As String)
-        Using cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
-            cn.Open()
-            Using cmd As New OleDb.OleDbCommand(sql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     ''' <summary>The first column of each row of a grid, paired with the second.</summary>
     Private Shared Function Rows(ByVal grid As DataGridView) As Dictionary(Of String, Integer)
         Return grid.Rows.Cast(Of DataGridViewRow).ToDictionary(Function(r) r.Cells(0).Value.ToString, Function(r) CInt(r.Cells(1).Value))
@@ -32,7 +22,7 @@ Public Class SummaryTests
                    Dim main As ArboretumDB.mdiMain = Program.Start()
                    Dim path As String = Program.NewDatabase(main, sample:=True)
                    Ui.Messages.Clear()
-                   Execute(path, "INSERT INTO tblCollections (cl_Name, cl_Description) VALUES ('Empty Collection', '')")
+                   Program.Exec(path, "INSERT INTO tblCollections (cl_Name, cl_Description) VALUES ('Empty Collection', '')")
                    Dim statuses As Dictionary(Of String, Integer) = Nothing
                    Dim collections As Dictionary(Of String, Integer) = Nothing
                    Dim total As String = ""
@@ -221,12 +211,12 @@ Public Class SummaryTests
                                                              dlg.OK_Button.PerformClick()
                                                          End Sub)
                    main.mnuSettingsDatabase.PerformClick()
-                   Execute(path, "UPDATE tblPlants SET pl_GPS = 'SU 20500 40500' WHERE pl_ID <= 10")
-                   Execute(path, "UPDATE tblPlants SET pl_GPS = 'SU 20000 40000' WHERE pl_ID = 11")
-                   Execute(path, "UPDATE tblPlants SET pl_GPS = 'SU 21000 41000' WHERE pl_ID = 12")
-                   Execute(path, "UPDATE tblPlants SET pl_GPS = 'SU 21001 40500' WHERE pl_ID = 13")
-                   Execute(path, "UPDATE tblPlants SET pl_GPS = 'SU 20500 39999' WHERE pl_ID = 14")
-                   Execute(path, "UPDATE tblPlants SET pl_GPS = 'SU 23500 40500' WHERE pl_ID = 15")
+                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 20500 40500' WHERE pl_ID <= 10")
+                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 20000 40000' WHERE pl_ID = 11")
+                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 21000 41000' WHERE pl_ID = 12")
+                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 21001 40500' WHERE pl_ID = 13")
+                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 20500 39999' WHERE pl_ID = 14")
+                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 23500 40500' WHERE pl_ID = 15")
 
                    Dim rows As List(Of String()) = Nothing
                    Dim xlsx As String = Program.NewPath("GPS Check.xlsx")

@@ -9,9 +9,7 @@ Public Class SupportTests
 
     ''' <summary>Starts ArboretumDBSupport as its own start does (My.Application's OnCreateMainForm).</summary>
     Private Shared Function StartSupport() As ArboretumDB_Support.frmSupport
-        Dim application As New ArboretumDB_Support.My.MyApplication
-        application.GetType.GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(application, Nothing)
-        Dim frm As ArboretumDB_Support.frmSupport = CType(application.GetType.GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(application), ArboretumDB_Support.frmSupport)
+        Dim frm As ArboretumDB_Support.frmSupport = CType(Program.CreateMainForm(New ArboretumDB_Support.My.MyApplication), ArboretumDB_Support.frmSupport)
         frm.Show()
         Ui.Pump(300)
         Return frm
@@ -23,21 +21,10 @@ Public Class SupportTests
         Dim path As String = Program.NewDatabase(main)
         main.Close()
         For Each name As String In {"Ann", "Bob", "Cy"}
-            Execute(path, "INSERT INTO tblStaff (st_name) VALUES (?)", name)
+            Program.Exec(path, "INSERT INTO tblStaff (st_name) VALUES (?)", name)
         Next
         Return path
     End Function
-
-    Private Shared Sub Execute(ByVal path As String, ByVal sql As String, ByVal ParamArray values As Object())
-        Using cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
-            cn.Open()
-            Dim cmd As New OleDb.OleDbCommand(sql, cn)
-            For Each value As Object In values
-                cmd.Parameters.AddWithValue("?", value)
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
 
     ''' <summary>
     ''' ArboretumDB makes a database, which then goes; View > Plants reports the error through
@@ -192,8 +179,8 @@ Public Class SupportTests
                    support.cmdBackup.PerformClick()
                    ' the database changes after the backup, a second later
                    Ui.Pump(1100)
-                   Execute(path, "DELETE FROM tblStaff WHERE st_name <> ?", "Ann")
-                   Execute(path, "exec v_Update_Timestamp")
+                   Program.Exec(path, "DELETE FROM tblStaff WHERE st_name <> ?", "Ann")
+                   Program.Exec(path, "exec v_Update_Timestamp")
 
                    ' OK to continue, the zip, No to the question, OK
                    Ui.Messages.Clear()

@@ -6,18 +6,6 @@ Imports System.Data.OleDb
 ''' </summary>
 Friend NotInheritable Class WorkData
 
-    Public Shared Sub Exec(ByVal path As String, ByVal sql As String, ParamArray values() As Object)
-        Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
-            cn.Open()
-            Using cmd As New OleDbCommand(sql, cn)
-                For Each value As Object In values
-                    cmd.Parameters.AddWithValue("?", value)
-                Next
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     ''' <summary>
     ''' Plant 1 (A - 1): an older inspection (1, FL unallocated) and its latest (2: PR, DW
     ''' unallocated). Plant 2 (A - 2): latest inspection 3 with FL allocated. Plant 3 (B - 1): an
@@ -119,11 +107,6 @@ Friend NotInheritable Class WorkData
         Throw New Exception("In the dialog: " & ex.Message, ex)
     End Sub
 
-    ''' <summary>The values of one column of a grid's rows, as text.</summary>
-    Public Shared Function Column(ByVal grid As DataGridView, ByVal name As String) As String()
-        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(name).Value.ToString).ToArray
-    End Function
-
 End Class
 
 ''' <summary>
@@ -143,7 +126,7 @@ Public Class WorkTests
 
                    frm.cboBlock.SelectedValue = 1
                    frm.cmdFind.PerformClick()
-                   Assert.Equal({"A - 1"}, WorkData.Column(frm.grdData, "Plant_Ref"))
+                   Assert.Equal({"A - 1"}, Program.Column(frm.grdData, "Plant_Ref"))
                    frm.cmdToggle.PerformClick()
                    frm.cboStaff.SelectedValue = 2
                    frm.dtpDate.Value = #3/1/2024#
@@ -161,7 +144,7 @@ Public Class WorkTests
                    frm.cmdReset.PerformClick()
                    Assert.Equal("", frm.cboBlock.Text)
                    frm.cmdFind.PerformClick()
-                   Assert.Equal({"B - 2"}, WorkData.Column(frm.grdData, "Plant_Ref"))
+                   Assert.Equal({"B - 2"}, Program.Column(frm.grdData, "Plant_Ref"))
                    main.Close()
                End Sub)
     End Sub
@@ -178,9 +161,9 @@ Public Class WorkTests
                    ' Plant 1 shows its latest inspection's work, not the older FL; plant 4 its PR, not
                    ' the allocated FL; plant 2 (all allocated) and plant 3 (work only on an older
                    ' inspection) are not listed.
-                   Assert.Equal({"A - 1", "B - 2"}, WorkData.Column(frm.grdData, "Plant_Ref"))
-                   Assert.Equal({"DW PR", "PR"}, WorkData.Column(frm.grdData, "rw_Codes"))
-                   Assert.Equal({"Deadwood, Prune", "Prune"}, WorkData.Column(frm.grdData, "rw_Descriptions"))
+                   Assert.Equal({"A - 1", "B - 2"}, Program.Column(frm.grdData, "Plant_Ref"))
+                   Assert.Equal({"DW PR", "PR"}, Program.Column(frm.grdData, "rw_Codes"))
+                   Assert.Equal({"Deadwood, Prune", "Prune"}, Program.Column(frm.grdData, "rw_Descriptions"))
 
                    ' Allocating needs a member of staff and a ticked plant.
                    frm.cmdAllocate.PerformClick()
@@ -213,24 +196,24 @@ Public Class WorkTests
                    Dim path As String = "", main As ArboretumDB.mdiMain = Nothing
                    Dim frm As ArboretumDB.frmSchedule = Schedule(path, main)
                    frm.cmdFind.PerformClick()
-                   Assert.Equal({"3", "4"}, WorkData.Column(frm.grdData, "ws_id"))
+                   Assert.Equal({"3", "4"}, Program.Column(frm.grdData, "ws_id"))
                    frm.chkCompletedWork.Checked = True
                    frm.cmdFind.PerformClick()
-                   Assert.Equal({"1", "3", "2", "4"}, WorkData.Column(frm.grdData, "ws_id"))
+                   Assert.Equal({"1", "3", "2", "4"}, Program.Column(frm.grdData, "ws_id"))
                    frm.cboBlock.SelectedValue = 1
                    frm.cmdFind.PerformClick()
-                   Assert.Equal({"1", "3"}, WorkData.Column(frm.grdData, "ws_id"))
+                   Assert.Equal({"1", "3"}, Program.Column(frm.grdData, "ws_id"))
                    frm.cboBlock.SelectedValue = 2
                    frm.txtPlantCode.Text = "1"
                    frm.cmdFind.PerformClick()
-                   Assert.Equal({"2"}, WorkData.Column(frm.grdData, "ws_id"))
+                   Assert.Equal({"2"}, Program.Column(frm.grdData, "ws_id"))
 
                    frm.cmdReset.PerformClick()
                    Assert.Equal(0, frm.grdData.Rows.Count)
                    Assert.Equal("", frm.cboBlock.Text & frm.txtPlantCode.Text)
                    frm.cboStaff.SelectedValue = 2
                    frm.cmdFind.PerformClick()
-                   Assert.Equal({"4"}, WorkData.Column(frm.grdData, "ws_id"))
+                   Assert.Equal({"4"}, Program.Column(frm.grdData, "ws_id"))
                    Assert.Equal("1 Plant Found", frm.lblRecords.Text)
                    main.Close()
                End Sub)
@@ -255,7 +238,7 @@ Public Class WorkTests
                        End Sub)
                    frm.cmdAdd.PerformClick()
                    WorkData.Rethrow()
-                   Assert.Contains("Carol", WorkData.Column(frm.grdData, "StnameDataGridViewTextBoxColumn"))
+                   Assert.Contains("Carol", Program.Column(frm.grdData, "StnameDataGridViewTextBoxColumn"))
                    Assert.Equal("A - 1|Acer palmatum|PR|Prune|Before the fair|SU 12345 67890",
                                 Program.Scalar(path, "SELECT ws_plant + '|' + ws_botanical_name + '|' + ws_codes + '|' + ws_text + '|' + ws_WorkComment + '|' + ws_GPS FROM tblWorkSchedule WHERE ws_staff_id = 3"))
                    Assert.Equal(#4/2/2024#, CDate(Program.Scalar(path, "SELECT ws_date_allocated FROM tblWorkSchedule WHERE ws_staff_id = 3")))
@@ -291,7 +274,7 @@ Public Class WorkTests
                    Dim frm As ArboretumDB.frmSchedule = Schedule(path, main)
                    frm.cboStaff.SelectedValue = 1
                    frm.cmdFind.PerformClick()
-                   Assert.Equal({"3"}, WorkData.Column(frm.grdData, "ws_id"))
+                   Assert.Equal({"3"}, Program.Column(frm.grdData, "ws_id"))
                    frm.cmdReallocate.PerformClick()
                    Assert.Equal({"You must select someone to reallocate the work to."}, Ui.Messages.ToArray)
 
@@ -416,7 +399,7 @@ Public Class WorkTests
                    Dim finds As New List(Of String)
                    Dim find As Action = Sub()
                                             frm.cmdFind.PerformClick()
-                                            finds.Add(String.Join(",", WorkData.Column(frm.grdData, "Plant_Ref")))
+                                            finds.Add(String.Join(",", Program.Column(frm.grdData, "Plant_Ref")))
                                             frm.cmdReset.PerformClick()
                                         End Sub
                    find()
@@ -449,7 +432,7 @@ Public Class WorkTests
                    frm.cmdInspections.PerformClick()
                    WorkData.Rethrow()
                    Assert.Equal("Smith", shown)
-                   Assert.Equal({"Jones", "Brown"}, WorkData.Column(frm.grdData, "in_RiskInspectedBy"))
+                   Assert.Equal({"Jones", "Brown"}, Program.Column(frm.grdData, "in_RiskInspectedBy"))
                    Assert.Equal("Brown", Program.Scalar(path, "SELECT in_RiskInspectedBy FROM tblInspections WHERE in_ID = 3"))
                    main.Close()
                End Sub)
