@@ -230,7 +230,7 @@ Public Class frmCommonNames
         Try
             _Filter = ""
             Me.ClearGrid()
-            cboFamily.SelectedIndex = -1
+            ClearComboBox(cboFamily)
             Call SetStatus(ListFormStatus.ListFormInitial)
         Catch ex As Exception
             ProcessError(ex, Me.Name, "cmdReset_Click")

@@ -205,7 +205,7 @@ Public Class frmGenera
 
             _Filter = ""
             ClearGrid()
-            cboFamily.SelectedIndex = -1
+            ClearComboBox(cboFamily)
             SetStatus(modGlobal.ListFormStatus.ListFormInitial)
 
         Catch ex As Exception

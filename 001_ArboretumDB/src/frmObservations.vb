@@ -306,7 +306,7 @@ Public Class frmObservations
 
                 If Me.blnSorting Then
                     Me.blnSorting = False
-                ElseIf CInt(grdData.CurrentCell.Value) = 1 Then
+                ElseIf CBool(grdData.CurrentCell.Value) Then
                     Me.grdData.CurrentCell.Value = 0
                 Else
                     Me.grdData.CurrentCell.Value = 1
@@ -337,7 +337,7 @@ Public Class frmObservations
         Dim intCount As Integer = 0
 
         For intPtr As Integer = 0 To Me.grdData.Rows.Count - 1
-            If CInt(Me.grdData.Rows(intPtr).Cells(0).Value) = 1 Then
+            If CBool(Me.grdData.Rows(intPtr).Cells(0).Value) Then
                 intCount += 1
             End If
         Next
@@ -351,13 +351,13 @@ Public Class frmObservations
     ''' </summary>
     Private store As New Dictionary(Of Integer, Integer)
     ''' <summary>
-    ''' Returns the stored tick for the row's plant. Rows with no entry are left unset, and CInt
-    ''' reads that as 0 (unticked).
+    ''' Returns the stored tick for the row's plant as a Boolean, the only value Mono draws as a
+    ''' tick. Rows with no entry are left unset, and CBool reads that as False (unticked).
     ''' </summary>
     Private Sub grdData_CellValueNeeded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellValueEventArgs) Handles grdData.CellValueNeeded
         Try
             If Me.store.ContainsKey(grdData.Rows(e.RowIndex).Cells("pl_ID").Value) Then
-                e.Value = Me.store(grdData.Rows(e.RowIndex).Cells("pl_ID").Value)
+                e.Value = CBool(Me.store(grdData.Rows(e.RowIndex).Cells("pl_ID").Value))
             End If
         Catch ex As Exception
             ProcessError(ex, Me.Name, "grdData_CellValueNeeded")
@@ -381,7 +381,7 @@ Public Class frmObservations
 
         For intRow As Integer = 0 To Me.grdData.Rows.Count - 1
             With Me.grdData.Rows(intRow)
-                If CInt(.Cells(0).Value) = 1 Then
+                If CBool(.Cells(0).Value) Then
                     If gobjSettings.ShowPlantNumberWithleadingZeroes Then
                         sb.Append("""" & .Cells(1).Value.ToString.Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & """,")
                     Else

@@ -320,7 +320,8 @@ Partial Class frmRiskAssessment
         '
         Me.cboInspectionType.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
         Me.cboInspectionType.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
-        Me.cboInspectionType.DisplayMember = "it_id"
+        Me.cboInspectionType.DataSource = Me.VComboInspectionTypeBindingSource
+        Me.cboInspectionType.DisplayMember = "InspectionType"
         Me.cboInspectionType.FormattingEnabled = True
         Me.cboInspectionType.Location = New System.Drawing.Point(83, 100)
         Me.cboInspectionType.Name = "cboInspectionType"

@@ -460,7 +460,7 @@ Public Class frmSchedule
                 If blnSorting Then
                     blnSorting = False
                 Else
-                    If CInt(grdData.CurrentCell.Value) = 1 Then
+                    If CBool(grdData.CurrentCell.Value) Then
                         grdData.CurrentCell.Value = 0
                     Else
                         grdData.CurrentCell.Value = 1
@@ -480,14 +480,15 @@ Public Class frmSchedule
     ''' <summary>
     ''' Selected is the only unbound column, so in virtual mode the grid asks here for its value.
     ''' The tick is looked up by the row's ws_ID rather than its index, so ticks stay with their
-    ''' records when rows are re-sorted. A row missing from store shows unticked.
+    ''' records when rows are re-sorted. A row missing from store shows unticked. The stored 1 or 0
+    ''' is handed over as a Boolean, the only value Mono draws as a tick.
     ''' </summary>
     Private Sub grdData_CellValueNeeded(sender As Object, e As System.Windows.Forms.DataGridViewCellValueEventArgs) Handles grdData.CellValueNeeded
 
         Try
 
             If Me.store.ContainsKey(CInt(grdData.Rows(e.RowIndex).Cells("ws_ID").Value)) Then
-                e.Value = Me.store.Item(CInt(grdData.Rows(e.RowIndex).Cells("ws_ID").Value))
+                e.Value = CBool(Me.store.Item(CInt(grdData.Rows(e.RowIndex).Cells("ws_ID").Value)))
 
             End If
         Catch ex As Exception
@@ -538,7 +539,7 @@ Public Class frmSchedule
 
             Dim intSelected As Integer = 0
             For i As Integer = 0 To Me.grdData.Rows.Count - 1
-                If CInt(Me.grdData.Rows(i).Cells(0).Value) = 1 Then
+                If CBool(Me.grdData.Rows(i).Cells(0).Value) Then
                     intSelected += 1
                 End If
             Next
@@ -568,7 +569,7 @@ Public Class frmSchedule
                 objCommand.Transaction = objTransaction
 
                 For i As Integer = 0 To grdData.Rows.Count - 1
-                    If CInt(grdData.Rows(i).Cells(0).Value) = 1 Then
+                    If CBool(grdData.Rows(i).Cells(0).Value) Then
                         ' OleDb matches ? markers by position, not by name, so the date parameter
                         ' must be added before the ws_id one.
                         strSQL = "Update v_Table_WorkSchedule set " & _
@@ -1150,7 +1151,7 @@ Public Class frmSchedule
                 objCommand.Transaction = objTransaction
 
                 For i As Integer = 0 To grdData.Rows.Count - 1
-                    If CInt(grdData.Rows(i).Cells(0).Value) = 1 Then
+                    If CBool(grdData.Rows(i).Cells(0).Value) Then
                         ' Parameters must follow the order of the ? markers, staff ID first.
                         strSQL = "Update v_Table_WorkSchedule set " & _
                                     "ws_staff_id = ?" & _

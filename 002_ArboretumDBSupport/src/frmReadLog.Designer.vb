@@ -38,7 +38,7 @@ Partial Class frmReadLog
         'ListView1
         '
         Me.ListView1.Activation = System.Windows.Forms.ItemActivation.OneClick
-        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Timestamp, Me.Type, Me.Program, Me.Description})
+        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Timestamp, Me.Program, Me.Type, Me.Description})
         Me.ListView1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ListView1.FullRowSelect = True
         Me.ListView1.GridLines = True

@@ -222,12 +222,12 @@ Public Class ListTests
                    names.txtCommonName.Text = " OAK "
                    names.cmdFind.PerformClick()
                    Assert.Equal({"English Oak", "Holm Oak", "Red Oak", "Turkey Oak"}, names.grdData.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(4).Value)).OrderBy(Function(n) n).ToArray)
-                   ' a family wins over the name
+                   ' a family wins over the name (a family after the first, which Reset must not leave behind)
                    names.txtCommonName.Text = "oak"
-                   names.cboFamily.SelectedIndex = names.cboFamily.FindStringExact("Betulaceae")
+                   names.cboFamily.SelectedIndex = names.cboFamily.FindStringExact("Fagaceae")
                    names.cmdFind.PerformClick()
-                   Assert.Equal(5, names.grdData.RowCount)
-                   Assert.All(names.grdData.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.Equal("Betulaceae", r.Cells(1).Value))
+                   Assert.Equal(7, names.grdData.RowCount)
+                   Assert.All(names.grdData.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.Equal("Fagaceae", r.Cells(1).Value))
                    Assert.Equal("", names.txtCommonName.Text)
                    names.cmdReset.PerformClick()
                    Assert.Equal(0, names.grdData.RowCount)
@@ -240,9 +240,9 @@ Public Class ListTests
                    Assert.Equal(24, genera.grdData.RowCount)
                    genera.cmdFind.PerformClick()
                    Assert.Equal(24, genera.grdData.RowCount)
-                   genera.cboFamily.SelectedIndex = genera.cboFamily.FindStringExact("Betulaceae")
+                   genera.cboFamily.SelectedIndex = genera.cboFamily.FindStringExact("Fagaceae")
                    genera.cmdFind.PerformClick()
-                   Assert.Equal({"Alnus", "Betula", "Carpinus"}, genera.grdData.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).OrderBy(Function(n) n).ToArray)
+                   Assert.Equal({"Castanea", "Fagus", "Quercus"}, genera.grdData.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).OrderBy(Function(n) n).ToArray)
                    genera.cmdReset.PerformClick()
                    Assert.Equal(0, genera.grdData.RowCount)
                    genera.cmdFind.PerformClick()

@@ -82,6 +82,7 @@ Public Class SupportTests
                        Sub(log)
                            Dim listed As List(Of ListViewItem) = Rows(log, "Could not find file '" & path & "'")
                            Assert.Single(listed)
+                           Assert.Equal({"Timestamp", "Program", "Type", "Description"}, log.ListView1.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Text))
                            Assert.Equal("ArboretumDB", listed(0).SubItems(1).Text)
                            Assert.Equal("Error", listed(0).SubItems(2).Text)
                            ' ArboretumDB reports the same error again while the log is open: it opens another
