@@ -7,7 +7,9 @@ Imports Mono.Data.Sqlite
 ''' Makes a database template for File > New Database: runs Jet SQL scripts through the Jet
 ''' provider into a new .mdb and zips it, with the .mdb at the root of the zip.
 ''' Usage: DatabaseBuilder.exe ZipFile MdbName Script [Script ...]
-''' e.g. DatabaseBuilder.exe bin/Sample.dat Sample.mdb Empty.sql Sample.sql
+''' e.g. DatabaseBuilder.exe bin/Sample.dat Sample.mdb Empty.sql Sample.sql bin/ArboretumDB.exe SampleRisk.sql
+''' An .exe in place of a script is ArboretumDB itself: its upgrade steps (mdiMain.UpdateDB_*) are run,
+''' oldest first, as when the program opens an older database.
 ''' </summary>
 Module DatabaseBuilder
 
@@ -26,9 +28,13 @@ Module DatabaseBuilder
         Try
             'the Jet stand-in opens an existing SQLite file; a new one starts empty
             SqliteConnection.CreateFile(strMdb)
-            Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strMdb)
-                cn.Open()
-                For i As Integer = 2 To args.Length - 1
+            For i As Integer = 2 To args.Length - 1
+                If args(i).EndsWith(".exe", StringComparison.OrdinalIgnoreCase) Then
+                    If Not Upgrade(args(i), strMdb) Then Return 1
+                    Continue For
+                End If
+                Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strMdb)
+                    cn.Open()
                     For Each strSQL As String In ReadStatements(args(i))
                         Try
                             Call New OleDbCommand(strSQL, cn).ExecuteNonQuery()
@@ -38,9 +44,8 @@ Module DatabaseBuilder
                             Return 1
                         End Try
                     Next
-                Next
-                cn.Close()
-            End Using
+                End Using
+            Next
 
             'the program extracts the zip and expects the .mdb at its root
             Using zip As New ZipOutputStream(File.Create(strZip))
@@ -54,6 +59,26 @@ Module DatabaseBuilder
         Finally
             Directory.Delete(strFolder, True)
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Runs the program's own upgrade steps on the database, oldest first. The steps need no window,
+    ''' so mdiMain is not constructed; each step opens its own connection and reports a failure by
+    ''' returning False.
+    ''' </summary>
+    Private Function Upgrade(ByVal Program As String, ByVal Mdb As String) As Boolean
+        Dim typMain As Type = Reflection.Assembly.LoadFrom(Program).GetType("ArboretumDB.mdiMain", True)
+        Dim objMain As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(typMain)
+        GC.SuppressFinalize(objMain)
+        Dim steps = typMain.GetMethods.Where(Function(m) m.Name.StartsWith("UpdateDB_")).
+            OrderBy(Function(m) New Version(m.Name.Substring(9).Replace("_", ".")))
+        For Each mi As Reflection.MethodInfo In steps
+            If Not CBool(mi.Invoke(objMain, New Object() {Mdb})) Then
+                Console.Error.WriteLine(Path.GetFileName(Program) & ": " & mi.Name & " failed")
+                Return False
+            End If
+        Next
+        Return True
     End Function
 
     ''' <summary>

@@ -42,6 +42,28 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub SelectingAnOldDatabase_UpgradeRenumbersAgeClassesAndConditions_KeepingEachInspectionsNames()
+        Ui.Run(Sub()
+                   Dim main As ArboretumDB.mdiMain = Program.Start()
+                   ' an Empty.dat file as it was made, at the oldest layout, holding one inspection (Early
+                   ' mature, Fair: ac_id 30, co_id 20 before the renumbering)
+                   Dim path As String = Program.NewPath("Empty.mdb")
+                   Call New ICSharpCode.SharpZipLib.Zip.FastZip().ExtractZip(IO.Path.Combine(My.Application.Info.DirectoryPath, "Empty.dat"), IO.Path.GetDirectoryName(path), "")
+                   Program.Exec(path, "INSERT INTO tblBlocks (bl_ID, bl_Code, bl_Name) VALUES (?, ?, ?)", 1, "A", "Entrance Lawn")
+                   Program.Exec(path, "INSERT INTO tblPlants (pl_ID, pl_BlockID, pl_PlantCode, pl_PlantSubCode) VALUES (?, ?, ?, ?)", 1, 1, 1, "")
+                   Program.Exec(path, "INSERT INTO tblInspections (in_PlantID, in_Date, in_AgeClassID, in_ConditionID) VALUES (?, ?, ?, ?)", 1, #6/1/2023#, 30, 20)
+
+                   SelectDatabase(main, path)
+                   Assert.Contains(Ui.Messages, Function(m) m.StartsWith("Database has been sucessfully updated."))
+                   Assert.Equal("Early mature|Fair", Program.Scalar(path, "SELECT ac_Name + '|' + co_Name FROM (tblInspections INNER JOIN tblAgeClass ON in_AgeClassID = ac_id) INNER JOIN tblCondition ON in_ConditionID = co_id"))
+                   ' the keys are 1, 2, 3 ... in display order
+                   Assert.Equal(0, CInt(Program.Scalar(path, "SELECT count(*) FROM tblAgeClass WHERE ac_id <> ac_DisplayOrder")))
+                   Assert.Equal(0, CInt(Program.Scalar(path, "SELECT count(*) FROM tblCondition WHERE co_id <> co_DisplayOrder")))
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NewSampleDatabase_ListsItsPlants()
         Ui.Run(Sub()
                    Dim main As ArboretumDB.mdiMain = Program.Start()
@@ -51,6 +73,16 @@ Public Class DatabaseTests
                    plants.cmdFind.PerformClick()
                    Ui.Pump(300)
                    Assert.InRange(plants.grdData.Rows.Count, 2000, 2500)
+
+                   ' the latest inspections of blocks A to C carry a risk assessment, their plants a grid reference
+                   main.mnuView_RiskAssessment.PerformClick()
+                   Ui.Pump(300)
+                   Dim risk As ArboretumDB.frmRiskAssessment = Program.Child(Of ArboretumDB.frmRiskAssessment)(main)
+                   risk.cmdFind.PerformClick()
+                   Ui.Pump(300)
+                   Assert.True(risk.grdData.Rows.Count > 100)
+                   Assert.Equal({"Conifer Walk", "Entrance Lawn", "Long Border"}, Program.Column(risk.grdData, "bl_Name").Distinct.OrderBy(Function(n) n).ToArray)
+                   Assert.All(Program.Column(risk.grdData, "pl_GPS"), Sub(g) Assert.StartsWith("SU ", g))
                    main.Close()
                End Sub)
     End Sub

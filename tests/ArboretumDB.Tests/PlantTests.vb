@@ -15,11 +15,12 @@ Imports OfficeOpenXml
 Friend Module PlantData
 
     Public Sub Fill(ByVal path As String)
+        Program.ClearLookups(path)
         For Each sql As String In {
             "INSERT INTO tblBlocks (bl_ID, bl_Code, bl_Name) VALUES (1, 'A', 'Entrance Lawn')",
             "INSERT INTO tblBlocks (bl_ID, bl_Code, bl_Name) VALUES (2, 'B', 'Long Border')",
-            "INSERT INTO tblFamily (fa_ID, fa_Name, fa_Classification) VALUES (1, 'Sapindaceae', 'Angiosperm')",
-            "INSERT INTO tblFamily (fa_ID, fa_Name, fa_Classification) VALUES (2, 'Fagaceae', 'Angiosperm')",
+            "INSERT INTO tblFamily (fa_ID, fa_Name, fa_Classification) VALUES (1, 'Sapindaceae', 'Angiosperms (Broadleaved)')",
+            "INSERT INTO tblFamily (fa_ID, fa_Name, fa_Classification) VALUES (2, 'Fagaceae', 'Angiosperms (Broadleaved)')",
             "INSERT INTO tblGenera (ge_ID, ge_GenusName, ge_FamilyID) VALUES (1, 'Acer', 1)",
             "INSERT INTO tblGenera (ge_ID, ge_GenusName, ge_FamilyID) VALUES (2, 'Quercus', 2)",
             "INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (1, 'Young', 1)",
@@ -277,7 +278,7 @@ Public Class PlantTests
                    p.cmdAdd.PerformClick()
 
                    Assert.Equal("B - Long Border", block)
-                   Assert.Equal("Angiosperm", classification)
+                   Assert.Equal("Angiosperms (Broadleaved)", classification)
                    Assert.Equal(1, genera)
                    Assert.False(editOffered)
                    Assert.Equal("B - Long Border 13", inspectionRef)
@@ -487,8 +488,6 @@ Public Class PlantTests
                    Dim main As ArboretumDB.mdiMain = Program.Start()
                    Dim path As String = Program.NewDatabase(main)
                    Exec(path, "INSERT INTO tblBlocks (bl_ID, bl_Code, bl_Name) VALUES (1, 'A', 'Entrance Lawn')")
-                   ' (the plant dialog fails to load while the family list is empty)
-                   Exec(path, "INSERT INTO tblFamily (fa_ID, fa_Name, fa_Classification) VALUES (1, 'Sapindaceae', 'Angiosperm')")
                    For code As Integer = 1 To 49
                        Exec(path, "INSERT INTO tblPlants (pl_BlockID, pl_PlantCode, pl_PlantSubCode) VALUES (1, ?, '')", code)
                    Next

@@ -41,6 +41,13 @@ Public Module Program
         Return path
     End Function
 
+    ''' <summary>Empties the general lookup lists a new database starts with, so that a test's own rows take their ids.</summary>
+    Public Sub ClearLookups(ByVal path As String)
+        For Each table As String In {"tblFamily", "tblGenera", "tblPlantStatus", "tblAgeClass", "tblCondition", "tblTimeframe", "tblRequiredWork"}
+            Exec(path, "DELETE FROM " & table)
+        Next
+    End Sub
+
     ''' <summary>The open child window of the given type.</summary>
     Public Function Child(Of T As Form)(ByVal main As ArboretumDB.mdiMain) As T
         Return main.MdiChildren.OfType(Of T).FirstOrDefault

@@ -163,13 +163,14 @@ Public Class SummaryTests
                        obs.grdData.CurrentCell = obs.grdData(0, row)
                        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(obs.grdData, {New DataGridViewCellEventArgs(0, row)})
                    Next
-                   Assert.Equal(1, CInt(obs.grdData.Rows(2).Cells(0).Value))
+                   ' a Boolean, the only value Mono draws as a tick
+                   Assert.Equal(True, obs.grdData.Rows(2).Cells(0).Value)
                    Dim firstRef As String = obs.grdData.Rows(0).Cells(2).Value.ToString
                    obs.dtpDate.Value = New Date(2024, 5, 6)
                    obs.txtObservation.Text = "Bark ""split"" low down"
                    obs.cmdContinue.PerformClick()
                    Assert.Contains("2 plants have been added to the list, when finished click the Save Button to generate a Spreadsheet", Ui.Messages)
-                   Assert.Equal(0, CInt(obs.grdData.Rows(0).Cells(0).Value))
+                   Assert.Equal(False, obs.grdData.Rows(0).Cells(0).Value)
 
                    ' Reset clears the search; the list made so far stays for Save
                    obs.cmdReset.PerformClick()
@@ -205,18 +206,17 @@ Public Class SummaryTests
                    main.mnuViewGPSCheck.PerformClick()
                    Assert.Contains(Ui.Messages, Function(m) m.StartsWith("This option is only available when"))
 
-                   ' SU 20000 40000 .. SU 21000 41000 is the box; the corners themselves are inside
+                   ' SU 45600 30200 .. SU 46000 31000 is the box around the sample's blocks A to F, outside it
+                   ' stand five plants of block G; the corners themselves are inside
                    Ui.OnShown(Of ArboretumDB.dlgSettings)(Sub(dlg)
-                                                             dlg.txtPGISCoordinates.Text = "420000,140000,421000,141000"
+                                                             dlg.txtPGISCoordinates.Text = "445600,130200,446000,131000"
                                                              dlg.OK_Button.PerformClick()
                                                          End Sub)
                    main.mnuSettingsDatabase.PerformClick()
-                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 20500 40500' WHERE pl_ID <= 10")
-                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 20000 40000' WHERE pl_ID = 11")
-                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 21000 41000' WHERE pl_ID = 12")
-                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 21001 40500' WHERE pl_ID = 13")
-                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 20500 39999' WHERE pl_ID = 14")
-                   Program.Exec(path, "UPDATE tblPlants SET pl_GPS = 'SU 23500 40500' WHERE pl_ID = 15")
+                   For Each plant As Object() In {New Object() {"SU 45600 30200", 11}, New Object() {"SU 46000 31000", 12},
+                                                  New Object() {"SU 46001 30500", 13}, New Object() {"SU 45800 30199", 14}, New Object() {"SU 48800 30600", 15}}
+                       Program.Exec(path, "UPDATE tblPlants SET pl_GPS = ? WHERE pl_ID = ?", plant)
+                   Next
 
                    Dim rows As List(Of String()) = Nothing
                    Dim xlsx As String = Program.NewPath("GPS Check.xlsx")
@@ -228,8 +228,8 @@ Public Class SummaryTests
                                                          End Sub)
                    main.mnuViewGPSCheck.PerformClick()
 
-                   Assert.Equal({"SU 20500 39999", "SU 21001 40500", "SU 23500 40500"}, rows.Select(Function(r) r(1)).OrderBy(Function(g) g).ToArray)
-                   Assert.Equal("3.00", rows.Single(Function(r) r(1) = "SU 23500 40500")(2))
+                   Assert.Equal({"SU 45800 30199", "SU 46001 30500", "SU 47000 32500", "SU 47100 32500", "SU 47200 32500", "SU 47300 32500", "SU 47400 32500", "SU 48800 30600"}, rows.Select(Function(r) r(1)).OrderBy(Function(g) g).ToArray)
+                   Assert.Equal("3.00", rows.Single(Function(r) r(1) = "SU 48800 30600")(2))
                    Dim ws As ExcelWorksheet = Sheet(xlsx)
                    Assert.Equal("GPS", ws.Cells(1, 2).Text)
                    Assert.Equal(rows.Select(Function(r) r(1)), Enumerable.Range(2, ws.Dimension.End.Row - 1).Select(Function(r) ws.Cells(r, 2).Text))

@@ -11,15 +11,16 @@ Friend NotInheritable Class WorkData
     ''' unallocated). Plant 2 (A - 2): latest inspection 3 with FL allocated. Plant 3 (B - 1): an
     ''' older inspection (4, FL unallocated) and a latest one with no work (5). Plant 4 (B - 2):
     ''' latest inspection 6 with PR unallocated and FL allocated. Inspections 2 and 3 carry risk
-    ''' assessments (the upgrade chain's zoning, risk acceptability and inspection type lists). Staff: Alice,
+    ''' assessments (the upgrade chain's zoning, risk acceptability and inspection type lists; 3 is type 2). Staff: Alice,
     ''' Bob, Carol. Schedule: 1 (Alice, A - 1, done 1 Mar 2021), 2 (Bob, B - 1, done 2 Mar 2021),
     ''' 3 (Alice, A - 2, open), 4 (Bob, B - 2, open).
     ''' </summary>
     Public Shared Sub Fill(ByVal path As String)
+        Program.ClearLookups(path)
         For Each sql As String In {
             "INSERT INTO tblBlocks (bl_ID, bl_Code, bl_Name) VALUES (1, 'A', 'Entrance Lawn')",
             "INSERT INTO tblBlocks (bl_ID, bl_Code, bl_Name) VALUES (2, 'B', 'Long Border')",
-            "INSERT INTO tblFamily (fa_ID, fa_Name, fa_Classification) VALUES (1, 'Sapindaceae', 'Angiosperm')",
+            "INSERT INTO tblFamily (fa_ID, fa_Name, fa_Classification) VALUES (1, 'Sapindaceae', 'Angiosperms (Broadleaved)')",
             "INSERT INTO tblGenera (ge_ID, ge_GenusName, ge_FamilyID) VALUES (1, 'Acer', 1)",
             "INSERT INTO tblGenera (ge_ID, ge_GenusName, ge_FamilyID) VALUES (2, 'Quercus', 1)",
             "INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (1, 'Mature', 1)",
@@ -41,16 +42,16 @@ Friend NotInheritable Class WorkData
         For Each p As Object() In plants
             Exec(path, "INSERT INTO tblPlants (pl_ID, pl_BlockID, pl_PlantCode, pl_PlantSubCode, pl_GenusID, pl_Species, pl_SubSpecies, pl_Cultivar, pl_GPS, pl_CommonName) VALUES (?, ?, ?, '', ?, ?, '', '', ?, ?)", p)
         Next
-        ' in_ID, plant, date, timeframe, zoning, risk acceptability, last risk inspection, inspected by
+        ' in_ID, plant, date, timeframe, zoning, risk acceptability, last risk inspection, inspected by, inspection type
         Dim inspections As Object()() = {
-            New Object() {1, 1, #5/1/2020#, 1, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value},
-            New Object() {2, 1, #6/1/2023#, 1, 1, 2, #6/1/2023#, "Jones"},
-            New Object() {3, 2, #6/2/2023#, 1, 2, 1, #5/1/2023#, "Smith"},
-            New Object() {4, 3, #1/1/2021#, 1, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value},
-            New Object() {5, 3, #7/1/2023#, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value},
-            New Object() {6, 4, #6/3/2023#, 2, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value}}
+            New Object() {1, 1, #5/1/2020#, 1, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, 1},
+            New Object() {2, 1, #6/1/2023#, 1, 1, 2, #6/1/2023#, "Jones", 1},
+            New Object() {3, 2, #6/2/2023#, 1, 2, 1, #5/1/2023#, "Smith", 2},
+            New Object() {4, 3, #1/1/2021#, 1, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, 1},
+            New Object() {5, 3, #7/1/2023#, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, 1},
+            New Object() {6, 4, #6/3/2023#, 2, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, 1}}
         For Each i As Object() In inspections
-            Exec(path, "INSERT INTO tblInspections (in_ID, in_PlantID, in_Date, in_TimeframeID, in_ZoningID, in_RiskAcceptabilityID, in_LastRiskInspection, in_RiskInspectedBy, in_InspectionTypeID, in_AgeClassID, in_Height, in_HasRequiredWork, in_WorkComment) VALUES (?, ?, ?, ?, ?, ?, ?, ?, 1, 1, 12.5, True, 'Near path')", i)
+            Exec(path, "INSERT INTO tblInspections (in_ID, in_PlantID, in_Date, in_TimeframeID, in_ZoningID, in_RiskAcceptabilityID, in_LastRiskInspection, in_RiskInspectedBy, in_InspectionTypeID, in_AgeClassID, in_Height, in_HasRequiredWork, in_WorkComment) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, 1, 12.5, True, 'Near path')", i)
         Next
         ' inspection, required work, allocated
         For Each w As Integer() In New Integer()() {New Integer() {1, 3, 0}, New Integer() {2, 1, 0}, New Integer() {2, 2, 0}, New Integer() {3, 3, 1}, New Integer() {4, 3, 0}, New Integer() {6, 1, 0}, New Integer() {6, 3, 1}}
@@ -279,6 +280,7 @@ Public Class WorkTests
                    Assert.Equal({"You must select someone to reallocate the work to."}, Ui.Messages.ToArray)
 
                    frm.cmdToggle.PerformClick()
+                   Assert.Equal(True, frm.grdData.Rows(0).Cells(0).Value)
                    frm.cboWho2.SelectedValue = 2
                    Ui.Answers.Enqueue(DialogResult.Yes)
                    frm.cmdReallocate.PerformClick()
@@ -395,7 +397,7 @@ Public Class WorkTests
                    Dim path As String = "", main As ArboretumDB.mdiMain = Nothing
                    Dim frm As ArboretumDB.frmRiskAssessment = RiskAssessment(path, main)
                    ' Each filter in turn, then Reset; the latest inspections with a risk assessment are
-                   ' plant A - 1 (zoning 1, acceptability B, by Jones) and A - 2 (zoning 2, A, by Smith).
+                   ' plant A - 1 (zoning 1, acceptability B, type 1, by Jones) and A - 2 (zoning 2, A, type 2, by Smith).
                    Dim finds As New List(Of String)
                    Dim find As Action = Sub()
                                             frm.cmdFind.PerformClick()
@@ -408,7 +410,7 @@ Public Class WorkTests
                    frm.cboInspectionType.SelectedValue = 1 : find()
                    frm.txtInspBy.Text = "mit" : find()
                    frm.cboBlock.SelectedValue = 2 : find()
-                   Assert.Equal({"A - 1,A - 2", "A - 1", "A - 2", "A - 1,A - 2", "A - 2", ""}, finds.ToArray)
+                   Assert.Equal({"A - 1,A - 2", "A - 1", "A - 2", "A - 1", "A - 2", ""}, finds.ToArray)
                    Assert.False(frm.cmdPrint.Enabled)
                    Assert.Equal("", frm.cboBlock.Text & frm.txtInspBy.Text)
                    main.Close()

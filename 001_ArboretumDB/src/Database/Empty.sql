@@ -154,6 +154,77 @@ CREATE PROCEDURE qryStatusSummary AS
 SELECT tblPlantStatus.ps_Description, Count(tblPlants.pl_ID) AS PlantCount FROM tblPlantStatus LEFT JOIN
 tblPlants ON tblPlantStatus.ps_ID = tblPlants.pl_PlantStatusID GROUP BY tblPlantStatus.ps_Description ORDER BY tblPlantStatus.ps_Description;
 
+-- General lookup lists: families and genera, plant statuses, age classes, conditions, timeframes and
+-- required work.
+
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Sapindaceae', 'Angiosperms (Broadleaved)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Betulaceae', 'Angiosperms (Broadleaved)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Fagaceae', 'Angiosperms (Broadleaved)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Pinaceae', 'Gymnosperms (Conifers)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Cupressaceae', 'Gymnosperms (Conifers)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Rosaceae', 'Angiosperms (Broadleaved)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Magnoliaceae', 'Angiosperms (Broadleaved)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Oleaceae', 'Angiosperms (Broadleaved)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Malvaceae', 'Angiosperms (Broadleaved)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Taxaceae', 'Gymnosperms (Conifers)');
+INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Ginkgoaceae', 'Gymnosperms (Conifers)');
+
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Acer', 1);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Aesculus', 1);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Betula', 2);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Alnus', 2);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Carpinus', 2);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Quercus', 3);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Fagus', 3);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Castanea', 3);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Pinus', 4);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Picea', 4);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Abies', 4);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Larix', 4);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Cedrus', 4);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Sequoiadendron', 5);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Metasequoia', 5);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Sorbus', 6);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Prunus', 6);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Malus', 6);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Magnolia', 7);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Liriodendron', 7);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Fraxinus', 8);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Tilia', 9);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Taxus', 10);
+INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Ginkgo', 11);
+
+INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('Growing', True);
+INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('In Nursery', True);
+INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('Removed', False);
+INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('Dead', False);
+
+-- ac_id and co_id are plain keys at this version; step 4.4.0.4 renumbers them 1..n in this order.
+-- Their ids here are 10, 20, ..., so the renumbering and the inspections' remapping show.
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (10, 'Young', 1);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (20, 'Semi-mature', 2);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (30, 'Early mature', 3);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (40, 'Mature', 4);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (50, 'Over-mature', 5);
+INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (60, 'Veteran', 6);
+
+INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (10, 'Good', 1);
+INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (20, 'Fair', 2);
+INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (30, 'Poor', 3);
+INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (40, 'Dead', 4);
+
+INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Immediate', 1);
+INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Within 3 months', 2);
+INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Within 1 year', 3);
+INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Next inspection', 4);
+
+INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('CL', 'Crown lift');
+INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('CR', 'Crown reduction');
+INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('CT', 'Crown thin');
+INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('DW', 'Remove deadwood');
+INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('FL', 'Fell and remove stump');
+INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('ST', 'Check stake and tie');
+
 -- The settings row: the GUID CheckDB looks for, version 4.1.0.0, no registration.
 
 INSERT INTO tblSettings (se_GUID, se_DBVersion, se_RegisteredUser, se_RegisteredKey, se_ReportTagLine, se_GpsForPTMapper,

@@ -1,9 +1,10 @@
--- Sample.mdb: run after Empty.sql. Lookups, 8 blocks and 2093 plants (CheckDB's sample range is
--- 2000 to 2500), most of them inspected (1519 inspections). The plants and inspections are made by SQL from
--- small helper tables that are dropped at the end.
+-- Sample.mdb: run after Empty.sql (which holds the general lookup lists). 8 blocks, 3 collections and 2093
+-- plants (CheckDB's sample range is 2000 to 2500), most of them inspected (1519 inspections), those of blocks
+-- A to F with an OS grid reference. The plants and inspections are made by SQL from small helper tables that
+-- are dropped at the end. SampleRisk.sql adds the risk assessments once the upgrade steps have made their columns.
 -- Same form as Empty.sql: a statement ends with ; at the end of a line, -- starts a comment line.
 
--- Lookups
+-- Blocks and collections
 
 INSERT INTO tblBlocks (bl_Code, bl_Name) VALUES ('A', 'Entrance Lawn');
 INSERT INTO tblBlocks (bl_Code, bl_Name) VALUES ('B', 'Long Border');
@@ -13,74 +14,6 @@ INSERT INTO tblBlocks (bl_Code, bl_Name) VALUES ('E', 'Maple Dell');
 INSERT INTO tblBlocks (bl_Code, bl_Name) VALUES ('F', 'Lakeside');
 INSERT INTO tblBlocks (bl_Code, bl_Name) VALUES ('G', 'Birch Grove');
 INSERT INTO tblBlocks (bl_Code, bl_Name) VALUES ('H', 'Nursery Field');
-
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Sapindaceae', 'Angiosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Betulaceae', 'Angiosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Fagaceae', 'Angiosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Pinaceae', 'Gymnosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Cupressaceae', 'Gymnosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Rosaceae', 'Angiosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Magnoliaceae', 'Angiosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Oleaceae', 'Angiosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Malvaceae', 'Angiosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Taxaceae', 'Gymnosperm');
-INSERT INTO tblFamily (fa_Name, fa_Classification) VALUES ('Ginkgoaceae', 'Gymnosperm');
-
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Acer', 1);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Aesculus', 1);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Betula', 2);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Alnus', 2);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Carpinus', 2);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Quercus', 3);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Fagus', 3);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Castanea', 3);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Pinus', 4);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Picea', 4);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Abies', 4);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Larix', 4);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Cedrus', 4);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Sequoiadendron', 5);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Metasequoia', 5);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Sorbus', 6);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Prunus', 6);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Malus', 6);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Magnolia', 7);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Liriodendron', 7);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Fraxinus', 8);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Tilia', 9);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Taxus', 10);
-INSERT INTO tblGenera (ge_GenusName, ge_FamilyID) VALUES ('Ginkgo', 11);
-
-INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('Growing', True);
-INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('In Nursery', True);
-INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('Removed', False);
-INSERT INTO tblPlantStatus (ps_Description, ps_AllowInspections) VALUES ('Dead', False);
-
--- ac_id and co_id are plain keys at this version; step 4.4.0.4 renumbers them 1..n in this order.
--- Their ids here are 10, 20, ..., so the renumbering and the inspections' remapping show.
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (10, 'Young', 1);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (20, 'Semi-mature', 2);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (30, 'Early mature', 3);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (40, 'Mature', 4);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (50, 'Over-mature', 5);
-INSERT INTO tblAgeClass (ac_id, ac_Name, ac_DisplayOrder) VALUES (60, 'Veteran', 6);
-
-INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (10, 'Good', 1);
-INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (20, 'Fair', 2);
-INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (30, 'Poor', 3);
-INSERT INTO tblCondition (co_id, co_Name, co_DisplayOrder) VALUES (40, 'Dead', 4);
-
-INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Immediate', 1);
-INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Within 3 months', 2);
-INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Within 1 year', 3);
-INSERT INTO tblTimeframe (tf_Description, tf_DisplayOrder) VALUES ('Next inspection', 4);
-
-INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('CL', 'Crown lift');
-INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('CR', 'Crown reduction');
-INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('CT', 'Crown thin');
-INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('DW', 'Remove deadwood');
-INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('FL', 'Fell and remove stump');
-INSERT INTO tblRequiredWork (rw_Code, rw_Description) VALUES ('ST', 'Check stake and tie');
 
 INSERT INTO tblCollections (cl_Name, cl_Description) VALUES ('Autumn Colour', 'Trees grown for their autumn leaves');
 INSERT INTO tblCollections (cl_Name, cl_Description) VALUES ('Spring Blossom', 'Flowering trees');
@@ -223,6 +156,13 @@ CREATE TABLE tblSampleBlockStart (sb_BlockID INTEGER, sb_IDBefore INTEGER);
 INSERT INTO tblSampleBlockStart (sb_BlockID, sb_IDBefore) SELECT pl_BlockID, Max(pl_ID) - Count(*) FROM tblPlants GROUP BY pl_BlockID;
 UPDATE tblPlants INNER JOIN tblSampleBlockStart ON tblPlants.pl_BlockID = tblSampleBlockStart.sb_BlockID
 SET tblPlants.pl_PlantCode = tblPlants.pl_ID - tblSampleBlockStart.sb_IDBefore;
+
+-- OS grid references: blocks A to F lie side by side 60 m apart, their plants 2 m apart along each block
+-- (within SU 45640 30290 to SU 45940 31000); blocks G and H have none, but for five plants of block G that stand
+-- well outside that area (SU 47000 32500 to SU 47400 32500), for GPS Check to find.
+UPDATE tblPlants SET pl_GPS = 'SU ' + Format(46000 - 60 * pl_BlockID, '00000') + ' ' + Format(31000 - 2 * pl_PlantCode, '00000')
+WHERE pl_BlockID <= 6;
+UPDATE tblPlants SET pl_GPS = 'SU ' + Format(47500 - 100 * pl_PlantCode, '00000') + ' 32500' WHERE pl_BlockID = 7 AND pl_PlantCode <= 5;
 
 DROP TABLE tblSampleBlockStart;
 DROP TABLE tblSampleInspections;
