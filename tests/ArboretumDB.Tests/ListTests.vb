@@ -59,14 +59,14 @@ Public Class ListTests
                    For Each sql As String In setup
                        Exec(dbPath, sql)
                    Next
-                   Dim count As Func(Of String, Integer) = Function(where) CInt(Program.Scalar(dbPath, "SELECT count(*) FROM " & table & " WHERE " & where))
+                   Dim count As Func(Of String, Object(), Integer) = Function(where, values) CInt(Program.Scalar(dbPath, "SELECT count(*) FROM " & table & " WHERE " & where, values))
 
                    ' the list shows the table's rows
                    menu(main).PerformClick()
                    Ui.Pump(300)
                    Dim frm As TList = Program.Child(Of TList)(main)
                    Dim grd As DataGridView = Find(Of DataGridView)(frm, "grdData")
-                   Dim rows As Integer = count("1=1")
+                   Dim rows As Integer = count("1=1", {})
                    Assert.True(rows > 0)
                    Assert.Equal(rows, grd.RowCount)
                    Find(Of Button)(frm, "cmdReset").PerformClick()
@@ -79,8 +79,8 @@ Public Class ListTests
                                                         fill(dlg, "Test Row")
                                                         Save(dlg)
                                                     End Sub)
-                   Assert.Equal(1, count(keyColumn & " = 'Test Row'"))
-                   Dim id As Integer = CInt(Program.Scalar(dbPath, "SELECT " & idColumn & " FROM " & table & " WHERE " & keyColumn & " = 'Test Row'"))
+                   Assert.Equal(1, count(keyColumn & " = ?", {"Test Row"}))
+                   Dim id As Integer = CInt(Program.Scalar(dbPath, "SELECT " & idColumn & " FROM " & table & " WHERE " & keyColumn & " = ?", "Test Row"))
                    Assert.Equal(rows + 1, grd.RowCount)
                    Assert.Contains("Test Row", Texts(grd))
 
@@ -100,7 +100,7 @@ Public Class ListTests
                                                          rename(dlg, "Test Row 2")
                                                          Save(dlg)
                                                      End Sub)
-                   Assert.Equal(1, count(idColumn & " = " & id & " AND " & keyColumn & " = 'Test Row 2'"))
+                   Assert.Equal(1, count(idColumn & " = ? AND " & keyColumn & " = ?", {id, "Test Row 2"}))
                    Assert.Contains("Test Row 2", Texts(grd))
 
                    ' a key already used, in other case, is refused
@@ -110,13 +110,13 @@ Public Class ListTests
                                                             Save(dlg)
                                                         End Sub)
                        Assert.Contains(Ui.Messages, Function(m) m.Contains("already in use"))
-                       Assert.Equal(rows + 1, count("1=1"))
+                       Assert.Equal(rows + 1, count("1=1", {}))
                    End If
 
                    ' an unused row is deleted
                    SelectRow(grd, id)
                    Click(Of TDialog)(frm, "cmdDelete", AddressOf Save)
-                   Assert.Equal(0, count(idColumn & " = " & id))
+                   Assert.Equal(0, count(idColumn & " = ?", {id}))
                    Assert.Equal(rows, grd.RowCount)
 
                    ' a row in use is not
@@ -124,7 +124,7 @@ Public Class ListTests
                        SelectRow(grd, usedID)
                        Click(Of TDialog)(frm, "cmdDelete", AddressOf Save)
                        Assert.Contains(Ui.Messages, Function(m) m.Contains(usedMessage))
-                       Assert.Equal(1, count(idColumn & " = " & usedID))
+                       Assert.Equal(1, count(idColumn & " = ?", {usedID}))
                        Assert.Equal(rows, grd.RowCount)
                    End If
 

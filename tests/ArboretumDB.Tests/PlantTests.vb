@@ -76,11 +76,14 @@ Friend Module PlantData
         Return main
     End Function
 
-    ''' <summary>The first row a query returns, its values joined with "|" ("" when none).</summary>
-    Public Function Row(ByVal path As String, ByVal sql As String) As String
+    ''' <summary>The first row a query returns, its values joined with "|" ("" when none); values as parameters.</summary>
+    Public Function Row(ByVal path As String, ByVal sql As String, ByVal ParamArray values() As Object) As String
         Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
             cn.Open()
             Using cmd As New OleDbCommand(sql, cn)
+                For Each value As Object In values
+                    cmd.Parameters.AddWithValue("?", value)
+                Next
                 Using dr As OleDbDataReader = cmd.ExecuteReader
                     If Not dr.Read Then Return ""
                     Return String.Join("|", Enumerable.Range(0, dr.FieldCount).Select(Function(i) dr(i).ToString))
@@ -283,9 +286,9 @@ Public Class PlantTests
                    Assert.False(editOffered)
                    Assert.Equal("B - Long Border 13", inspectionRef)
                    Dim id As Integer = CInt(Program.Scalar(path, "SELECT pl_ID FROM tblPlants WHERE pl_BlockID = 2 AND pl_PlantCode = 13"))
-                   Assert.Equal("1|saccharum|Sugar maple|SU 12300 67800", Row(path, "SELECT pl_GenusID, pl_Species, pl_CommonName, pl_GPS FROM tblPlants WHERE pl_ID = " & id))
-                   Assert.Equal(1, CInt(Program.Scalar(path, "SELECT pc_CollectionID FROM tblPlantCollections WHERE pc_PlantID = " & id)))
-                   Assert.Equal("1|100", Row(path, "SELECT in_AgeClassID, in_Girth FROM tblInspections WHERE in_PlantID = " & id))
+                   Assert.Equal("1|saccharum|Sugar maple|SU 12300 67800", Row(path, "SELECT pl_GenusID, pl_Species, pl_CommonName, pl_GPS FROM tblPlants WHERE pl_ID = ?", id))
+                   Assert.Equal(1, CInt(Program.Scalar(path, "SELECT pc_CollectionID FROM tblPlantCollections WHERE pc_PlantID = ?", id)))
+                   Assert.Equal("1|100", Row(path, "SELECT in_AgeClassID, in_Girth FROM tblInspections WHERE in_PlantID = ?", id))
                    Assert.Equal("B - 13", p.grdData.CurrentRow.Cells("Plant_Ref").Value)
                    Assert.Empty(Ui.Messages)
                    main.Close()

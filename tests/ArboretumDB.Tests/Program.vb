@@ -71,11 +71,14 @@ Public Module Program
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(name).Value.ToString).ToArray
     End Function
 
-    ''' <summary>Runs a query on a database file through the Jet stand-in and returns its first value.</summary>
-    Public Function Scalar(ByVal path As String, ByVal sql As String) As Object
+    ''' <summary>Runs a query on a database file through the Jet stand-in and returns its first value, values as parameters.</summary>
+    Public Function Scalar(ByVal path As String, ByVal sql As String, ByVal ParamArray values() As Object) As Object
         Using cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
             cn.Open()
             Using cmd As New OleDb.OleDbCommand(sql, cn)
+                For Each value As Object In values
+                    cmd.Parameters.AddWithValue("?", value)
+                Next
                 Using dr As OleDb.OleDbDataReader = cmd.ExecuteReader
                     If Not dr.Read Then Return Nothing
                     Return dr(0)

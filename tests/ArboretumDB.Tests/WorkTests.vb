@@ -55,7 +55,7 @@ Friend NotInheritable Class WorkData
         Next
         ' inspection, required work, allocated
         For Each w As Integer() In New Integer()() {New Integer() {1, 3, 0}, New Integer() {2, 1, 0}, New Integer() {2, 2, 0}, New Integer() {3, 3, 1}, New Integer() {4, 3, 0}, New Integer() {6, 1, 0}, New Integer() {6, 3, 1}}
-            Exec(path, "INSERT INTO tblInspectionRequiredWork (iw_InspectionID, iw_RequiredWorkID, iw_allocated) VALUES (?, ?, " & If(w(2) = 1, "True", "False") & ")", w(0), w(1))
+            Exec(path, "INSERT INTO tblInspectionRequiredWork (iw_InspectionID, iw_RequiredWorkID, iw_allocated) VALUES (?, ?, ?)", w(0), w(1), w(2) = 1)
         Next
         ' ws_id, staff, plant, block, code, allocated, complete
         Dim work As Object()() = {
@@ -355,7 +355,7 @@ Public Class WorkTests
                    ' of inspections 2 and 6 (2023) stays unallocated.
                    Dim unallocated As String = ""
                    For Each inspection As Integer In {1, 2, 4, 6}
-                       unallocated &= Program.Scalar(path, "SELECT count(*) FROM tblInspectionRequiredWork WHERE iw_allocated = False AND iw_InspectionID = " & inspection).ToString
+                       unallocated &= Program.Scalar(path, "SELECT count(*) FROM tblInspectionRequiredWork WHERE iw_allocated = False AND iw_InspectionID = ?", inspection).ToString
                    Next
                    Assert.Equal("0201", unallocated)
                    main.Close()
@@ -378,7 +378,7 @@ Public Class WorkTests
                    WorkData.Rethrow()
                    Assert.Contains(Ui.Messages, Function(m) m.StartsWith("Completed work on or before "))
                    ' Work 1 (done 1 Mar 2021, the day itself) goes; 2 (done 2 Mar) and the open 3 and 4 stay.
-                   Assert.Equal("2,3,4", String.Join(",", {1, 2, 3, 4}.Where(Function(id) CInt(Program.Scalar(path, "SELECT count(*) FROM tblWorkSchedule WHERE ws_id = " & id)) = 1)))
+                   Assert.Equal("2,3,4", String.Join(",", {1, 2, 3, 4}.Where(Function(id) CInt(Program.Scalar(path, "SELECT count(*) FROM tblWorkSchedule WHERE ws_id = ?", id)) = 1)))
                    main.Close()
                End Sub)
     End Sub
