@@ -13,7 +13,8 @@ Namespace Global.JRO
             If IO.File.Exists(dst) Then Throw New IO.IOException("Database already exists.")
             Using cn As New SqliteConnection("Data Source=" & src & ";Version=3;Pooling=False"), cmd = cn.CreateCommand()
                 cn.Open()
-                cmd.CommandText = "VACUUM INTO '" & dst.Replace("'", "''") & "'"
+                cmd.CommandText = "VACUUM INTO @dst"
+                cmd.Parameters.AddWithValue("@dst", dst)
                 cmd.ExecuteNonQuery()
             End Using
         End Sub
