@@ -84,10 +84,9 @@ Friend Module PlantData
                 For Each value As Object In values
                     cmd.Parameters.AddWithValue("?", value)
                 Next
-                Using dr As OleDbDataReader = cmd.ExecuteReader
-                    If Not dr.Read Then Return ""
-                    Return String.Join("|", Enumerable.Range(0, dr.FieldCount).Select(Function(i) dr(i).ToString))
-                End Using
+                Dim dr As OleDbDataReader = cmd.ExecuteReader
+                If Not dr.Read Then Return ""
+                Return String.Join("|", Enumerable.Range(0, dr.FieldCount).Select(Function(i) dr(i).ToString))
             End Using
         End Using
     End Function

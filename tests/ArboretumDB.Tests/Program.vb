@@ -79,10 +79,9 @@ Public Module Program
                 For Each value As Object In values
                     cmd.Parameters.AddWithValue("?", value)
                 Next
-                Using dr As OleDb.OleDbDataReader = cmd.ExecuteReader
-                    If Not dr.Read Then Return Nothing
-                    Return dr(0)
-                End Using
+                Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader
+                If Not dr.Read Then Return Nothing
+                Return dr(0)
             End Using
         End Using
     End Function
