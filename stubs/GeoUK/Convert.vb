@@ -17,35 +17,33 @@ Namespace Global.GeoUK
         End Sub
 
         ''' <summary>
-        ''' Latitude, longitude and ellipsoidal height H on the ellipsoid to cartesian:
-        ''' ν = a / √(1 - e² sin²φ); X = (ν + H) cosφ cosλ; Y = (ν + H) cosφ sinλ;
-        ''' Z = ((1 - e²) ν + H) sinφ.
+        ''' Latitude and longitude on the ellipsoid (height 0) to cartesian:
+        ''' ν = a / √(1 - e² sin²φ); X = ν cosφ cosλ; Y = ν cosφ sinλ; Z = (1 - e²) ν sinφ.
         ''' </summary>
         Public Shared Function ToCartesian(ByVal ellipsoid As Ellipsoid, ByVal coordinates As LatitudeLongitude) As Cartesian
             Dim phi As Double = coordinates.Latitude * DegreesToRadians
             Dim lambda As Double = coordinates.Longitude * DegreesToRadians
-            Dim h As Double = coordinates.ElipsoidalHeight
             Dim e2 As Double = ellipsoid.EccentricitySquared
             Dim sinPhi As Double = Math.Sin(phi)
             Dim nu As Double = ellipsoid.SemiMajorAxis / Math.Sqrt(1.0 - e2 * sinPhi * sinPhi)
 
-            Return New Cartesian((nu + h) * Math.Cos(phi) * Math.Cos(lambda),
-                                 (nu + h) * Math.Cos(phi) * Math.Sin(lambda),
-                                 ((1.0 - e2) * nu + h) * sinPhi)
+            Return New Cartesian(nu * Math.Cos(phi) * Math.Cos(lambda),
+                                 nu * Math.Cos(phi) * Math.Sin(lambda),
+                                 (1.0 - e2) * nu * sinPhi)
         End Function
 
         ''' <summary>
         ''' Grid easting/northing to cartesian: the inverse projection gives latitude/longitude on
-        ''' the ellipsoid (height 0), which is then taken to cartesian.
+        ''' the ellipsoid, which is then taken to cartesian.
         ''' </summary>
         Public Shared Function ToCartesian(ByVal ellipsoid As Ellipsoid, ByVal projection As Projection, ByVal coordinates As EastingNorthing) As Cartesian
             Return ToCartesian(ellipsoid, ToLatitudeLongitude(ellipsoid, projection, coordinates))
         End Function
 
         ''' <summary>
-        ''' Cartesian to latitude, longitude and ellipsoidal height: λ = atan(Y/X); with
-        ''' p = √(X² + Y²), φ starts at atan(Z / (p(1 - e²))) and is repeated as
-        ''' φ = atan((Z + e² ν sinφ) / p) until it settles; H = p / cosφ - ν.
+        ''' Cartesian to latitude and longitude: λ = atan(Y/X); with p = √(X² + Y²), φ starts
+        ''' at atan(Z / (p(1 - e²))) and is repeated as φ = atan((Z + e² ν sinφ) / p) until it
+        ''' settles.
         ''' </summary>
         Public Shared Function ToLatitudeLongitude(ByVal ellipsoid As Ellipsoid, ByVal coordinates As Cartesian) As LatitudeLongitude
             Dim a As Double = ellipsoid.SemiMajorAxis
@@ -66,10 +64,7 @@ Namespace Global.GeoUK
                 phi = Math.Atan2(z + e2 * nu * Math.Sin(phi), p)
             Loop While Math.Abs(phi - previous) > 0.000000000001
 
-            nu = a / Math.Sqrt(1.0 - e2 * Math.Sin(phi) * Math.Sin(phi))
-            Dim h As Double = p / Math.Cos(phi) - nu
-
-            Return New LatitudeLongitude(phi / DegreesToRadians, lambda / DegreesToRadians, h)
+            Return New LatitudeLongitude(phi / DegreesToRadians, lambda / DegreesToRadians)
         End Function
 
         ''' <summary>

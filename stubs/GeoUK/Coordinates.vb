@@ -3,22 +3,15 @@
 Namespace Global.GeoUK.Coordinates
 
     ''' <summary>
-    ''' A latitude/longitude pair in decimal degrees on some ellipsoid, with an ellipsoidal height
-    ''' in metres (0 unless given).
+    ''' A latitude/longitude pair in decimal degrees on some ellipsoid.
     ''' </summary>
     Public Class LatitudeLongitude
         Private ReadOnly _latitude As Double
         Private ReadOnly _longitude As Double
-        Private ReadOnly _height As Double
 
         Public Sub New(ByVal degreesLatitude As Double, ByVal degreesLongitude As Double)
-            Me.New(degreesLatitude, degreesLongitude, 0.0)
-        End Sub
-
-        Public Sub New(ByVal degreesLatitude As Double, ByVal degreesLongitude As Double, ByVal ellipsoidalHeight As Double)
             _latitude = degreesLatitude
             _longitude = degreesLongitude
-            _height = ellipsoidalHeight
         End Sub
 
         Public ReadOnly Property Latitude As Double
@@ -30,12 +23,6 @@ Namespace Global.GeoUK.Coordinates
         Public ReadOnly Property Longitude As Double
             Get
                 Return _longitude
-            End Get
-        End Property
-
-        Public ReadOnly Property ElipsoidalHeight As Double
-            Get
-                Return _height
             End Get
         End Property
     End Class
