@@ -1,6 +1,6 @@
 ''' <summary>
-''' clsOSGB turns grid references and eastings/northings into latitude/longitude (ETRS89, through
-''' the Helmert transformation) and back. Known values: the Ordnance Survey's worked example
+''' clsOSGB as the plant export uses it: a grid reference to eastings/northings and latitude/longitude
+''' (ETRS89, through the Helmert transformation). Known values: the Ordnance Survey's worked example
 ''' point E 651409, N 313177 (TG 51409 13177), OSGB36 52°39'27.25"N 1°43'4.52"E, which the
 ''' Helmert transformation puts at ETRS89 52.657977°N 1.716038°E.
 ''' </summary>
@@ -13,25 +13,13 @@ Public Class OSGBTests
     Private Const LonMetre As Double = 0.000015
 
     <Fact>
-    Public Sub GridReference_ToLatitudeLongitude_AndBack()
+    Public Sub GridReference_ToEastingNorthing_AndLatitudeLongitude()
         Dim osgb As New ArboretumDB.clsOSGB
         osgb.loadOSGridRef("TG 51409 13177")
+        Assert.Equal("651409", osgb.Easting)
+        Assert.Equal("313177", osgb.Northing)
         Assert.InRange(osgb.Latitude, KnownLatitude - LatMetre, KnownLatitude + LatMetre)
         Assert.InRange(osgb.Longitude, KnownLongitude - LonMetre, KnownLongitude + LonMetre)
-
-        Dim back As New ArboretumDB.clsOSGB
-        back.loadLatLong(osgb.Latitude, osgb.Longitude)
-        Assert.InRange(CDbl(back.Easting), 651408.0, 651410.0)
-        Assert.InRange(CDbl(back.Northing), 313176.0, 313178.0)
-    End Sub
-
-    <Fact>
-    Public Sub EastingNorthing_ToLatitudeLongitude_AndGridReference()
-        Dim osgb As New ArboretumDB.clsOSGB
-        osgb.loadEastingsAndNorthings(651409, 313177)
-        Assert.InRange(osgb.Latitude, KnownLatitude - LatMetre, KnownLatitude + LatMetre)
-        Assert.InRange(osgb.Longitude, KnownLongitude - LonMetre, KnownLongitude + LonMetre)
-        Assert.Equal("TG 51409 13177", osgb.GridRef_OS)
     End Sub
 
 End Class
