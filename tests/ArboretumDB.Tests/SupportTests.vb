@@ -2,8 +2,9 @@ Imports System.Reflection
 Imports ICSharpCode.SharpZipLib.Zip
 
 ''' <summary>
-''' The support program's jobs (frmSupport, frmReadLog) on a database that ArboretumDB made and registered:
-''' the error log ArboretumDB writes (MONO_EVENTLOG_TYPE, set by run.sh), repair, backup and restore.
+''' The support program's jobs (frmSupport, frmReadLog) on a database that ArboretumDB made and set as its last
+''' database (the "Database" setting the support program reads): the error log ArboretumDB writes
+''' (MONO_EVENTLOG_TYPE, set by run.sh), repair, backup and restore.
 ''' </summary>
 Public Class SupportTests
 
@@ -15,7 +16,7 @@ Public Class SupportTests
         Return frm
     End Function
 
-    ''' <summary>A new database made and registered by ArboretumDB, holding three staff rows.</summary>
+    ''' <summary>A new database made by ArboretumDB, which sets it as its last database (the "Database" setting), holding three staff rows.</summary>
     Private Shared Function NewDatabase() As String
         Dim main As ArboretumDB.mdiMain = Program.Start()
         Dim path As String = Program.NewDatabase(main)
@@ -237,7 +238,7 @@ Public Class SupportTests
                    Assert.Equal(written, IO.File.GetLastWriteTime(path))
                    Assert.False(support.cmdBackup.Enabled)
                    support.Close()
-                   ' the registered database stays writable for the tests that follow
+                   ' the last database stays writable for the tests that follow
                    IO.File.SetAttributes(path, IO.FileAttributes.Normal)
                End Sub)
     End Sub
