@@ -335,7 +335,7 @@ Public Class InspectionTests
                        Ui.FileAnswers.Enqueue(file)
                        i.cmdExport.PerformClick()
                    Next
-                   Dim ws As ExcelWorksheet = New ExcelPackage(New IO.FileInfo(xlsx)).Workbook.Worksheets(1)
+                   Dim ws As ExcelWorksheet = Program.Sheet(xlsx)
                    Assert.Equal({"Plant Ref", "Botanical Name", "Common Name"}, Enumerable.Range(1, 3).Select(Function(c) ws.Cells(1, c).Text).ToArray)
                    Assert.Equal({"A - 1", "Acer palmatum", "Japanese maple"}, Enumerable.Range(1, 3).Select(Function(c) ws.Cells(2, c).Text).ToArray)
                    Assert.Equal("B - 1", ws.Cells(3, 1).Text)

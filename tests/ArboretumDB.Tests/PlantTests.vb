@@ -78,17 +78,9 @@ Friend Module PlantData
 
     ''' <summary>The first row a query returns, its values joined with "|" ("" when none); values as parameters.</summary>
     Public Function Row(ByVal path As String, ByVal sql As String, ByVal ParamArray values() As Object) As String
-        Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
-            cn.Open()
-            Using cmd As New OleDbCommand(sql, cn)
-                For Each value As Object In values
-                    cmd.Parameters.AddWithValue("?", value)
-                Next
-                Dim dr As OleDbDataReader = cmd.ExecuteReader
-                If Not dr.Read Then Return ""
-                Return String.Join("|", Enumerable.Range(0, dr.FieldCount).Select(Function(i) dr(i).ToString))
-            End Using
-        End Using
+        Dim first As Object() = Program.FirstRow(path, sql, values)
+        If first Is Nothing Then Return ""
+        Return String.Join("|", first)
     End Function
 
     ''' <summary>Closes a dialog that a refused save left open, so that the test goes on.</summary>
@@ -893,7 +885,7 @@ Public Class PlantTests
                        p.cmdExport.PerformClick()
                    Next
                    Assert.Equal("Export", button)
-                   Dim ws As ExcelWorksheet = New ExcelPackage(New IO.FileInfo(xlsx)).Workbook.Worksheets(1)
+                   Dim ws As ExcelWorksheet = Program.Sheet(xlsx)
                    Assert.Equal({"Plant Ref", "Botanical Name", "Common Name", "GPS", "Eastings", "Northings", "Latitude", "Longitude"},
                                 Enumerable.Range(1, 8).Select(Function(c) ws.Cells(1, c).Text).ToArray)
                    Assert.Equal({"A - 1", "Acer palmatum", "Japanese maple", "SU 12345 67890", "412345", "167890"},

@@ -71,8 +71,16 @@ Public Module Program
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(name).Value.ToString).ToArray
     End Function
 
-    ''' <summary>Runs a query on a database file through the Jet stand-in and returns its first value, values as parameters.</summary>
-    Public Function Scalar(ByVal path As String, ByVal sql As String, ByVal ParamArray values() As Object) As Object
+    ''' <summary>The first worksheet of an .xlsx file.</summary>
+    Public Function Sheet(ByVal path As String) As OfficeOpenXml.ExcelWorksheet
+        Return New OfficeOpenXml.ExcelPackage(New IO.FileInfo(path)).Workbook.Worksheets(1)
+    End Function
+
+    ''' <summary>
+    ''' Runs a query on a database file through the Jet stand-in, values as parameters, and returns its
+    ''' first row (Nothing when it reads none).
+    ''' </summary>
+    Public Function FirstRow(ByVal path As String, ByVal sql As String, ByVal ParamArray values() As Object) As Object()
         Using cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
             cn.Open()
             Using cmd As New OleDb.OleDbCommand(sql, cn)
@@ -81,9 +89,14 @@ Public Module Program
                 Next
                 Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader
                 If Not dr.Read Then Return Nothing
-                Return dr(0)
+                Return Enumerable.Range(0, dr.FieldCount).Select(Function(i) dr(i)).ToArray
             End Using
         End Using
+    End Function
+
+    ''' <summary>The first value a query reads (Nothing when it reads no row), values as parameters.</summary>
+    Public Function Scalar(ByVal path As String, ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Return FirstRow(path, sql, values)?(0)
     End Function
 
 End Module

@@ -12,10 +12,6 @@ Public Class SummaryTests
         Return grid.Rows.Cast(Of DataGridViewRow).ToDictionary(Function(r) r.Cells(0).Value.ToString, Function(r) CInt(r.Cells(1).Value))
     End Function
 
-    Private Shared Function Sheet(ByVal path As String) As ExcelWorksheet
-        Return New ExcelPackage(New IO.FileInfo(path)).Workbook.Worksheets(1)
-    End Function
-
     <Fact>
     Public Sub ArboretumSummary_ListsPlantsPerStatusAndPerCollection_AndTheTotal()
         Ui.Run(Sub()
