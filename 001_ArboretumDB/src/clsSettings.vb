@@ -33,6 +33,7 @@ Public Class clsSettings 'clsArboretumDB
     Dim _MapIDSize As Integer
     Dim _MapShowRequiredWorkIDs As Boolean
     Dim _MapUseSecondaryID As Boolean
+    Dim _ShowTimeframeSummary As Boolean
 
 
     'Plant reference settings
@@ -322,6 +323,15 @@ Public Class clsSettings 'clsArboretumDB
         End Get
         Set(ByVal value As Boolean)
             _MapUseSecondaryID = value
+        End Set
+    End Property
+
+    Friend Property ShowTimeframeSummary() As Boolean
+        Get
+            Return _ShowTimeframeSummary
+        End Get
+        Set(ByVal value As Boolean)
+            _ShowTimeframeSummary = value
         End Set
     End Property
 
@@ -705,6 +715,7 @@ Public Class clsSettings 'clsArboretumDB
                 _MapIDSize = CInt(GetSetting("ArboretumDB", "Settings", "MapIDSize", "1"))
                 _MapShowRequiredWorkIDs = CBool(GetSetting("ArboretumDB", "Settings", "MapShowRequiredWorkIDs", "0"))
                 _MapUseSecondaryID = CBool(GetSetting("ArboretumDB", "Settings", "MapUseSecondaryID", "0"))
+                _ShowTimeframeSummary = CBool(GetSetting("ArboretumDB", "Settings", "ShowTimeframeSummary", "0"))
 
             End If
 

@@ -31,6 +31,7 @@ Public Class dlgUserSettings
                 .MapIDSize = CInt(cboIDSize.Text)
                 .MapShowRequiredWorkIDs = chkDisplayRequiredWorkCodes.Checked
                 .MapUseSecondaryID = chkUseSecondaryID.Checked
+                .ShowTimeframeSummary = chkShowTimeframeSummary.Checked
                 ' A cleared symbol list, as left when the map tool is missing, falls back to ":",
                 ' which is one of the list's items.
                 If .MapChar = "" Then .MapChar = ":"
@@ -47,6 +48,7 @@ Public Class dlgUserSettings
                     SaveSetting("ArboretumDB", "Settings", "MapIDSize", .MapIDSize.ToString)
                     SaveSetting("ArboretumDB", "Settings", "MapShowRequiredWorkIDs", .MapShowRequiredWorkIDs.ToString)
                     SaveSetting("ArboretumDB", "Settings", "MapUseSecondaryID", .MapUseSecondaryID.ToString)
+                    SaveSetting("ArboretumDB", "Settings", "ShowTimeframeSummary", .ShowTimeframeSummary.ToString)
                 End If
             End With
             ' OK_Button has no DialogResult in the designer, so it is set here for ShowMe to
@@ -87,6 +89,7 @@ Public Class dlgUserSettings
                 chkUseSecondaryID.Checked = .MapUseSecondaryID
                 cboIDSize.Text = .MapIDSize.ToString
                 chkDisplayRequiredWorkCodes.Checked = .MapShowRequiredWorkIDs
+                chkShowTimeframeSummary.Checked = .ShowTimeframeSummary
             End With
             strpath = ""
             ' No key disables both groups. A key without a Path value disables only the map file

@@ -408,6 +408,11 @@ Partial Public Class mdiMain
             End If
 
             gblnIsStartup = True
+            ' The summary's Show Plants / Show Inspections buttons take effect in frmPlants_Shown.
+            If gobjSettings.ShowTimeframeSummary Then
+                Dim objSummary As New dlgTimeframeSummary
+                objSummary.ShowDialog(Me)
+            End If
             'open the Plants form
             Dim objPlants As New frmPlants
             objPlants.MdiParent = Me

@@ -141,6 +141,59 @@ Public Class SummaryTests
     End Sub
 
     <Fact>
+    Public Sub TimeframeSummaryOnStartup_ShowsTheSummaryWhenADatabaseOpens_ItsShowPlantsListsThePlantsWithRequiredWork()
+        Ui.Run(Sub()
+                   Dim main As ArboretumDB.mdiMain = Program.Start()
+                   Dim path As String = Program.NewDatabase(main, sample:=True)
+                   Try
+                       ' User Settings: tick the option and Save, then start the program again
+                       Ui.OnShown(Of ArboretumDB.dlgUserSettings)(Sub(dlg)
+                                                                      dlg.chkShowTimeframeSummary.Checked = True
+                                                                      dlg.OK_Button.PerformClick()
+                                                                  End Sub)
+                       main.mnuSettingsUser.PerformClick()
+                       main.Close()
+                       Dim timeframes As Dictionary(Of String, Integer) = Nothing
+                       Ui.OnShown(Of ArboretumDB.dlgTimeframeSummary)(Sub(dlg)
+                                                                          timeframes = Rows(dlg.grdData)
+                                                                          dlg.cmdPlants.PerformClick()
+                                                                      End Sub)
+                       main = Program.Start()
+                       Ui.Pump(300)
+                       Dim first As Object() = Program.FirstRow(path, "SELECT * FROM v_Summary_Timeframe", 0)
+                       Assert.Equal(CInt(first(1)), timeframes(first(0).ToString))
+                       Dim plants As ArboretumDB.frmPlants = Program.Child(Of ArboretumDB.frmPlants)(main)
+                       Assert.Equal("With Required Work", plants.cboWork.Text)
+                       Assert.Equal(timeframes.Values.Sum, plants.grdData.Rows.Count)
+
+                       ' the box shows the option; unticked and saved, the next start shows no summary
+                       Dim ticked As Boolean = False
+                       Ui.OnShown(Of ArboretumDB.dlgUserSettings)(Sub(dlg)
+                                                                      ticked = dlg.chkShowTimeframeSummary.Checked
+                                                                      dlg.chkShowTimeframeSummary.Checked = False
+                                                                      dlg.OK_Button.PerformClick()
+                                                                  End Sub)
+                       main.mnuSettingsUser.PerformClick()
+                       main.Close()
+                       Dim shownAgain As Boolean = False
+                       Ui.OnShown(Of ArboretumDB.dlgTimeframeSummary)(Sub(dlg)
+                                                                          shownAgain = True
+                                                                          dlg.cmdOK.PerformClick()
+                                                                      End Sub)
+                       main = Program.Start()
+                       Ui.Pump(300)
+                       Assert.True(ticked)
+                       Assert.False(shownAgain)
+                       Assert.NotNull(Program.Child(Of ArboretumDB.frmPlants)(main))
+                       main.Close()
+                   Finally
+                       ' a modal summary at every start would stop the other tests
+                       SaveSetting("ArboretumDB", "Settings", "ShowTimeframeSummary", "False")
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Observations_FindTickContinueAndSave_WritesTheListedPlants()
         Ui.Run(Sub()
                    Dim main As ArboretumDB.mdiMain = Program.Start()
