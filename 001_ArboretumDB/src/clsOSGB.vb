@@ -264,6 +264,7 @@ Public Class clsOSGB
 
         If IsNumeric(Bits(1)) And IsNumeric(Bits(2)) Then
             'OK got to this point
+            If Abs(CDbl(Bits(1))) > 99999 Or Abs(CDbl(Bits(2))) > 99999 Then Return ""
             Dim x As Integer = CInt(Bits(1))
             Dim y As Integer = CInt(Bits(2))
             ' Each part is padded to five digits, so "TQ 300 800" becomes "TQ 00300 00800". This
