@@ -619,7 +619,7 @@ Public Class clsSettings 'clsArboretumDB
                 blnDoThisSection = True
             ElseIf CInt(strVersion(0)) = 4 And CInt(strVersion(1)) < 0 Then
                 blnDoThisSection = True
-            ElseIf CInt(strVersion(1)) = 0 And CInt(strVersion(3)) < 12 Then
+            ElseIf CInt(strVersion(0)) = 4 And CInt(strVersion(1)) = 0 And CInt(strVersion(3)) < 12 Then
                 blnDoThisSection = True
             End If
 
@@ -638,7 +638,7 @@ Public Class clsSettings 'clsArboretumDB
                 blnDoThisSection = True
             ElseIf CInt(strVersion(0)) = 4 And CInt(strVersion(1)) < 1 Then
                 blnDoThisSection = True
-            ElseIf CInt(strVersion(1)) = 1 And CInt(strVersion(3)) < 4 Then
+            ElseIf CInt(strVersion(0)) = 4 And CInt(strVersion(1)) = 1 And CInt(strVersion(3)) < 4 Then
                 blnDoThisSection = True
             End If
             If blnDoThisSection = False Then
