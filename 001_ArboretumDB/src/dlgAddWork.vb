@@ -231,7 +231,7 @@ Public Class dlgAddWork
             Dim INTPLANTCODE As OleDbParameter = New OleDbParameter("PLANTCODE", OleDbType.Integer, 4)
             INTPLANTCODE.Value = PlantCode
             Dim VARPLANTSUBCODE As OleDbParameter = New OleDbParameter("PLANTSUBCODE", OleDbType.VarChar, 8)
-            VARPLANTSUBCODE.Value = QA(PlantSubCode)
+            VARPLANTSUBCODE.Value = PlantSubCode
 
             CMD.Parameters.Add(INTBLOCKID)
             CMD.Parameters.Add(INTPLANTCODE)
@@ -249,6 +249,9 @@ Public Class dlgAddWork
             If CN.State <> ConnectionState.Closed Then CN.Close()
 
             Return -1
+
+        Finally
+            If CN.State <> ConnectionState.Closed Then CN.Close()
 
         End Try
 
@@ -466,6 +469,9 @@ Public Class dlgAddWork
 
         Catch ex As Exception
             ProcessError(ex, Me.Name, "cmdSelect_Click")
+            If CN.State <> ConnectionState.Closed Then CN.Close()
+
+        Finally
             If CN.State <> ConnectionState.Closed Then CN.Close()
 
         End Try
