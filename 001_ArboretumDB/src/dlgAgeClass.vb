@@ -271,6 +271,8 @@ Public Class dlgAgeClass
         Catch ex As Exception
             ProcessError(ex, Me.Name, "ValidateDelete")
             Return False
+        Finally
+            If Not cnn.State = ConnectionState.Closed Then cnn.Close()
         End Try
     End Function
 
@@ -291,7 +293,10 @@ Public Class dlgAgeClass
             SDR = cmd.ExecuteReader
 
             Call SDR.Read()
-            Return CInt(SDR("cnt"))
+            Dim intCnt As Integer = CInt(SDR("cnt"))
+            Call SDR.Close()
+            cnn.Close()
+            Return intCnt
 
         Catch ex As Exception
             ProcessError(ex, Me.Name, "CheckForUniqueID")
