@@ -202,7 +202,11 @@ Public Class dlgBgciSummary
                 For j = 0 To grdData.ColumnCount - 1
                     ' Every cell was filled from a String in the load, so Value is never Nothing
                     ' here.
-                    strLine.Append(grdData.Rows(i).Cells(j).Value.ToString.Replace("""", """""") & ",")
+                    Dim strCell As String = grdData.Rows(i).Cells(j).Value.ToString
+                    If strCell.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+                        strCell = """" & strCell.Replace("""", """""") & """"
+                    End If
+                    strLine.Append(strCell & ",")
                 Next j
 
                 strText = strLine.ToString()
