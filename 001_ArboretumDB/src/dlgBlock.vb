@@ -250,6 +250,9 @@ Public Class dlgBlock
             ProcessError(ex, Me.Name, "ValidateDelete")
             Return False
 
+        Finally
+            If cnn.State Then cnn.Close()
+
         End Try
 
     End Function
@@ -273,6 +276,7 @@ Public Class dlgBlock
 
             dr.Read()
             Dim intRef As Integer = dr("cnt")
+            dr.Close()
 
             Return intRef
 
@@ -283,6 +287,10 @@ Public Class dlgBlock
             ' is True, so a failed lookup is reported as a code already in use and the save is
             ' blocked.
             Return -1
+
+        Finally
+            If cnn.State Then cnn.Close()
+
         End Try
 
     End Function
