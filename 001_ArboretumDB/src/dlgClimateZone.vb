@@ -262,6 +262,11 @@ Public Class dlgClimateZone
         Catch ex As Exception
             ProcessError(ex, Me.Name, "ValidateDelete")
             Return False
+        Finally
+            ' Tidy up.
+            If cnDB.State Then
+                cnDB.Close()
+            End If
         End Try
 
     End Function
@@ -287,6 +292,8 @@ Public Class dlgClimateZone
             rs = cmDB.ExecuteReader
             rs.Read()
             intCnt = CInt(rs("cnt"))
+            rs.Close()
+            cnDB.Close()
 
             Return intCnt
 
