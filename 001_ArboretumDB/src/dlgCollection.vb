@@ -199,7 +199,10 @@ Public Class dlgCollection
             cmd.Parameters.AddWithValue("@cl_Name", CollectionName)
             rds = cmd.ExecuteReader
             rds.Read()
-            Return rds.Item("cnt")
+            Dim intCount As Integer = rds.Item("cnt")
+            rds.Close()
+            cn.Close()
+            Return intCount
         Catch ex As Exception
             ProcessError(ex, Me.Name, "CheckForUniqueID")
             If cn.State Then
