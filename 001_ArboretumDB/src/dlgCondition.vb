@@ -224,6 +224,8 @@ Public Class dlgCondition
         Catch ex As Exception
             ProcessError(ex, Me.Name, "ValidateDelete")
             Return False
+        Finally
+            If oConn.State Then oConn.Close()
         End Try
     End Function
 
