@@ -53,10 +53,6 @@ Public Class dlgExportAll
             'Get the selected file name including the path
             strSaveFilePath = mdiMain.SaveFileDialog.FileName
 
-            ' The old file is removed before the query runs, so a failed export leaves no stale
-            ' copy under that name.
-            If My.Computer.FileSystem.FileExists(strSaveFilePath) Then My.Computer.FileSystem.DeleteFile(strSaveFilePath)
-
             Dim strSelectedField As String = ""
             Dim strSelectedFields As String = ""
             Dim strComboHeaders As String = ""
@@ -166,6 +162,11 @@ Public Class dlgExportAll
                 MessageBox.Show("Please select at least one item to export")
                 Exit Sub
             End If
+
+            ' The old file is removed before the query runs, so a failed export leaves no stale
+            ' copy under that name.
+            If My.Computer.FileSystem.FileExists(strSaveFilePath) Then My.Computer.FileSystem.DeleteFile(strSaveFilePath)
+
             'Add plant id column
             strQueryFields = strQueryFields & "pc_PlantID "
 
@@ -242,7 +243,7 @@ Public Class dlgExportAll
                         ' Columns are read by position, so the query's first intColCounter fields
                         ' must stay in checked-list order with exactly one field per checked item.
                         ' pc_PlantID comes after them, so it is never written here.
-                        sb.Append(Chr(34) + objDataReader(counter).ToString.Trim + Chr(34) + ",")
+                        sb.Append(Chr(34) + objDataReader(counter).ToString.Trim.Replace(Chr(34), Chr(34) & Chr(34)) + Chr(34) + ",")
 
                     Next
 
