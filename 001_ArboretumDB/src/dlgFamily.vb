@@ -202,6 +202,10 @@ Public Class dlgFamily
         Catch ex As System.Exception
             ProcessError(ex, Me.Name, "ValidateDelete")
             Return False
+        Finally
+            If objConnection.State <> ConnectionState.Closed Then
+                objConnection.Close()
+            End If
         End Try
 
     End Function
@@ -220,6 +224,7 @@ Public Class dlgFamily
             Dim rsData As System.Data.OleDb.OleDbDataReader = objCommand.ExecuteReader
             rsData.Read()
             intCount = CInt(rsData("cnt"))
+            rsData.Close()
             Return intCount
         Catch ex As System.Exception
             ProcessError(ex, Me.Name, "CheckForUniqueID")
@@ -227,6 +232,10 @@ Public Class dlgFamily
                 objConnection.Close()
             End If
             Return -1
+        Finally
+            If objConnection.State <> ConnectionState.Closed Then
+                objConnection.Close()
+            End If
         End Try
     End Function
     Private Function AddRecord() As Boolean
