@@ -150,7 +150,7 @@ Public Class dlgGPSCheck
                     f.Delete()
                 End If
 
-                Dim pkg As New ExcelPackage(f)
+                Using pkg As New ExcelPackage(f)
                 Dim ws As ExcelWorksheet
                 ws = pkg.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
 
@@ -172,6 +172,7 @@ Public Class dlgGPSCheck
                 pkg.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
 
                 pkg.Save()
+                End Using
             Else
                 ' save to csv
                 Dim fs As New FileStream(mstrFile, FileMode.Create, FileAccess.Write)
