@@ -238,6 +238,8 @@ Public Class dlgGenera
         Catch ex As Exception
             ProcessError(ex, Me.Name, "ValidateDelete")
             Return False
+        Finally
+            If cn.State <> ConnectionState.Closed Then cn.Close()
         End Try
     End Function
 
@@ -258,6 +260,8 @@ Public Class dlgGenera
             dbread.Read()
 
             CheckForUniqueID = CInt(dbread("cnt"))
+            dbread.Close()
+            cn.Close()
         Catch ex As Exception
             ProcessError(ex, Me.Name, "CheckForUniqueID")
             If cn.State <> ConnectionState.Closed Then cn.Close()
