@@ -425,7 +425,11 @@ Public Class dlgInspection
           ' The procedure returns every required work item with Selected set to 1 for those linked
           ' to INSPID, plus RW text and rw_ID.
           Dim InspIDparm As New OleDbParameter("INSPID", OleDbType.Integer, 4)
-          InspIDparm.Value = _existingInspID
+          If _OptionalCopyInsp And _intID > 0 Then
+            InspIDparm.Value = _intID
+          Else
+            InspIDparm.Value = _existingInspID
+          End If
           cmdDB = New OleDbCommand(strSQL, cnnDB)
           cmdDB.Parameters.Add(InspIDparm)
           drDB = cmdDB.ExecuteReader()
@@ -684,7 +688,7 @@ Public Class dlgInspection
           If blnOK Then
             blnOK = Me.EditRecord
             If blnOK Then
-              _NowtToDo = False
+              'EditRecord has set _NowtToDo
             Else
               _NowtToDo = True
             End If
@@ -866,6 +870,8 @@ Public Class dlgInspection
       drDB.Read()
       Dim intResult As Integer = CInt(drDB("cnt"))
 
+      drDB.Close()
+      cnnDB.Close()
       Return intResult
 
     Catch excError As Exception
@@ -896,6 +902,8 @@ Public Class dlgInspection
       drDB.Read()
       Dim intResult As Integer = CInt(drDB("cnt"))
 
+      drDB.Close()
+      cnnDB.Close()
       Return intResult
 
     Catch excError As Exception
@@ -1407,14 +1415,17 @@ Public Class dlgInspection
 
         'if we add a record the workdone flag must be true to have any effect on the plant's retreatment period
         Dim blnToDo As Boolean = False
+        Dim blnHadToDo As Boolean = clbRequiredWorkIDs.CheckedItems.Count > 0
         For intIndex As Integer = 0 To clbRequiredWork.Items.Count - 1
           If clbRequiredWork.GetItemChecked(intIndex) Then
-            builder.Append("in_HasRequiredWork = True , ")
+            If Not blnHadToDo Then
+              builder.Append("in_HasRequiredWork = True , ")
+            End If
             blnToDo = True
             Exit For
           End If
         Next
-        If blnToDo = False Then
+        If blnToDo = False And blnHadToDo Then
           builder.Append("in_HasRequiredWork = False , ")
         End If
 
@@ -1609,8 +1620,10 @@ Public Class dlgInspection
         ' matching plant was found.
         _intPlantID = CInt(drDB("pl_ID"))
         drDB.Close()
+        cnnDB.Close()
       Else
         drDB.Close()
+        cnnDB.Close()
         MessageBox.Show("There is no plant with these details", _
                          My.Application.Info.Description, _
                          MessageBoxButtons.OK, _
