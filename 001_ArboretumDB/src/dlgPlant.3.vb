@@ -112,7 +112,7 @@ Partial Public Class dlgPlant
             Dim paramPlantCode As OleDbParameter = New OleDbParameter("PLANTCODE", OleDbType.Integer, 4)
             paramPlantCode.Value = PlantCode
             Dim paramPlantSubCode As OleDbParameter = New OleDbParameter("PLANTSUBCODE", OleDbType.VarChar, 8)
-            paramPlantSubCode.Value = QA(PlantSubCode)
+            paramPlantSubCode.Value = PlantSubCode
 
             cmd.Parameters.Add(paramBlockID)
             cmd.Parameters.Add(paramPlantCode)
@@ -535,7 +535,7 @@ Partial Public Class dlgPlant
                             oleDBComm.ExecuteNonQuery()
 
                             intPictureCount += 1
-                        Else
+                        ElseIf CInt(Me.grdData.Rows(intRow).Cells(0).Value.ToString) <> 0 Then
                             ' update
                             strPI_SQL = "UPDATE v_Table_Pictures SET  " + _
                             "pi_primary = " + strPI_Primary + ",pi_caption = '" + QA(Me.grdData.Rows(intRow).Cells(3).Value.ToString) + _
