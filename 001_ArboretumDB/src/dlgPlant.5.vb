@@ -109,11 +109,11 @@ Partial Public Class dlgPlant
         End If
 
         Dim strPath As String = ""
+        Dim regKey As Microsoft.Win32.RegistryKey = Nothing
         Me.UseWaitCursor = True
 
         ' Exit Sub inside the Try still runs Finally, so the wait cursor is always turned off.
         Try
-            Dim regKey As Microsoft.Win32.RegistryKey
             ' Opened read-only. A missing key or missing Path value both give the not-installed
             ' message.
             regKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\BelleRen\PT-MapLink", False)
@@ -153,6 +153,7 @@ Partial Public Class dlgPlant
         Catch ex As Exception
             ProcessError(ex, Me.Name, "cmdMap_Click")
         Finally
+            If Not IsNothing(regKey) Then regKey.Close()
             Me.UseWaitCursor = False
             My.Application.DoEvents()
         End Try
