@@ -213,6 +213,10 @@ Public Class dlgPlantStatus
         Catch ex As Exception
             modGlobal.ProcessError(ex, Me.Name, "ValidateDelete")
             Return (False)
+        Finally
+            If cnn.State Then
+                cnn.Close()
+            End If
         End Try
     End Function
 
@@ -231,6 +235,8 @@ Public Class dlgPlantStatus
             rsd = cmd.ExecuteReader
             rsd.Read()
             Dim intCount As Integer = CInt(rsd.Item("cnt"))
+            rsd.Close()
+            cnn.Close()
             Return intCount
         Catch ex As Exception
             modGlobal.ProcessError(ex, Me.Name, "CheckForUniqueID")
