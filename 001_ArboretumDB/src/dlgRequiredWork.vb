@@ -282,6 +282,7 @@ Public Class dlgRequiredWork
                 cnt = CInt(reader("cnt"))
 
                 reader.Close()
+                objConnection.Close()
 
                 ' Deleting is refused while any inspection still refers to this row.
                 If cnt > 0 Then
@@ -333,6 +334,8 @@ Public Class dlgRequiredWork
 
             cnt = CInt(reader("cnt"))
 
+            reader.Close()
+            objConnection.Close()
 
             Return cnt
 
@@ -368,6 +371,8 @@ Public Class dlgRequiredWork
 
             cnt = CInt(reader("cnt"))
 
+            reader.Close()
+            objConnection.Close()
 
             Return cnt
 
