@@ -266,6 +266,8 @@ Public Class dlgRiskAcceptability
             Call ProcessError(ex, Me.Name, "ValidateDelete")
             ValidateDelete = False
             Exit Function
+        Finally
+            If cnn.State Then cnn.Close()
         End Try
 
     End Function
@@ -292,6 +294,8 @@ Public Class dlgRiskAcceptability
             sdrRecord = cmd.ExecuteReader()
             sdrRecord.Read()
             intCnt = CType(sdrRecord("cnt"), Integer)
+            sdrRecord.Close()
+            cnn.Close()
 
             CheckForUniqueID = intCnt
 
