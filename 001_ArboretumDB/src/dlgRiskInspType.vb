@@ -275,6 +275,8 @@ Public Class dlgRiskInspType
     Catch ex As Exception
       ProcessError(ex, Me.Name, "ValidateDelete")
       Return False
+    Finally
+      If cnTemp.State <> ConnectionState.Closed Then cnTemp.Close()
     End Try
 
   End Function
@@ -303,11 +305,14 @@ Public Class dlgRiskInspType
       drTemp.Read()
 
       CheckForUniqueID = CInt(drTemp.Item("cnt"))
+      drTemp.Close()
 
     Catch ex As Exception
       ProcessError(ex, Me.Name, "CheckForUniqueID")
       If cnTemp.State <> ConnectionState.Closed Then cnTemp.Close()
       Return -1
+    Finally
+      If cnTemp.State <> ConnectionState.Closed Then cnTemp.Close()
     End Try
 
   End Function
