@@ -128,10 +128,10 @@ Public Class dlgSelectCommonNames
                 Me.grdData.Focus()
                 Me.txtExistingBotanicalName.Text = _BotanicalName
                 Me.txtExistingCommonName.Text = _CommonName
+            End If
 
-                If gblnDBReadOnly = True Then
-                    Me.fraAddNew.Enabled = False
-                End If
+            If gblnDBReadOnly = True Then
+                Me.fraAddNew.Enabled = False
             End If
             ' If an exception occurs before this point, both flags stay set and the filter
             ' handlers remain inactive.
