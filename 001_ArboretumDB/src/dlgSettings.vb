@@ -207,7 +207,7 @@ Public Class dlgSettings
         Try
             ' Closes any grid window opened by Show Grid. Errors are ignored, for example when it
             ' was never shown.
-            dlgUKGrid.Close()
+            If Not e.Cancel Then dlgUKGrid.Close()
         Catch e2 As Exception
         End Try
     End Sub
