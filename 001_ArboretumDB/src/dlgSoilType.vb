@@ -211,6 +211,8 @@ Public Class dlgSoilType
         Catch ex As Exception
             modGlobal.ProcessError(ex, Me.Name, "ValidateDelete")
             Return False
+        Finally
+            If conOpen.State <> ConnectionState.Closed Then conOpen.Close()
         End Try
 
     End Function
@@ -234,11 +236,15 @@ Public Class dlgSoilType
             command.Parameters.AddWithValue("@so_Name", Name)
             drdSystem = command.ExecuteReader
             drdSystem.Read()
-            Return drdSystem.Item("cnt")
+            Dim intCount As Integer = drdSystem.Item("cnt")
+            drdSystem.Close()
+            Return intCount
         Catch ex As Exception
             modGlobal.ProcessError(ex, Me.Name, "CheckForUniqueID")
             If conOpen.State <> ConnectionState.Closed Then conOpen.Close()
             Return -1
+        Finally
+            If conOpen.State <> ConnectionState.Closed Then conOpen.Close()
         End Try
     End Function
 
