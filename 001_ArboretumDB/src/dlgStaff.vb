@@ -215,6 +215,10 @@ Public Class dlgStaff
         Catch ex As Exception
             ProcessError(ex, Me.Name, "ValidateDelete")
             Return False
+        Finally
+            If cn.State <> ConnectionState.Closed Then
+                cn.Close()
+            End If
         End Try
     End Function
 
@@ -236,6 +240,8 @@ Public Class dlgStaff
             rs = cm.ExecuteReader()
             rs.Read()
             intCount = CInt(rs("cnt"))
+            rs.Close()
+            cn.Close()
             Return intCount
         Catch ex As Exception
             ProcessError(ex, Me.Name, "CheckForUniqueID")
