@@ -285,7 +285,10 @@ Public Class dlgTimeframe
             cmd.Parameters.AddWithValue("@Description", Text)
             drTimeframe = cmd.ExecuteReader()
             drTimeframe.Read()
-            Return CInt(drTimeframe.Item("cnt"))
+            Dim intCount As Integer = CInt(drTimeframe.Item("cnt"))
+            drTimeframe.Close()
+            cnn.Close()
+            Return intCount
         Catch ex As Exception
             ProcessError(ex, Me.Name, "CheckForUniqueID")
             If cnn.State <> ConnectionState.Closed Then
