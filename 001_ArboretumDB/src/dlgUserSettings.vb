@@ -17,18 +17,20 @@ Public Class dlgUserSettings
     End Function
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Try
+            ' The sizes are converted before the settings object is updated. If a size list
+            ' has no selection, CInt on its empty text throws, the dialog stays open, and no
+            ' field is changed.
+            Dim intMapCharSize As Integer = CInt(cboMapCharSize.Text)
+            Dim intIDSize As Integer = CInt(cboIDSize.Text)
             With gobjSettings
-                ' The settings object is updated before the sizes are converted. If a size list
-                ' has no selection, CInt on its empty text throws, the dialog stays open, and the
-                ' fields set above keep their new values.
                 .MapFile = txtFilename.Text
                 .MapChar = cboMapChar.Text
-                .MapCharSize = CInt(cboMapCharSize.Text)
+                .MapCharSize = intMapCharSize
                 ' The colour is stored as a signed ARGB integer that Color.FromArgb reads back on
                 ' load. For example, opaque red is &HFFFF0000, or -65536.
                 .MapCharColour = picColour.BackColor.ToArgb
                 .MapShowIDs = chkDisplayPlantIDs.Checked
-                .MapIDSize = CInt(cboIDSize.Text)
+                .MapIDSize = intIDSize
                 .MapShowRequiredWorkIDs = chkDisplayRequiredWorkCodes.Checked
                 .MapUseSecondaryID = chkUseSecondaryID.Checked
                 .ShowTimeframeSummary = chkShowTimeframeSummary.Checked
@@ -72,7 +74,7 @@ Public Class dlgUserSettings
 
     Private Sub dlgUserSettings_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strpath As String
-        Dim regMAKey As Microsoft.Win32.RegistryKey
+        Dim regMAKey As Microsoft.Win32.RegistryKey = Nothing
         Try
             Me.Icon = My.Resources.arboicon
             With gobjSettings
@@ -118,12 +120,14 @@ Public Class dlgUserSettings
             End If
         Catch ex As Exception
             ProcessError(ex, Me.Name, "dlgUserSettings_Load")
+        Finally
+            If Not IsNothing(regMAKey) Then regMAKey.Close()
         End Try
     End Sub
 
     Private Sub cmdSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSelect.Click
         Dim strDirectory, strFile As String
-        Dim regMAKey As Microsoft.Win32.RegistryKey
+        Dim regMAKey As Microsoft.Win32.RegistryKey = Nothing
         Try
             regMAKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\BelleRen\PT-MapLink", False)
             If IsNothing(regMAKey) Then
@@ -161,6 +165,8 @@ Public Class dlgUserSettings
             End With
         Catch ex As Exception
             ProcessError(ex, Me.Name, "cmdSelect_Click")
+        Finally
+            If Not IsNothing(regMAKey) Then regMAKey.Close()
         End Try
     End Sub
 
