@@ -235,6 +235,8 @@ Public Class dlgVegetationRegion
         Catch ex As Exception
             Call ProcessError(ex, Me.Name, "ValidateDelete")
             Return False
+        Finally
+            If myConnection.State <> ConnectionState.Closed Then myConnection.Close()
         End Try
     End Function
     ''' <summary>
@@ -258,6 +260,8 @@ Public Class dlgVegetationRegion
             dr.Read()
 
             cnt = CInt(dr("cnt"))
+            dr.Close()
+            myConnection.Close()
 
             Return cnt
 
