@@ -388,7 +388,7 @@ Public Class frmAgeClass
                 'Save file as excel
                 Dim fiExport As New System.IO.FileInfo(strOutput)
                 If fiExport.Exists Then fiExport.Delete()
-                Dim pck As New OfficeOpenXml.ExcelPackage(fiExport)
+                Using pck As New OfficeOpenXml.ExcelPackage(fiExport)
                 Dim ws As OfficeOpenXml.ExcelWorksheet = pck.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim objTextFormat As New OfficeOpenXml.ExcelTextFormat
                 ' Delimiter, qualifier and line end must match how objText was built above,
@@ -406,6 +406,7 @@ Public Class frmAgeClass
                 pck.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
 
                 pck.Save()
+                End Using
             Else
                 'save file as CSV
                 Dim objStream As New System.IO.FileStream(strOutput, IO.FileMode.Create, IO.FileAccess.Write)
