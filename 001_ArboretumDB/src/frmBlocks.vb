@@ -287,11 +287,10 @@ Public Class frmBlocks
 
                 'Locate current record on list
                 If grdData.Rows.Count > 0 Then
-                    ' Example: delete index 2 of 5 rows, leaving 4. Since 2 < 3, row 2 is
+                    ' Example: delete index 2 of 5 rows, leaving 4. Since 2 < 4, row 2 is
                     ' selected, which is the former row 3. Delete index 4 of 5: since 4 >= 4, the
-                    ' last row (3) is selected. When currIndex equals the new last index, the
-                    ' selection is left where the reload put it.
-                    If currIndex < grdData.Rows.Count - 1 Then
+                    ' last row (3) is selected.
+                    If currIndex < grdData.Rows.Count Then
                         grdData.CurrentCell = grdData.Rows(currIndex).Cells(1)
                     ElseIf currIndex >= grdData.Rows.Count Then
                         grdData.CurrentCell = grdData.Rows(grdData.Rows.Count - 1).Cells(1)
@@ -321,9 +320,10 @@ Public Class frmBlocks
                 VListBlockBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             Else
                 'User cancelled Edit
-                SetStatus(ListFormStatus.ListFormList)
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             grdData.Focus()
@@ -424,7 +424,7 @@ Public Class frmBlocks
                 If objFile.Exists Then
                     objFile.Delete()
                 End If
-                Dim objPackage As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage(objFile)
+                Using objPackage As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage(objFile)
                 ' The sheet is named from RegisteredUserFilename.
                 Dim objSheet As OfficeOpenXml.ExcelWorksheet = objPackage.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim objFormat As New OfficeOpenXml.ExcelTextFormat
@@ -444,6 +444,7 @@ Public Class frmBlocks
                 objPackage.Workbook.Properties.Comments = ""
                 objPackage.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 objPackage.Save()
+                End Using
 
             Else
 
@@ -498,8 +499,8 @@ Public Class frmBlocks
                     .AppendLine("           <tr>")
                     ' Cells 1 and 2 are Code and Name. The trailing &nbsp; keeps empty cells
                     ' drawn.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intRow).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intRow).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
 
