@@ -246,7 +246,7 @@ Public Class frmClimateZones
                 Me.PopulateGrid()
 
                 If Me.grdData.Rows.Count > 0 Then
-                    If rowIdx < (Me.grdData.Rows.Count - 1) Then
+                    If rowIdx < Me.grdData.Rows.Count Then
                         Me.grdData.CurrentCell = Me.grdData.Rows(rowIdx).Cells(1)
                     ElseIf rowIdx >= Me.grdData.Rows.Count Then
                         Me.grdData.CurrentCell = Me.grdData.Rows(Me.grdData.Rows.Count - 1).Cells(1)
@@ -275,6 +275,7 @@ Public Class frmClimateZones
                 Me.grdData.Refresh()
 
                 Me.PopulateGrid()
+                If Me.grdData.RowCount > 0 Then SetStatus(ListFormStatus.ListFormList)
             Else
                 SetStatus(ListFormStatus.ListFormList)
             End If
@@ -422,7 +423,7 @@ Public Class frmClimateZones
                 For i = 0 To Me.grdData.Rows.Count - 1
                     .AppendLine("           <tr>")
                     ' The "&nbsp;" keeps a cell with an empty name from collapsing.
-                    .AppendLine("               <td valign=""top"">" & Me.grdData.Rows(i).Cells(1).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(i).Cells(1).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
                 .AppendLine("       </table>")
