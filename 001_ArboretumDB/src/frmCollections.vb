@@ -248,7 +248,7 @@ Public Class frmCollections
                     ' place. If the last row was deleted, the new last row is selected instead.
                     ' For example, with 5 rows, deleting index 4 leaves 4 rows, and since 4 >= 4
                     ' row 3 is selected.
-                    If intCurrentRowIndex < grdData.Rows.Count - 1 Then
+                    If intCurrentRowIndex <= grdData.Rows.Count - 1 Then
                         'change the datagridview 'CurrentCell' to a cell of the required row
                         grdData.CurrentCell = grdData.Rows(intCurrentRowIndex).Cells(1)
                     ElseIf intCurrentRowIndex >= grdData.Rows.Count Then
@@ -375,7 +375,7 @@ Public Class frmCollections
                 If fi.Exists Then
                     fi.Delete()
                 End If
-                Dim pck As New OfficeOpenXml.ExcelPackage(fi)
+                Using pck As New OfficeOpenXml.ExcelPackage(fi)
                 Dim ws As OfficeOpenXml.ExcelWorksheet
                 ws = pck.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim format As New OfficeOpenXml.ExcelTextFormat
@@ -393,6 +393,7 @@ Public Class frmCollections
                 pck.Workbook.Properties.Comments = ""
                 pck.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 pck.Save()
+                End Using
             Else
                 'CSV export
                 Dim FileOutput As New IO.FileStream(strFilename, IO.FileMode.Create, System.IO.FileAccess.Write)
@@ -437,8 +438,8 @@ Public Class frmCollections
                     .AppendLine("           <tr>")
                     ' The &nbsp; keeps a cell with an empty value drawn with its border and
                     ' height.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intRow).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intRow).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
 
