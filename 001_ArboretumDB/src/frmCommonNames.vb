@@ -474,7 +474,7 @@ Public Class frmCommonNames
                 If msw.Exists Then
                     msw.Delete()
                 End If
-                Dim objXL As New OfficeOpenXml.ExcelPackage(msw)
+                Using objXL As New OfficeOpenXml.ExcelPackage(msw)
                 Dim objXLSheet As OfficeOpenXml.ExcelWorksheet
                 Dim eText As OfficeOpenXml.ExcelTextFormat
 
@@ -496,6 +496,7 @@ Public Class frmCommonNames
                 objXL.Workbook.Properties.Comments = ""
                 objXL.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 objXL.Save()
+                End Using
             Else
                 'Open File
                 Dim msw As New System.IO.FileStream(strMsg, System.IO.FileMode.Create, System.IO.FileAccess.Write)
