@@ -483,7 +483,7 @@ Public Class frmCondition
                 If excelFile.Exists Then
                     excelFile.Delete()
                 End If
-                Dim excelPkg As New OfficeOpenXml.ExcelPackage(excelFile)
+                Using excelPkg As New OfficeOpenXml.ExcelPackage(excelFile)
                 ' The worksheet is named after gobjSettings.RegisteredUserFilename.
                 Dim wksheet As OfficeOpenXml.ExcelWorksheet = excelPkg.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
 
@@ -508,6 +508,7 @@ Public Class frmCondition
                 '****************************************
 
                 excelPkg.Save()
+                End Using
 
             Else
                 ' create a FileStream object for the new document and a StreamWriter to write to it
