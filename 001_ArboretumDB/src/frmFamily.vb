@@ -211,7 +211,7 @@ Public Class frmFamily
                 grdData.Refresh()
                 PopulateGrid()
                 If grdData.Rows.Count > 0 Then
-                    If intInitialRow < grdData.Rows.Count - 1 Then
+                    If intInitialRow < grdData.Rows.Count Then
                         grdData.CurrentCell = grdData.Rows(intInitialRow).Cells(1)
                     ElseIf intInitialRow >= grdData.Rows.Count Then
                         grdData.CurrentCell = grdData.Rows(grdData.Rows.Count - 1).Cells(1)
@@ -233,6 +233,7 @@ Public Class frmFamily
                 VComboFamilyBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
+                SetStatus(ListFormStatus.ListFormList)
             Else
                 ' A cancelled add puts the buttons back to the list state.
                 SetStatus(ListFormStatus.ListFormList)
