@@ -301,12 +301,11 @@ Public Class frmGenera
                 PopulateGrid()
 
                 If grdData.Rows.Count > 0 Then
-                    ' i is the row index from before the delete. If i is below the new last index,
-                    ' the row that moved up into that position is selected. If i is past the end,
-                    ' the new last row is selected. For example, with 5 rows, deleting index 4
-                    ' leaves 4 rows and selects row 3. If i equals the new last index, the grid's
-                    ' own current cell is kept.
-                    If i < grdData.Rows.Count - 1 Then
+                    ' i is the row index from before the delete. If i is at or below the new last
+                    ' index, the row that moved up into that position is selected. If i is past the
+                    ' end, the new last row is selected. For example, with 5 rows, deleting index 4
+                    ' leaves 4 rows and selects row 3.
+                    If i <= grdData.Rows.Count - 1 Then
                         grdData.CurrentCell = grdData.Rows(i).Cells(1)
                     ElseIf i >= grdData.Rows.Count Then
                         grdData.CurrentCell = grdData.Rows(grdData.Rows.Count - 1).Cells(1)
@@ -389,9 +388,12 @@ Public Class frmGenera
 
                 ' FindStringExact ignores case. Any text that matches no family is blanked, so
                 ' Find treats it as no filter.
-                If .FindStringExact(.Text) = -1 Then
+                Dim intIndex As Integer = .FindStringExact(.Text)
+                If intIndex = -1 Then
                     .Text = ""
                     .SelectedItem = Nothing
+                Else
+                    .SelectedIndex = intIndex
                 End If
 
             End With
@@ -467,7 +469,7 @@ Public Class frmGenera
                 Dim fi As New FileInfo(strFile)
                 If fi.Exists Then fi.Delete()
 
-                Dim ep As New ExcelPackage(fi)
+                Using ep As New ExcelPackage(fi)
                 Dim ws As ExcelWorksheet = ep.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
 
                 Dim ef As New ExcelTextFormat
@@ -486,6 +488,7 @@ Public Class frmGenera
                 ep.Workbook.Properties.Comments = ""
                 ep.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 ep.Save()
+                End Using
 
             Else
 
