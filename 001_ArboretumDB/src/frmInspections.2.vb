@@ -535,13 +535,13 @@ Partial Public Class frmInspections
                 If (strTmp.Length = 2) Then
 
                     If (strTmp.Substring(1, 1) = "*") Then
-                        _Filter = _Filter & " and in_Category like '" & strTmp.Substring(0, 1) & "%'"
+                        _Filter = _Filter & " and in_Category like '" & strTmp.Substring(0, 1).Replace("'", "''") & "%'"
                     Else
-                        _Filter = _Filter & " and in_Category = '" & strTmp & "'"
+                        _Filter = _Filter & " and in_Category = '" & strTmp.Replace("'", "''") & "'"
 
                     End If
                 Else
-                        _Filter = _Filter & " and in_Category = '" & strTmp & "'"
+                        _Filter = _Filter & " and in_Category = '" & strTmp.Replace("'", "''") & "'"
 
                 End If
 
