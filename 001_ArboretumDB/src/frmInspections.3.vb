@@ -119,7 +119,7 @@ Partial Public Class frmInspections
                 ' and keeps index 1, which now holds the next record. Deleting index 4 leaves 4
                 ' rows, and the last row (index 3) is selected.
                 If grdData.Rows.Count > 0 Then
-                    If currentrow < grdData.Rows.Count - 1 Then
+                    If currentrow <= grdData.Rows.Count - 1 Then
                         If gobjSettings.ShowPlantNumberWithleadingZeroes Then
                             grdData.CurrentCell = grdData.Rows(currentrow).Cells(2)
                         Else
@@ -287,9 +287,9 @@ Partial Public Class frmInspections
                 For rowindex = 0 To grdData.Rows.Count - 1 Step 1
                     .AppendLine("           <tr>")
                     If gobjSettings.ShowPlantNumberWithleadingZeroes Then
-                        .AppendLine("               <td>" & Me.grdData.Rows(rowindex).Cells(2).Value.ToString & "</td>")
+                        .AppendLine("               <td>" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(rowindex).Cells(2).Value.ToString) & "</td>")
                     Else
-                        .AppendLine("               <td>" & Me.grdData.Rows(rowindex).Cells(3).Value.ToString & "</td>")
+                        .AppendLine("               <td>" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(rowindex).Cells(3).Value.ToString) & "</td>")
                     End If
                     For colindex = 4 To grdData.ColumnCount - 1 Step 1
                         FindString = "~" & Me.grdData.Columns(colindex).HeaderText & "~"
@@ -310,7 +310,7 @@ Partial Public Class frmInspections
                             ElseIf Me.grdData.Columns(colindex).HeaderText.Contains("Crown") And Me.grdData.Rows(rowindex).Cells(colindex).Value.ToString.Length > 0 Then
                                 .AppendLine("               <td>" & CDec(Me.grdData.Rows(rowindex).Cells(colindex).Value).ToString(gobjSettings.CrownDecimalPlacesMask) & "</td>")
                             Else
-                                .AppendLine("               <td>" & Me.grdData.Rows(rowindex).Cells(colindex).Value.ToString & "</td>")
+                                .AppendLine("               <td>" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(rowindex).Cells(colindex).Value.ToString) & "</td>")
                             End If
                         End If
                     Next
