@@ -173,6 +173,8 @@ Partial Public Class frmInspections
 
         Catch ex As Exception
             ProcessError(ex, Me.Name, "cmdPrint_Click")
+        Finally
+            cn.Dispose()
         End Try
 
 
