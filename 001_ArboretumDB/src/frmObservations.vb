@@ -437,7 +437,7 @@ Public Class frmObservations
                     fi.Delete()
                 End If
 
-                Dim package As New OfficeOpenXml.ExcelPackage(fi)
+                Using package As New OfficeOpenXml.ExcelPackage(fi)
                 Dim ws = package.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
 
                 Dim tf As New OfficeOpenXml.ExcelTextFormat
@@ -453,6 +453,7 @@ Public Class frmObservations
                 package.Workbook.Properties.Comments = ""
                 package.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 package.Save()
+                End Using
 
             Else
 
@@ -463,6 +464,8 @@ Public Class frmObservations
                 sw.Write(strData)
                 sw.Close()
             End If
+
+            SetStatus(If(Me.grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
 
             MessageBox.Show("Export of Observations Complete", My.Application.Info.Description,
                     MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
