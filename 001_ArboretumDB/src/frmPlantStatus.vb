@@ -522,7 +522,7 @@ Public Class frmPlantStatus
                 End If
                 ' The workbook is built by parsing the same CSV text. The delimiter, qualifier and
                 ' EOL below must match how sb was built, or the columns will split wrongly.
-                Dim pck As New OfficeOpenXml.ExcelPackage(fi)
+                Using pck As New OfficeOpenXml.ExcelPackage(fi)
                 ' The worksheet name comes from RegisteredUserFilename.
                 Dim ws As OfficeOpenXml.ExcelWorksheet = pck.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim format As New OfficeOpenXml.ExcelTextFormat()
@@ -537,6 +537,7 @@ Public Class frmPlantStatus
                 pck.Workbook.Properties.Comments = ""
                 pck.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 pck.Save()
+                End Using
 
             Else
 
