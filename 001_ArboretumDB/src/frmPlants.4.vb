@@ -47,7 +47,7 @@ Partial Public Class frmPlants
                     ' Find.
                     If grdData.Rows.Count > 0 Then
                         'it would be nice to put the focus back in the nearest available record
-                        If intCurrentRow < grdData.Rows.Count - 1 Then
+                        If intCurrentRow <= grdData.Rows.Count - 1 Then
                             ' Column 1 is used when leading zeroes are shown and column 5
                             ' otherwise. cmdInspections_Click picks the same pair by the names
                             ' Plant_Ref_Sorted and Plant_Ref.
@@ -177,7 +177,7 @@ Partial Public Class frmPlants
 
 
             'inspection form
-            For Each objform As Form In Me.MdiChildren
+            For Each objform As Form In Me.ParentForm.MdiChildren
                 If objform.Name = "frmInspections" Then
                     objform.Focus()
                 End If
@@ -269,6 +269,7 @@ Partial Public Class frmPlants
         Catch ex As Exception
 
             ProcessError(ex, Me.Name, "cmdPrint_Click")
+            Exit Sub
 
         Finally
 
@@ -396,6 +397,7 @@ Partial Public Class frmPlants
         Catch ex As Exception
 
             ProcessError(ex, Me.Name, "cmdExport_Click")
+            Exit Sub
 
         Finally
 
@@ -523,7 +525,7 @@ Partial Public Class frmPlants
                     fi.Delete()
                 End If
 
-                Dim pck As ExcelPackage = New ExcelPackage(fi)
+                Using pck As ExcelPackage = New ExcelPackage(fi)
 
                 ' The worksheet takes its name from RegisteredUserFilename.
                 Dim ws As ExcelWorksheet = pck.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
@@ -544,6 +546,7 @@ Partial Public Class frmPlants
                 pck.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
 
                 pck.Save()
+                End Using
 
             Else
                 'open as a new file using a stream writer
