@@ -59,7 +59,7 @@ Partial Public Class frmPlants
                 Dim blnInspectionWindowNeeded As Boolean = True
                 ' Reuses an inspections window that is already open instead of creating a second
                 ' one.
-                For Each frm As Form In Me.MdiChildren
+                For Each frm As Form In Me.ParentForm.MdiChildren
                     If frm.Name = "frmInspections" Then
                         blnInspectionWindowNeeded = False
                         Dim objInspections As frmInspections = DirectCast(frm, frmInspections)
@@ -120,8 +120,8 @@ Partial Public Class frmPlants
         SetStatus(ListFormStatus.ListFormLocked)
         Me.UseWaitCursor = True
 
+        Dim objRegKey As Microsoft.Win32.RegistryKey = Nothing
         Try
-            Dim objRegKey As Microsoft.Win32.RegistryKey
             ' Opened read-only; a missing key means the mapping tool is not installed.
             objRegKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\BelleRen\PT-MapLink", False)
             If IsNothing(objRegKey) Then
@@ -167,6 +167,9 @@ Partial Public Class frmPlants
         Catch ex As Exception
             ProcessError(ex, Me.Name, "cmdMap_Click")
         Finally
+            If objRegKey IsNot Nothing Then
+                objRegKey.Close()
+            End If
             SetStatus(ListFormStatus.ListFormList)
             Me.UseWaitCursor = False
             My.Application.DoEvents()
@@ -208,6 +211,7 @@ Partial Public Class frmPlants
         ' 2.  Export the data to the table
         '---------------------------------------------------
         Dim objConnection As New OleDbConnection(gstrConnectionString)
+        Dim xlsPackage As ExcelPackage = Nothing
 
         Try
             Dim strSQL As String
@@ -285,8 +289,8 @@ Partial Public Class frmPlants
                                 strGPSCoordinates = strGPSCoordinates & """" & objOSGB.Easting & """" & ","
                                 strGPSCoordinates = strGPSCoordinates & """" & objOSGB.Northing & """" & ","
                             Else
-                                strGPSCoordinates = strGPSCoordinates & """'" & ","
-                                strGPSCoordinates = strGPSCoordinates & """'" & ","
+                                strGPSCoordinates = strGPSCoordinates & """" & """" & ","
+                                strGPSCoordinates = strGPSCoordinates & """" & """" & ","
                             End If
                         ElseIf strColName = "pi_picture" Then
                             strGPSCoordinates = strGPSCoordinates & """" & grdData.Rows(intRow).Cells(intCol).Value.ToString.Replace("""", """""") & """" & ","
@@ -366,7 +370,7 @@ Partial Public Class frmPlants
             ' 3.  The write the data to an Excel worksheet
 
             Dim ArboretumLinkFile As New FileInfo(strTempLinkFile)
-            Dim xlsPackage = New ExcelPackage(ArboretumLinkFile)
+            xlsPackage = New ExcelPackage(ArboretumLinkFile)
             Dim xlsWorksheet = xlsPackage.Workbook.Worksheets.Add("MapLink")
 
             Dim Format As New ExcelTextFormat()
@@ -392,6 +396,9 @@ Partial Public Class frmPlants
         Catch ex As Exception
             ProcessError(ex, Me.Name, "MapLink")
         Finally
+            If xlsPackage IsNot Nothing Then
+                xlsPackage.Dispose()
+            End If
             If objConnection.State <> ConnectionState.Closed Then
                 objConnection.Close()
             End If
