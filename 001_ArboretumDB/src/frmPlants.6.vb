@@ -20,8 +20,8 @@ Partial Public Class frmPlants
         Dim fs As FileStream
         Dim objCSV_File As StreamWriter
         Dim objSB As StringBuilder
-        Dim conData As OleDb.OleDbConnection
-        Dim rdData As OleDb.OleDbDataReader
+        Dim conData As OleDb.OleDbConnection = Nothing
+        Dim rdData As OleDb.OleDbDataReader = Nothing
         Dim strSQL As String
         Dim cmd As OleDb.OleDbCommand
         Dim p As OleDb.OleDbParameter
@@ -121,7 +121,7 @@ Partial Public Class frmPlants
                     Else
                         strRef = strRef.Replace(" - " & rdData("pl_PlantCode").ToString & "/" & rdData("pl_PlantSubCode").ToString, "")
                     End If
-                    objSB.Append("""" & strRef & """" & ",")
+                    objSB.Append("""" & strRef.Replace("""", """""") & """" & ",")
 
                     objSB.Append(rdData("pl_PlantCode").ToString & ",")
                     ' Quoted text fields double any embedded quote, as CSV requires: a"b is
@@ -261,6 +261,12 @@ Partial Public Class frmPlants
             ' Errors are reported under the name cmdExport_Click.
             ProcessError(ex, Me.Name, "cmdExport_Click")
         Finally
+            If rdData IsNot Nothing Then
+                rdData.Close()
+            End If
+            If conData IsNot Nothing Then
+                conData.Close()
+            End If
             SetStatus(blnWasEditable)
             Me.UseWaitCursor = False
             ' Lets the form repaint so the wait cursor clears at once.
@@ -285,6 +291,9 @@ Partial Public Class frmPlants
     ''' </summary>
     Private Sub grdData_KeyUp(sender As Object, e As KeyEventArgs) Handles grdData.KeyUp
         With grdData
+            If .RowCount = 0 Then
+                Exit Sub
+            End If
             If e.KeyCode = Keys.Home Then
                 If gobjSettings.ShowPlantNumberWithleadingZeroes Then
                     .CurrentCell = .Rows(0).Cells(1)
