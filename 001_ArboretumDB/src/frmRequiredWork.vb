@@ -333,9 +333,13 @@ Public Class frmRequiredWork
                 grdData.Refresh()
                 PopulateGrid()
             Else
-                ' The cancel path only restores the list status. The loop below still tries to
-                ' reposition.
-                SetStatus(ListFormStatus.ListFormList)
+                ' The cancel path restores the status that matches the rows shown. The loop below
+                ' still tries to reposition.
+                If grdData.RowCount > 0 Then
+                    SetStatus(ListFormStatus.ListFormList)
+                Else
+                    SetStatus(ListFormStatus.ListFormInitial)
+                End If
             End If
 
             'reposition on record that has been added
@@ -425,12 +429,12 @@ Public Class frmRequiredWork
                 strOutput.Append(vbCrLf)
             Next
 
-            ' The extension test is case-sensitive, so a name ending in .XLSX takes the CSV
+            ' The extension test ignores case, so a name ending in .XLSX takes the Excel
             ' branch.
-            If strReportFile.EndsWith("xlsx") Then
+            If strReportFile.EndsWith("xlsx", System.StringComparison.OrdinalIgnoreCase) Then
                 Dim fi As New System.IO.FileInfo(strReportFile)
                 If fi.Exists Then fi.Delete()
-                Dim xlp As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage(fi)
+                Using xlp As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage(fi)
                 ' The worksheet and the Company property both take their name from the registered
                 ' user filename.
                 Dim xls As OfficeOpenXml.ExcelWorksheet = xlp.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
@@ -447,6 +451,7 @@ Public Class frmRequiredWork
                 xlp.Workbook.Properties.Comments = ""
                 xlp.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 xlp.Save()
+                End Using
             Else
                 'write to output file
                 Dim objFileStream As New System.IO.FileStream(strReportFile, System.IO.FileMode.Create, System.IO.FileAccess.Write)
@@ -494,8 +499,8 @@ Public Class frmRequiredWork
                     .AppendLine("           <tr>")
                     ' Cells(1) and Cells(2) are the Code and Description columns by position, so
                     ' this relies on the column order ID, Code, Description.
-                    .AppendLine("               <td valign=" & Chr(34) & "top" & Chr(34) & ">" & grdData.Rows(i).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=" & Chr(34) & "top" & Chr(34) & ">" & grdData.Rows(i).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=" & Chr(34) & "top" & Chr(34) & ">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(i).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=" & Chr(34) & "top" & Chr(34) & ">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(i).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
                 .AppendLine("       </table>")
