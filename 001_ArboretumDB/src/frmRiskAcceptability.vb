@@ -334,7 +334,7 @@ Public Class frmRiskAcceptability
                     ' index 2 leaves 4 rows and selects index 2, the former next row. Deleting
                     ' index 4 leaves 4 rows, and since 4 >= 4 the new last row, index 3, is
                     ' selected.
-                    If i < grdData.Rows.Count - 1 Then
+                    If i <= grdData.Rows.Count - 1 Then
                         grdData.CurrentCell = grdData.Rows.Item(i).Cells(1)
                     ElseIf i >= grdData.Rows.Count Then
                         grdData.CurrentCell = grdData.Rows.Item(grdData.Rows.Count - 1).Cells(1)
@@ -487,13 +487,13 @@ Public Class frmRiskAcceptability
             Next iRow
 
             ' Save
-            If strFilename.EndsWith("xlsx") Then
+            If strFilename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 ' make xlsx file
                 Dim fi As New System.IO.FileInfo(strFilename)
                 If fi.Exists Then
                     fi.Delete()
                 End If
-                Dim p As New OfficeOpenXml.ExcelPackage(fi)
+                Using p As New OfficeOpenXml.ExcelPackage(fi)
 
                 ' add worksheet
                 Dim ws As OfficeOpenXml.ExcelWorksheet
@@ -521,6 +521,7 @@ Public Class frmRiskAcceptability
 
                 ' save
                 p.Save()
+                End Using
             Else ' CSV
                 'output stringbuilder contents to file
                 Dim fs As New System.IO.FileStream(strFilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
@@ -575,8 +576,8 @@ Public Class frmRiskAcceptability
                     .AppendLine("           <tr>")
                     ' Cells 1 and 2 are Code and Description. The trailing &nbsp; keeps a cell
                     ' with an empty value from collapsing in the table.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(i).Cells.Item(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(i).Cells.Item(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(i).Cells.Item(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(i).Cells.Item(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
 
