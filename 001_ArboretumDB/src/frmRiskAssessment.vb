@@ -327,7 +327,7 @@ Public Class frmRiskAssessment
 
             ' The clicked header's glyph records the current direction and is flipped. The data is
             ' always sorted by Plant_Ref_Sorted.
-            If e.ColumnIndex = 1 Or e.ColumnIndex = 5 Then
+            If e.ColumnIndex = 1 Or e.ColumnIndex = 2 Then
                 If grdData.Columns.Item(e.ColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.Ascending Then
                     grdData.Sort(grdData.Columns.Item("Plant_Ref_Sorted"), System.ComponentModel.ListSortDirection.Descending)
                     grdData.Columns.Item(e.ColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.Descending
@@ -723,12 +723,12 @@ Public Class frmRiskAssessment
             Exit Sub
         End If
         Dim ML_Folder As String = ""
+        Dim regKey As Microsoft.Win32.RegistryKey = Nothing
         ' Locked outside Try. The Finally always sets ListFormList, including after each Exit Sub
         ' below.
         SetStatus(modGlobal.ListFormStatus.ListFormLocked)
         Me.UseWaitCursor = True
         Try
-            Dim regKey As Microsoft.Win32.RegistryKey
             ' Opened read-only. A missing key means the mapping tool is not installed.
             regKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\BelleRen\PT-MapLink", False)
             If IsNothing(regKey) Then
@@ -755,6 +755,7 @@ Public Class frmRiskAssessment
         Catch ex As Exception
             ProcessError(ex, Me.Name, "cmdMap_Click")
         Finally
+            If regKey IsNot Nothing Then regKey.Close()
             SetStatus(modGlobal.ListFormStatus.ListFormList)
             Me.UseWaitCursor = False
             My.Application.DoEvents()
