@@ -330,7 +330,7 @@ Public Class frmRiskInspType
                 'Set the focus on the previous row
                 If grdData.Rows.Count > 0 Then
                     'Check if we were not on the last row
-                    If intCurrentRow < (grdData.Rows.Count - 1) Then
+                    If intCurrentRow < grdData.Rows.Count Then
                         ' For example, with 5 rows and index 2 deleted, 4 rows remain and index 2
                         ' now holds the old row 3. If the last row (index 4) was deleted, the next
                         ' branch selects the new last row, index 3.
@@ -382,8 +382,10 @@ Public Class frmRiskInspType
 
                 'Fill list to the grid
                 PopulateGrid()
-            Else
+            ElseIf grdData.RowCount > 0 Then
                 SetStatus(ListFormStatus.ListFormList)
+            Else
+                SetStatus(ListFormStatus.ListFormInitial)
             End If
 
             ' 13/12/2011 TTD 546, 427
@@ -431,8 +433,8 @@ Public Class frmRiskInspType
         Dim s As StringBuilder
         Dim lngLoop As Integer
         Dim intColumn As Integer
-        Dim fs As FileStream
-        Dim w As StreamWriter
+        Dim fs As FileStream = Nothing
+        Dim w As StreamWriter = Nothing
         Dim strFilename As String
 
 
@@ -508,7 +510,7 @@ Public Class frmRiskInspType
                 If (fi.Exists) Then
                     fi.Delete()
                 End If
-                Dim pck As New OfficeOpenXml.ExcelPackage(fi)
+                Using pck As New OfficeOpenXml.ExcelPackage(fi)
                 Dim ws As OfficeOpenXml.ExcelWorksheet = pck.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim format As New OfficeOpenXml.ExcelTextFormat
                 format.Delimiter = ","c
@@ -527,6 +529,7 @@ Public Class frmRiskInspType
                 pck.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
 
                 pck.Save()
+                End Using
             Else
                 'Export to CSV
                 fs = New FileStream(strFilename, FileMode.Create, FileAccess.Write)
@@ -545,6 +548,10 @@ Public Class frmRiskInspType
             ProcessError(ex, Me.Name, "cmdExport_Click")
             Exit Sub
         Finally
+            'Make sure any output stream is closed
+            If w IsNot Nothing Then w.Close()
+            If fs IsNot Nothing Then fs.Close()
+
             'Make sure we remove the wait cursor
             SetStatus(ListFormStatus.ListFormList)
 
