@@ -716,7 +716,7 @@ Public Class frmSchedule
                 If myWF.Exists Then
                     myWF.Delete()
                 End If
-                Dim myWorksheetPackage As ExcelPackage = New ExcelPackage(myWF)
+                Using myWorksheetPackage As ExcelPackage = New ExcelPackage(myWF)
                 ' The sheet is named from RegisteredUserFilename.
                 Dim myWorkSheet As ExcelWorksheet = myWorksheetPackage.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim myTextFormat As ExcelTextFormat = New ExcelTextFormat
@@ -731,6 +731,7 @@ Public Class frmSchedule
                 myWorksheetPackage.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
 
                 myWorksheetPackage.Save()
+                End Using
             Else
 
                 Dim objFileStream As System.IO.FileStream = New FileStream( _
@@ -780,7 +781,7 @@ Public Class frmSchedule
 
             ' Each missing piece below does its own status and cursor reset, since this method has
             ' no Finally block. MapLink's Finally restores them once the tool is started.
-            Dim objRegKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\BelleRen\PT-MapLink", False)
+            Using objRegKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\BelleRen\PT-MapLink", False)
 
             If IsNothing(objRegKey) Then
                 MessageBox.Show("This option is only available if PT-MapLink is installed on your computer." & vbNewLine & _
@@ -850,6 +851,8 @@ Public Class frmSchedule
 
             End If
 
+            End Using
+
             MapLink(ML_Folder)
 
         Catch ex As Exception
@@ -882,6 +885,8 @@ Public Class frmSchedule
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Warning, _
                                 MessageBoxDefaultButton.Button1)
+                SetStatus(ListFormStatus.ListFormList)
+                Me.UseWaitCursor = False
                 Exit Sub
             End If
 
@@ -951,8 +956,8 @@ Public Class frmSchedule
                         strExport.Append("""" & objOSGB.Easting & """,")
                         strExport.Append("""" & objOSGB.Northing & """,")
                     Else
-                        strExport.Append("""',")
-                        strExport.Append("""',")
+                        strExport.Append(""""",")
+                        strExport.Append(""""",")
                     End If
 
                     strExport.Append(vbNewLine)
@@ -964,7 +969,7 @@ Public Class frmSchedule
             'write to file
             Dim strData As String = strExport.ToString
             Dim myWSData As New System.IO.FileInfo(ML_Filename)
-            Dim myExcelpackage As New ExcelPackage(myWSData)
+            Using myExcelpackage As New ExcelPackage(myWSData)
             ' Add a new worksheet to the empty workbook
             Dim myWorkSheet As ExcelWorksheet = myExcelpackage.Workbook.Worksheets.Add("MapLink")
             Dim myTextFormat As ExcelTextFormat = New ExcelTextFormat
@@ -976,6 +981,7 @@ Public Class frmSchedule
             myExcelpackage.Workbook.Properties.Title = "MapLink"
             myExcelpackage.Workbook.Properties.Author = "ArboretumDB"
             myExcelpackage.Save()
+            End Using
 
             ' The whole name is quoted so it reaches the tool as one argument.
             Process.Start(ML_Folder & "PT-MapLink.exe", """ArboretumDB Work Schedule Link""")
