@@ -257,7 +257,7 @@ Public Class frmSoilTypes
 
                 If grdData.Rows.Count > 0 Then
                     ' if its not the last row in the grid then just move up 1
-                    If indx < grdData.Rows.Count - 1 Then
+                    If indx <= grdData.Rows.Count - 1 Then
                         grdData.CurrentCell = grdData.Rows(indx).Cells(1)
                     Else
                         If indx >= grdData.Rows.Count Then
@@ -287,9 +287,13 @@ Public Class frmSoilTypes
                 grdData.Refresh()
                 PopulateGrid()
             Else
-                ' Cancelling an add leaves the grid as it was, but it still restores list status
-                ' and its enabled buttons.
-                SetStatus(ListFormStatus.ListFormList)
+                ' Cancelling an add leaves the grid as it was, but it still restores the status
+                ' and enabled buttons that match what the grid holds.
+                If grdData.RowCount > 0 Then
+                    SetStatus(ListFormStatus.ListFormList)
+                Else
+                    SetStatus(ListFormStatus.ListFormInitial)
+                End If
             End If
 
             ' Find and display the new record
@@ -372,7 +376,7 @@ Public Class frmSoilTypes
                 Dim xlFile As New FileInfo(filename)
                 If xlFile.Exists Then xlFile.Delete()
 
-                Dim package As New ExcelPackage(xlFile)
+                Using package As New ExcelPackage(xlFile)
 
                 Dim worksheet As ExcelWorksheet = package.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
 
@@ -391,6 +395,7 @@ Public Class frmSoilTypes
                 package.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
 
                 package.Save()
+                End Using
 
             Else
                 Dim fs As New FileStream(filename, FileMode.Create, FileAccess.Write)
