@@ -236,7 +236,7 @@ Public Class frmStaff
                     ' index 2 leaves 4 rows, and index 2 now holds the old fourth record. Deleting
                     ' index 4 leaves 4 rows, so index 4 >= 4 and the caret moves to the last row,
                     ' index 3.
-                    If intRowIndex < grdData.Rows.Count - 1 Then
+                    If intRowIndex < grdData.Rows.Count Then
                         grdData.CurrentCell = grdData.Rows(intRowIndex).Cells(1)
                     ElseIf intRowIndex >= grdData.Rows.Count Then
                         grdData.CurrentCell = grdData.Rows(grdData.Rows.Count - 1).Cells(1)
@@ -264,7 +264,7 @@ Public Class frmStaff
                 grdData.Refresh()
                 PopulateGrid()
             Else
-                SetStatus(ListFormStatus.ListFormList)
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             grdData.Focus()
@@ -339,7 +339,7 @@ Public Class frmStaff
                 If xlFile.Exists Then
                     xlFile.Delete()
                 End If
-                Dim pkg As New OfficeOpenXml.ExcelPackage(xlFile)
+                Using pkg As New OfficeOpenXml.ExcelPackage(xlFile)
                 ' The worksheet is named from the registered user setting.
                 Dim ws As ExcelWorksheet = pkg.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim textFormat As New ExcelTextFormat()
@@ -355,13 +355,16 @@ Public Class frmStaff
                 pkg.Workbook.Properties.Comments = ""
                 pkg.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 pkg.Save()
+                End Using
 
             Else
-                Dim ioStream As New IO.FileStream(strFilename, IO.FileMode.Create, IO.FileAccess.Write)
+                Using ioStream As New IO.FileStream(strFilename, IO.FileMode.Create, IO.FileAccess.Write)
                 ' Code page 0 selects the system default ANSI encoding, not UTF-8.
-                Dim FileUTFWriter As New IO.StreamWriter(ioStream, System.Text.Encoding.GetEncoding(0))
+                Using FileUTFWriter As New IO.StreamWriter(ioStream, System.Text.Encoding.GetEncoding(0))
                 FileUTFWriter.Write(strData.ToString)
                 FileUTFWriter.Close()
+                End Using
+                End Using
             End If
             MessageBox.Show("Export Complete", My.Application.Info.Description, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
