@@ -542,12 +542,12 @@ Public Class frmTimeframe
             Next
 
             'Save the file according to the type
-            If strFilename.EndsWith("xlsx") Then
+            If strFilename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim fi As New FileInfo(strFilename)
                 If fi.Exists Then
                     fi.Delete()
                 End If
-                Dim pck As New ExcelPackage(fi)
+                Using pck As New ExcelPackage(fi)
                 ' The worksheet takes its name from RegisteredUserFilename.
                 Dim ws As ExcelWorksheet = pck.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim txtF As New ExcelTextFormat()
@@ -563,6 +563,7 @@ Public Class frmTimeframe
                 pck.Workbook.Properties.Comments = ""
                 pck.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 pck.Save()
+                End Using
             Else
                 Dim objFilestream As New FileStream(strFilename, FileMode.Create, FileAccess.Write)
                 ' GetEncoding(0) gives the system default ANSI code page on .NET Framework, so
