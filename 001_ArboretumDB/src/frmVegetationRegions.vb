@@ -361,6 +361,7 @@ Public Class frmVegetationRegions
                 VListVegetationRegionBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
+                If grdData.RowCount > 0 Then SetStatus(ListFormStatus.ListFormList)
             Else
                 ' On cancel the buttons are reset to the list state.
                 SetStatus(ListFormStatus.ListFormList)
@@ -449,8 +450,8 @@ Public Class frmVegetationRegions
                 myString.Append(vbNewLine)
             Next
 
-            ' The test is case-sensitive, so a name ending ".XLSX" is written as CSV.
-            If strFilename.EndsWith("xlsx") Then
+            ' The test ignores case, so a name ending ".XLSX" is also written as xlsx.
+            If strFilename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 ' Save as XLSX
                 Dim strmChanges As New System.IO.FileInfo(strFilename)
                 If strmChanges.Exists Then strmChanges.Delete()
@@ -458,7 +459,7 @@ Public Class frmVegetationRegions
                 ' The xlsx file is built from the same CSV text. The format below must match how
                 ' myString was built: comma delimiter, double-quote qualifier and vbNewLine line
                 ' ends.
-                Dim pkg As New OfficeOpenXml.ExcelPackage(strmChanges)
+                Using pkg As New OfficeOpenXml.ExcelPackage(strmChanges)
 
                 ' Add a new worksheet to the empty workbook
                 Dim wks = pkg.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
@@ -481,6 +482,7 @@ Public Class frmVegetationRegions
 
                 ' Save the workbook to the file.
                 pkg.Save()
+                End Using
             Else
                 ' FileMode.Create truncates any existing file.
                 Dim BinaryStream As New System.IO.FileStream(strFilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
