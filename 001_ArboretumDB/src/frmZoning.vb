@@ -251,8 +251,12 @@ Public Class frmZoning
                 grdData.Refresh()
                 Call PopulateGrid()
             Else
-                ' A cancelled add leaves the list as it was and only restores the List status.
-                Call SetStatus(ListFormStatus.ListFormList)
+                ' A cancelled add leaves the list as it was and sets the status from the row count.
+                If grdData.RowCount > 0 Then
+                    Call SetStatus(ListFormStatus.ListFormList)
+                Else
+                    Call SetStatus(ListFormStatus.ListFormInitial)
+                End If
             End If
 
             grdData.Focus()
