@@ -133,7 +133,7 @@ Partial Public Class mdiMain
             Dim xVersion As Version = My.Application.Info.Version
             ' Detirmine if the database implements functionality beyond the version of the current program 
             If strVer.GetUpperBound(0) < 3 Then
-                bDBNewer = True
+                bDBNewer = False
             Else
                 If xVersion.Major < CInt(strVer(0)) Then
                     bDBNewer = True
