@@ -298,6 +298,7 @@ Partial Public Class mdiMain
                 Dim action As New OleDbCommand("Select count(*) from v_Table_Settings", conn)
                 Dim adp As OleDbDataReader
                 adp = action.ExecuteReader
+                adp.Close()
                 ' se_ID=-1 is meant to match no row and the column is set to itself, so no data
                 ' changes. The statement still needs write access, so Jet rejects it on a
                 ' read-only file or share.
