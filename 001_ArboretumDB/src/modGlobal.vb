@@ -377,7 +377,9 @@ Module modGlobal
         ' digits after the decimal point have been truncated.
 
         If IsNumeric(Value) Then
-            If CInt(Value).ToString.Length = Value.Length Then
+            Dim intValue As Integer
+            If Not Integer.TryParse(Value, intValue) Then Return False
+            If intValue.ToString.Length = Value.Length Then
                 Return True
             Else
                 Return False
@@ -462,7 +464,7 @@ Module modGlobal
             strXML.AppendLine("    <GeographicalData>Ordnance</GeographicalData>")
             strXML.AppendLine("    <SourceType>Excel</SourceType>")
             strXML.AppendLine("    <ObjectType>Marker</ObjectType>")
-            strXML.AppendLine("    <SourcePath>" + DatabaseFilename + "</SourcePath>") 'put DatabaseFilename
+            strXML.AppendLine("    <SourcePath>" + System.Security.SecurityElement.Escape(DatabaseFilename) + "</SourcePath>") 'put DatabaseFilename
             strXML.AppendLine("    <PictureFields>")
             strXML.AppendLine("    </PictureFields>")
             strXML.AppendLine("    <DocumentFields />")
@@ -494,7 +496,7 @@ Module modGlobal
             strXML.AppendLine("")
             strXML.AppendLine("  <MapLink Id=""d9917974-807f-433b-8255-989355e7c824"" Name=""ArboretumDB Risk Assessment Link"">")
             strXML.AppendLine("    <Coordinates>OS</Coordinates>")
-            strXML.AppendLine("    <MapFilePath>" + MapFilename + "</MapFilePath>") 'put MapFilename here
+            strXML.AppendLine("    <MapFilePath>" + System.Security.SecurityElement.Escape(MapFilename) + "</MapFilePath>") 'put MapFilename here
             strXML.AppendLine("    <DataSourceLinks>")
             strXML.AppendLine("      <DataSourceLink>")
             ' This must equal the DataSource Id above, since it is what ties the marker layer to
@@ -615,7 +617,7 @@ Module modGlobal
             strXML.AppendLine("    <GeographicalData>Ordnance</GeographicalData>")
             strXML.AppendLine("    <SourceType>Excel</SourceType>")
             strXML.AppendLine("    <ObjectType>Marker</ObjectType>")
-            strXML.AppendLine("    <SourcePath>" + DatabaseFilename + "</SourcePath>") 'put DatabaseFilename 
+            strXML.AppendLine("    <SourcePath>" + System.Security.SecurityElement.Escape(DatabaseFilename) + "</SourcePath>") 'put DatabaseFilename 
             strXML.AppendLine("    <PictureFields />")
             strXML.AppendLine("    <DocumentFields />")
             strXML.AppendLine("  </DataSource>")
@@ -643,7 +645,7 @@ Module modGlobal
             strXML.AppendLine("")
             strXML.AppendLine("  <MapLink Id=""d9917974-807f-433b-8255-989355e7c824"" Name=""ArboretumDB Work Schedule Link"">")
             strXML.AppendLine("    <Coordinates>OS</Coordinates>")
-            strXML.AppendLine("    <MapFilePath>" + MapFilename + "</MapFilePath>") 'put MapFilename here
+            strXML.AppendLine("    <MapFilePath>" + System.Security.SecurityElement.Escape(MapFilename) + "</MapFilePath>") 'put MapFilename here
             strXML.AppendLine("    <DataSourceLinks>")
             strXML.AppendLine("      <DataSourceLink>")
             strXML.AppendLine("        <DataSourceId>d9917974-807f-433b-8255-989355e7c824</DataSourceId>")
