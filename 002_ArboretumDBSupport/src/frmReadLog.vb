@@ -29,6 +29,9 @@ Public Class frmReadLog
                 Exit For      'Break the loop
             End If
         Next
+        For Each log As EventLog In el
+            log.Dispose()
+        Next
     End Sub
 
     Private Sub frmReadLog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
