@@ -152,14 +152,17 @@ Public Class frmSupport
             End If
 
             Dim BackupFile As ZipFile = ZipFile.Create(BackupFileName)
-            ' Add only stages the file. Nothing is written to the archive until CommitUpdate.
-            BackupFile.BeginUpdate()
-            ' Stripping the database folder stores the entry as the bare file name, so restore
-            ' finds it at the top level of the extract folder.
-            BackupFile.NameTransform = New ZipNameTransform(My.Computer.FileSystem.GetFileInfo(DatabasePath).DirectoryName)
-            BackupFile.Add(DatabasePath)
-            BackupFile.CommitUpdate()
-            BackupFile.Close()
+            Try
+                ' Add only stages the file. Nothing is written to the archive until CommitUpdate.
+                BackupFile.BeginUpdate()
+                ' Stripping the database folder stores the entry as the bare file name, so restore
+                ' finds it at the top level of the extract folder.
+                BackupFile.NameTransform = New ZipNameTransform(My.Computer.FileSystem.GetFileInfo(DatabasePath).DirectoryName)
+                BackupFile.Add(DatabasePath)
+                BackupFile.CommitUpdate()
+            Finally
+                BackupFile.Close()
+            End Try
 
             UseWaitCursor = False
 
@@ -250,6 +253,7 @@ Public Class frmSupport
             badList = My.Computer.FileSystem.GetFiles(TempPath & "\arboretumdb", FileIO.SearchOption.SearchTopLevelOnly, "*.mdb")
             If badList.Count <> 1 Then
                 MessageBox.Show("too many databases in the zip file")
+                Exit Sub
             End If
 
             Dim BackupDatabase As String = badList(0)
