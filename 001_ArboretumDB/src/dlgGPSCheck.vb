@@ -143,7 +143,7 @@ Public Class dlgGPSCheck
                 Next
             End With
 
-            If mstrFile.EndsWith("xlsx") Then
+            If mstrFile.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 ' excel export
                 Dim f As New FileInfo(mstrFile)
                 If f.Exists Then

@@ -101,10 +101,10 @@ Public Class dlgPlantSummary
             ' therefore assumes the grid keeps its two columns, Name and Count.
             For intRowIndex = 0 To Me.grdData.Rows.Count - 1
                 For intColumnIndex = 0 To Me.grdData.ColumnCount - 1
-                    ' Any file name not ending in lowercase "xlsx" takes the CSV path, both here
+                    ' Any file name not ending in "xlsx" takes the CSV path, both here
                     ' and when the file is written below. In both formats, embedded quotes are
                     ' doubled so that each value stays one quoted field.
-                    If strFileName.EndsWith("xlsx") Then
+                    If strFileName.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                         strValue = Me.grdData.Rows(intRowIndex).Cells(intColumnIndex).Value.ToString.Replace("""", """""")
                         ' A leading space keeps a value that starts with "+" from beginning with
                         ' that sign when EPPlus parses the text into cells.
@@ -120,7 +120,7 @@ Public Class dlgPlantSummary
             Next intRowIndex
 
             'save the file as an excel file...and load it again
-            If strFileName.EndsWith("xlsx") Then
+            If strFileName.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim oFile As New FileInfo(strFileName)
                 If oFile.Exists Then
                     oFile.Delete()

@@ -382,9 +382,8 @@ Public Class frmAgeClass
                 objText.Append(vbNewLine)
             Next
 
-            ' The check is case-sensitive, so only a lowercase xlsx ending takes the Excel branch;
-            ' anything else is written as CSV.
-            If strOutput.EndsWith("xlsx") Then
+            ' Only an xlsx ending takes the Excel branch; anything else is written as CSV.
+            If strOutput.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 'Save file as excel
                 Dim fiExport As New System.IO.FileInfo(strOutput)
                 If fiExport.Exists Then fiExport.Delete()

@@ -417,7 +417,7 @@ Public Class frmBlocks
             Next
 
             'Save File
-            If strFilename.EndsWith("xlsx") Then
+            If strFilename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
 
                 'Need to create Excel File
                 Dim objFile As New FileInfo(strFilename)

@@ -350,9 +350,7 @@ Public Class frmClimateZones
                 strRecord.Append(vbNewLine)
             Next
 
-            ' The match is case-sensitive, so a name ending in "XLSX" is written as text in the
-            ' CSV branch.
-            If FileName.EndsWith("xlsx") Then
+            If FileName.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim fi As New IO.FileInfo(FileName)
                 If fi.Exists Then fi.Delete()
                 Dim pck As New OfficeOpenXml.ExcelPackage(fi)

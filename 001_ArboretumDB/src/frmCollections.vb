@@ -367,9 +367,7 @@ Public Class frmCollections
                 strData.Append(vbNewLine)
             Next
 
-            ' The check is case-sensitive, so any other ending, including upper-case XLSX, is
-            ' written as CSV.
-            If strFilename.EndsWith("xlsx") Then
+            If strFilename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 'export to Excel format
                 Dim fi As New IO.FileInfo(strFilename)
                 If fi.Exists Then

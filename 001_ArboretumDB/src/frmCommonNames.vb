@@ -468,8 +468,8 @@ Public Class frmCommonNames
                 strRecord.Append(vbCrLf)
             Next X
 
-            ' This check is case-sensitive. Any other name is written as CSV.
-            If strMsg.EndsWith("xlsx") Then
+            ' Any other name is written as CSV.
+            If strMsg.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim msw As New System.IO.FileInfo(strMsg)
                 If msw.Exists Then
                     msw.Delete()

@@ -476,8 +476,8 @@ Public Class frmCondition
                 strText.Append(ControlChars.NewLine)
             Next
 
-            ' The extension match is case-sensitive. Any other file name is written as CSV text.
-            If strReportName.EndsWith("xlsx") Then
+            ' Any other file name is written as CSV text.
+            If strReportName.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 ' create a file
                 Dim excelFile As New IO.FileInfo(strReportName)
                 If excelFile.Exists Then

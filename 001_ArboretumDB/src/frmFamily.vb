@@ -305,9 +305,9 @@ Public Class frmFamily
                 strOutput.Append(vbNewLine)
             Next
 
-            ' Only a name ending in lowercase "xlsx" is written as a workbook. Any other name,
-            ' including one ending ".XLSX", is written as CSV text.
-            If strFilename.EndsWith("xlsx") Then
+            ' Only a name ending in "xlsx" is written as a workbook. Any other name is written as
+            ' CSV text.
+            If strFilename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim f As New System.IO.FileInfo(strFilename)
                 If f.Exists Then
                     f.Delete()

@@ -462,8 +462,8 @@ Public Class frmGenera
                 Next
             End With
 
-            ' Anything not ending in lower-case xlsx is written as CSV.
-            If strFile.EndsWith("xlsx") Then
+            ' Anything not ending in xlsx is written as CSV.
+            If strFile.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
 
 
                 Dim fi As New FileInfo(strFile)

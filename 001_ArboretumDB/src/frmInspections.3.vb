@@ -450,9 +450,7 @@ Partial Public Class frmInspections
                 Next
             End With
 
-            ' This check is case-sensitive. Any other name, including one ending in upper-case
-            ' XLSX, is written as CSV.
-            If strFilePath.EndsWith("xlsx") Then
+            If strFilePath.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 '----------------------------------------------------------------------------------------------------
                 ' Excel xlxs
                 '----------------------------------------------------------------------------------------------------

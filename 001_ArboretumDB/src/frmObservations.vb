@@ -426,9 +426,9 @@ Public Class frmObservations
             ' The seven header fields match the seven fields in each body line.
             Dim strData As String = """Plant Ref"",""BotanicalName"",""Age Class"",""Height"",""GPS"",""Date"",""Observation""" & vbCrLf & sb.ToString()
 
-            ' Only a name ending in lowercase "xlsx" becomes a workbook. Any other name is written
+            ' Only a name ending in "xlsx" becomes a workbook. Any other name is written
             ' as CSV.
-            If filename.EndsWith("xlsx") Then
+            If filename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim fi As New FileInfo(filename)
 
                 ' Create the file using the FileInfo object

@@ -513,7 +513,7 @@ Public Class frmPlantStatus
             Next
 
             ' Write the file
-            If strFile.EndsWith("xlsx") Then
+            If strFile.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
 
                 ' EPPlus Write XLSX File
                 Dim fi As New System.IO.FileInfo(strFile)

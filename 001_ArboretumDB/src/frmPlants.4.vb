@@ -517,8 +517,7 @@ Partial Public Class frmPlants
                 txtBuffer.Append(vbNewLine)
             Next
 
-            ' EndsWith is case-sensitive, so a name ending in ".XLSX" goes to the CSV branch.
-            If strCSVfile.EndsWith("xlsx") Then
+            If strCSVfile.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim fi As FileInfo = New FileInfo(strCSVfile)
 
                 If fi.Exists Then

@@ -431,7 +431,7 @@ Public Class frmRequiredWork
 
             ' The extension test ignores case, so a name ending in .XLSX takes the Excel
             ' branch.
-            If strReportFile.EndsWith("xlsx", System.StringComparison.OrdinalIgnoreCase) Then
+            If strReportFile.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim fi As New System.IO.FileInfo(strReportFile)
                 If fi.Exists Then fi.Delete()
                 Using xlp As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage(fi)

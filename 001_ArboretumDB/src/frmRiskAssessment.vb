@@ -599,7 +599,7 @@ Public Class frmRiskAssessment
 
             ' Only a name ending in "xlsx" produces a workbook. Any other choice gets the CSV text
             ' as it was built.
-            If sPath.EndsWith("xlsx") Then
+            If sPath.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim ExcelFile As New System.IO.FileInfo(sPath)
                 If (ExcelFile.Exists) Then ExcelFile.Delete()
                 Dim ep As New OfficeOpenXml.ExcelPackage(ExcelFile)

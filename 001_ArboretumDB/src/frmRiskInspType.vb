@@ -502,8 +502,7 @@ Public Class frmRiskInspType
                 s.Append(vbNewLine)
             Next
 
-            ' EndsWith here is case-sensitive, so a name ending in ".XLSX" goes to the CSV branch.
-            If strFilename.EndsWith("xlsx") Then
+            If strFilename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 'Export to Excel
                 'Requires reference to EPPlus to manipulate spreadsheet, using Package object
                 Dim fi As New FileInfo(strFilename)

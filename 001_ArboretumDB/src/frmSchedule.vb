@@ -708,10 +708,10 @@ Public Class frmSchedule
             Next
 
 
-            ' Any name not ending in lowercase "xlsx" is written as delimited text. The workbook
+            ' Any name not ending in "xlsx" is written as delimited text. The workbook
             ' is built by parsing the same text back, so the delimiter, qualifier and line ending
             ' below must match the ones used to build it.
-            If fileName.EndsWith("xlsx") Then
+            If fileName.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim myWF As FileInfo = New FileInfo(fileName)
                 If myWF.Exists Then
                     myWF.Delete()

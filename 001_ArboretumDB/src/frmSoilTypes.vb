@@ -372,7 +372,7 @@ Public Class frmSoilTypes
             Next
 
             ' Any name not ending in xlsx is written as CSV.
-            If filename.EndsWith("xlsx") Then
+            If filename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim xlFile As New FileInfo(filename)
                 If xlFile.Exists Then xlFile.Delete()
 

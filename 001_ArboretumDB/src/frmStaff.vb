@@ -334,7 +334,7 @@ Public Class frmStaff
             Next
 
             ' The chosen extension picks the format. Any other name is written as CSV text.
-            If strFilename.EndsWith("xlsx") Then
+            If strFilename.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim xlFile As New IO.FileInfo(strFilename)
                 If xlFile.Exists Then
                     xlFile.Delete()

@@ -333,7 +333,7 @@ Public Class frmZoning
                 strData.Append(vbNewLine)
             Next
 
-            If strFile.EndsWith("xlsx") Then
+            If strFile.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim fi As New System.IO.FileInfo(strFile)
                 If fi.Exists Then
                     fi.Delete()
