@@ -381,7 +381,7 @@ Public Class frmRiskAssessment
         End Try
     End Sub
     Private Sub ShowInspection(ByVal InspID As Integer, ByVal PlantID As Integer)
-        For Each F As Form In Me.MdiChildren
+        For Each F As Form In Me.ParentForm.MdiChildren
             If F.Name = "frmInspections" Then F.Focus()
         Next
 
@@ -426,7 +426,7 @@ Public Class frmRiskAssessment
             ' frmAlreadyOpen stays True only when no frmInspections child exists, and True is what
             ' creates a new form.
             Dim frmAlreadyOpen As Boolean = True
-            For Each F As Form In Me.MdiChildren
+            For Each F As Form In Me.ParentForm.MdiChildren
                 If F.Name = strFormName Then
                     frmAlreadyOpen = False
                     F.Focus()
@@ -880,7 +880,7 @@ Public Class frmRiskAssessment
         Try
             Const strFormName As String = "frmPlants"
             Dim frmAlreadyOpen As Boolean = True
-            For Each F As Form In Me.MdiChildren
+            For Each F As Form In Me.ParentForm.MdiChildren
                 If F.Name = strFormName Then
                     frmAlreadyOpen = False
                     F.Focus()
