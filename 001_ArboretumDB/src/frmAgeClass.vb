@@ -304,9 +304,10 @@ Public Class frmAgeClass
                 VComboAgeClassBindingSource.Filter = ""
                 grdData.Refresh()
                 Call PopulateGrid()
+                Call SetStatus(ListFormStatus.ListFormList)
 
             Else
-                Call SetStatus(ListFormStatus.ListFormList)
+                Call SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
 
             End If
 

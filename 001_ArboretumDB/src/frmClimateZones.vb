@@ -277,7 +277,7 @@ Public Class frmClimateZones
                 Me.PopulateGrid()
                 If Me.grdData.RowCount > 0 Then SetStatus(ListFormStatus.ListFormList)
             Else
-                SetStatus(ListFormStatus.ListFormList)
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             Me.grdData.Focus()

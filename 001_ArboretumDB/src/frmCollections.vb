@@ -277,8 +277,9 @@ Public Class frmCollections
                 Me.VListCollectionsBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
-            Else
                 SetStatus(ListFormStatus.ListFormList)
+            Else
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             grdData.Focus()

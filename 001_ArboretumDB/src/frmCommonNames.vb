@@ -355,9 +355,10 @@ Public Class frmCommonNames
                 Me.VListCommonNamesBindingSource.Filter = _Filter
                 Me.grdData.Refresh()
                 Call PopulateGrid()
+                Call SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             Else
                 'Record was Not added
-                Call SetStatus(ListFormStatus.ListFormList)
+                Call SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             'Set Focus to Grid

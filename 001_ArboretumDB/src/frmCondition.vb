@@ -373,9 +373,10 @@ Public Class frmCondition
                 VComboConditionBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
-            Else
-                ' On cancel the grid is not refilled, but the list state is restored.
                 SetStatus(ListFormStatus.ListFormList)
+            Else
+                ' On cancel the grid is not refilled; the state follows the rows shown.
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             'select the added/updated record

@@ -235,8 +235,8 @@ Public Class frmFamily
                 PopulateGrid()
                 SetStatus(ListFormStatus.ListFormList)
             Else
-                ' A cancelled add puts the buttons back to the list state.
-                SetStatus(ListFormStatus.ListFormList)
+                ' A cancelled add puts the buttons back to the state that matches the rows shown.
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
             grdData.Focus()
             For i As Integer = 0 To grdData.Rows.Count - 1

@@ -334,8 +334,9 @@ Public Class frmGenera
                 VListGeneraBindingSource.Filter = _Filter
                 grdData.Refresh()
                 PopulateGrid()
+                SetStatus(If(grdData.RowCount > 0, modGlobal.ListFormStatus.ListFormList, modGlobal.ListFormStatus.ListFormInitial))
             Else
-                SetStatus(modGlobal.ListFormStatus.ListFormList)
+                SetStatus(If(grdData.RowCount > 0, modGlobal.ListFormStatus.ListFormList, modGlobal.ListFormStatus.ListFormInitial))
             End If
 
             ' Need to re-focus the grid as the dialog form was on "top".

@@ -401,8 +401,9 @@ Public Class frmPlantStatus
                 VComboPlantStatusBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
-            Else
                 SetStatus(ListFormStatus.ListFormList)
+            Else
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             ' Set Focus on Grid

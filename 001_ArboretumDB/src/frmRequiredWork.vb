@@ -332,6 +332,7 @@ Public Class frmRequiredWork
                 VListRequiredWorkBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
+                SetStatus(ListFormStatus.ListFormList)
             Else
                 ' The cancel path restores the status that matches the rows shown. The loop below
                 ' still tries to reposition.

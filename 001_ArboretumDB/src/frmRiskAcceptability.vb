@@ -375,9 +375,10 @@ Public Class frmRiskAcceptability
                 VListRiskAcceptabilityBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
+                SetStatus(ListFormStatus.ListFormList)
             Else
                 ' Add failed
-                SetStatus(ListFormStatus.ListFormList)
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             grdData.Focus()

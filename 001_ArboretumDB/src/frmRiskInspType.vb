@@ -382,6 +382,7 @@ Public Class frmRiskInspType
 
                 'Fill list to the grid
                 PopulateGrid()
+                SetStatus(ListFormStatus.ListFormList)
             ElseIf grdData.RowCount > 0 Then
                 SetStatus(ListFormStatus.ListFormList)
             Else

@@ -286,6 +286,7 @@ Public Class frmSoilTypes
                 VListSoilTypeBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
+                SetStatus(ListFormStatus.ListFormList)
             Else
                 ' Cancelling an add leaves the grid as it was, but it still restores the status
                 ' and enabled buttons that match what the grid holds.

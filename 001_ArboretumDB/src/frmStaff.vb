@@ -263,6 +263,7 @@ Public Class frmStaff
                 VListStaffBindingSource.Filter = ""
                 grdData.Refresh()
                 PopulateGrid()
+                SetStatus(ListFormStatus.ListFormList)
             Else
                 SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If

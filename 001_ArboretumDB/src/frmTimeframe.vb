@@ -420,9 +420,10 @@ Public Class frmTimeframe
 
                 'Feedback the dialog changes into the grid
                 Call PopulateGrid()
-            Else
-                ' A cancelled add still returns the form to the List state.
                 Call SetStatus(ListFormStatus.ListFormList)
+            Else
+                ' A cancelled add returns the form to the state that matches the rows shown.
+                Call SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             'Set focus to the grid

@@ -363,8 +363,8 @@ Public Class frmVegetationRegions
                 PopulateGrid()
                 If grdData.RowCount > 0 Then SetStatus(ListFormStatus.ListFormList)
             Else
-                ' On cancel the buttons are reset to the list state.
-                SetStatus(ListFormStatus.ListFormList)
+                ' On cancel the buttons are reset to the state that matches the rows shown.
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             ' Position the main grid on the new record

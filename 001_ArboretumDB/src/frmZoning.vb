@@ -250,6 +250,7 @@ Public Class frmZoning
                 VListZoningBindingSource.Filter = ""
                 grdData.Refresh()
                 Call PopulateGrid()
+                Call SetStatus(ListFormStatus.ListFormList)
             Else
                 ' A cancelled add leaves the list as it was and sets the status from the row count.
                 If grdData.RowCount > 0 Then
