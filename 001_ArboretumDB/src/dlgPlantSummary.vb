@@ -201,8 +201,8 @@ Public Class dlgPlantSummary
                 .AppendLine("       <table>")
                 For intRowIndex = 0 To Me.grdData.Rows.Count - 1
                     .AppendLine("           <tr>")
-                    .AppendLine("               <td>" & Me.grdData.Rows(intRowIndex).Cells(0).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td align=""right"">" & Me.grdData.Rows(intRowIndex).Cells(1).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td>" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(intRowIndex).Cells(0).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td align=""right"">" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(intRowIndex).Cells(1).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next intRowIndex
                 .AppendLine("       </table>")

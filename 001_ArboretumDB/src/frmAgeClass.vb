@@ -453,8 +453,8 @@ Public Class frmAgeClass
                     .AppendLine("           <tr>")
                     ' Cells 1 and 2 are Display Order and Age Class. The trailing &nbsp; keeps
                     ' empty cells drawn in the table.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(elem).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(elem).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(elem).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(elem).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
 

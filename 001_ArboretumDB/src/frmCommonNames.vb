@@ -548,10 +548,10 @@ Public Class frmCommonNames
                     .AppendLine("           <tr>")
                     ' Cells 1 to 4 are Family, Genus, Species and Common Name in designer order.
                     ' The &nbsp; keeps empty cells from collapsing.
-                    .AppendLine("               <td valign=""top"">" & Me.grdData.Rows(X).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & Me.grdData.Rows(X).Cells(2).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & Me.grdData.Rows(X).Cells(3).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & Me.grdData.Rows(X).Cells(4).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(X).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(X).Cells(2).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(X).Cells(3).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(X).Cells(4).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next X
 

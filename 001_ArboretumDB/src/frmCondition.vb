@@ -577,8 +577,8 @@ Public Class frmCondition
                     .AppendLine("           <tr>")
                     ' Cells 1 and 2 are Display Order and Condition, in the column order the
                     ' designer sets. The appended &nbsp; keeps empty cells from collapsing.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(iCounter).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(iCounter).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(iCounter).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(iCounter).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
                 .AppendLine("       </table>")

@@ -367,8 +367,8 @@ Public Class frmFamily
                     .AppendLine("           <tr>")
                     ' Cells 1 and 2 are FamilyName and Classification, in the designer's column
                     ' order. Cell 0 is the hidden ID.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(i).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(i).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(i).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(i).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
                 .AppendLine("       </table>")

@@ -538,8 +538,8 @@ Public Class frmGenera
                 For rowcount = 0 To grdData.Rows.Count - 1
                     .AppendLine("           <tr>")
                     ' Cells 1 and 2 are Genus and Family, by the column order set in the designer.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(rowcount).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(rowcount).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(rowcount).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(rowcount).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
                 ' The last line of the table.

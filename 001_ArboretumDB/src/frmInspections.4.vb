@@ -101,17 +101,17 @@ Partial Public Class frmInspections
                     ' The first line of the reference cell comes from column 2 or column 3
                     ' depending on this setting.
                     If gobjSettings.ShowPlantNumberWithleadingZeroes = True Then
-                        sCell = Me.grdData.Rows(cntRows).Cells(2).Value.ToString  'Plant Number
+                        sCell = System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(cntRows).Cells(2).Value.ToString)  'Plant Number
                     Else
-                        sCell = Me.grdData.Rows(cntRows).Cells(3).Value.ToString  'PlantTypeGroupIndex
+                        sCell = System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(cntRows).Cells(3).Value.ToString)  'PlantTypeGroupIndex
                     End If
                     ' Spaces in the GPS text become non-breaking so the coordinates stay on one
                     ' line in the printed cell.
-                    sCell = sCell & "&nbsp;<br/>" & Me.grdData.Rows(cntRows).Cells("GPS").Value.ToString.Replace(" ", "&nbsp;") & "&nbsp;"
+                    sCell = sCell & "&nbsp;<br/>" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(cntRows).Cells("GPS").Value.ToString).Replace(" ", "&nbsp;") & "&nbsp;"
                     .AppendLine("               <td valign=""top"">" & sCell & "</td>")
 
-                    sCell = Me.grdData.Rows(cntRows).Cells("BotanicalName").Value.ToString
-                    sCell = sCell & "&nbsp;<br/>" & Me.grdData.Rows(cntRows).Cells("CommonName").Value.ToString & "&nbsp;"
+                    sCell = System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(cntRows).Cells("BotanicalName").Value.ToString)
+                    sCell = sCell & "&nbsp;<br/>" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(cntRows).Cells("CommonName").Value.ToString) & "&nbsp;"
                     .AppendLine("               <td valign=""top"">" & sCell & "</td>")
 
                     ' One query runs per grid row, so the page takes longer to build as the list
@@ -129,7 +129,7 @@ Partial Public Class frmInspections
 
                     sCell = ""
                     Do While drr.Read
-                        sCell = sCell & drr.Item("rw_Description").ToString & ", "
+                        sCell = sCell & System.Net.WebUtility.HtmlEncode(drr.Item("rw_Description").ToString) & ", "
                     Loop
                     If sCell.Length > 0 Then
                         ' Drops the trailing ", " left by the loop, so "Prune, Mulch, " becomes
@@ -143,8 +143,8 @@ Partial Public Class frmInspections
                     drr.Close()
                     .AppendLine("               <td valign=""top"">" & sCell & "</td>")
 
-                    sCell = Me.grdData.Rows(cntRows).Cells("Timeframe").Value.ToString
-                    sCell = sCell & "&nbsp;<br/>" & Me.grdData.Rows(cntRows).Cells("WorkComment").Value.ToString & "&nbsp;"
+                    sCell = System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(cntRows).Cells("Timeframe").Value.ToString)
+                    sCell = sCell & "&nbsp;<br/>" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(cntRows).Cells("WorkComment").Value.ToString) & "&nbsp;"
                     .AppendLine("               <td valign=""top"">" & sCell & "</td>")
 
                     .AppendLine("           </tr>")

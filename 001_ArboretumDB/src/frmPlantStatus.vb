@@ -600,8 +600,8 @@ Public Class frmPlantStatus
                     .AppendLine("           <tr>")
                     ' Cells 1 and 3 are Status and Keep GPS by column position. Reordering the
                     ' grid columns changes what is printed. The &nbsp; keeps empty cells drawn.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intRow).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intRow).Cells(3).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(3).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
 

@@ -310,9 +310,9 @@ Partial Public Class frmPlants
                 For intRow = 0 To grdData.Rows.Count - 1
                     .AppendLine("           <tr>")
                     If gobjSettings.ShowPlantNumberWithleadingZeroes Then
-                        .AppendLine("               <td>" & grdData.Rows(intRow).Cells(1).Value.ToString & "</td>")
+                        .AppendLine("               <td>" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(1).Value.ToString) & "</td>")
                     Else
-                        .AppendLine("               <td>" & grdData.Rows(intRow).Cells(5).Value.ToString & "</td>")
+                        .AppendLine("               <td>" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(5).Value.ToString) & "</td>")
                     End If
                     For intColumn = 6 To grdData.ColumnCount - 1
                         strColumn = "~" & grdData.Columns(intColumn).HeaderText & "~"
@@ -334,7 +334,7 @@ Partial Public Class frmPlants
                             ElseIf grdData.Columns(intColumn).HeaderText.Contains("Crown") And grdData.Rows(intRow).Cells(intColumn).Value.ToString.Length > 0 Then
                                 .AppendLine("               <td>" & CDec(grdData.Rows(intRow).Cells(intColumn).Value).ToString(gobjSettings.CrownDecimalPlacesMask) & "</td>")
                             Else
-                                .AppendLine("               <td>" & grdData.Rows(intRow).Cells(intColumn).Value.ToString & "</td>")
+                                .AppendLine("               <td>" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(intColumn).Value.ToString) & "</td>")
                             End If
                         End If
                     Next

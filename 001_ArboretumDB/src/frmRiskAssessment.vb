@@ -474,16 +474,16 @@ Public Class frmRiskAssessment
                         ' Cell indexes 3 to 7 follow designer order: Zoning, Risk Acceptability,
                         ' Inspection Type, Last Risk Inspection, Inspected By. &nbsp; keeps empty
                         ' cells from collapsing.
-                        .AppendLine("               <td valign=""top"">" & grdData.Rows(iCount).Cells(1).Value.ToString & "&nbsp;</td>")
+                        .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(iCount).Cells(1).Value.ToString) & "&nbsp;</td>")
                     Else
-                        .AppendLine("               <td valign=""top"">" & grdData.Rows(iCount).Cells(2).Value.ToString & "&nbsp;</td>")
+                        .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(iCount).Cells(2).Value.ToString) & "&nbsp;</td>")
                     End If
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(iCount).Cells(3).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(iCount).Cells(4).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(iCount).Cells(5).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(iCount).Cells(3).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(iCount).Cells(4).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(iCount).Cells(5).Value.ToString) & "&nbsp;</td>")
                     ' "d" gives the short date pattern of the current culture.
                     .AppendLine("               <td valign=""top"">" & CDate(grdData.Rows(iCount).Cells(6).Value).ToString("d") & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(iCount).Cells(7).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(iCount).Cells(7).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next iCount
                 .AppendLine("       </table>")

@@ -601,8 +601,8 @@ Public Class frmRiskInspType
                     'Wrap each row in tablewrite name details
                     .AppendLine("           <tr>")
                     ' The trailing &nbsp; keeps an empty value from leaving a collapsed cell.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(i).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(i).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(i).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(i).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
 

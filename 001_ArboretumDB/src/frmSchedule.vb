@@ -1042,31 +1042,31 @@ Public Class frmSchedule
                     .AppendLine("           <tr>")
                     'PlantRef, GPS, Scheduled
                     If gobjSettings.ShowPlantNumberWithleadingZeroes = True Then
-                        .Append("               <td valign=""top"">" & grdData.Rows(intRow).Cells(2).Value.ToString & "<br/>")
+                        .Append("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(2).Value.ToString) & "<br/>")
                     Else
-                        .Append("               <td valign=""top"">" & grdData.Rows(intRow).Cells(3).Value.ToString & "<br/>")
+                        .Append("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(3).Value.ToString) & "<br/>")
 
                     End If
 
                     ' Spaces become &nbsp; so each value stays on one line in its cell.
-                    .Append("               " & grdData.Rows(intRow).Cells(11).Value.ToString.Replace(" ", "&nbsp;") & "<br/>")
+                    .Append("               " & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(11).Value.ToString).Replace(" ", "&nbsp;") & "<br/>")
                     ' CDate throws on an empty allocated date, which ends the whole print in
                     ' ProcessError.
                     .AppendLine("               " & CDate(grdData.Rows(intRow).Cells(9).Value.ToString).ToString("d") & "</td>")
 
                     'Botanical Name, Common Name, Who
-                    .Append("               <td valign=""top"">" & grdData.Rows(intRow).Cells(4).Value.ToString.Replace(" ", "&nbsp;") & "<br/>")
-                    .Append("               " & grdData.Rows(intRow).Cells(19).Value.ToString.Replace(" ", "&nbsp;") & "<br/>")
-                    .AppendLine("               " & grdData.Rows(intRow).Cells(1).Value.ToString & "</td>")
+                    .Append("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(4).Value.ToString).Replace(" ", "&nbsp;") & "<br/>")
+                    .Append("               " & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(19).Value.ToString).Replace(" ", "&nbsp;") & "<br/>")
+                    .AppendLine("               " & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(1).Value.ToString) & "</td>")
 
 
                     'Height, age class
-                    .Append("               <td valign=""top"">" & grdData.Rows(intRow).Cells(7).Value.ToString.Replace(" ", "&nbsp;") & "<br/>")
-                    .AppendLine("               " & grdData.Rows(intRow).Cells(8).Value.ToString & "</td>")
+                    .Append("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(7).Value.ToString).Replace(" ", "&nbsp;") & "<br/>")
+                    .AppendLine("               " & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(8).Value.ToString) & "</td>")
 
                     'work, comments
-                    .Append("               <td valign=""top"">" & grdData.Rows(intRow).Cells(5).Value.ToString.Replace(" ", "&nbsp;") & "<br/>&nbsp;<br/>")
-                    .AppendLine("               " & grdData.Rows(intRow).Cells(6).Value.ToString & "</td>")
+                    .Append("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(5).Value.ToString).Replace(" ", "&nbsp;") & "<br/>&nbsp;<br/>")
+                    .AppendLine("               " & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(6).Value.ToString) & "</td>")
 
                     'Completed
                     If grdData.Rows(intRow).Cells(10).Value.ToString.Length > 0 Then

@@ -437,7 +437,7 @@ Public Class frmSoilTypes
                     .AppendLine("           <tr>")
                     ' Column 1 holds the soil type name. The &nbsp; keeps a cell with an empty
                     ' name from collapsing.
-                    .AppendLine("               <td valign=" & Chr(34) & "top" & Chr(34) & ">" & grdData.Rows(rowIndex).Cells(1).Value.ToString & "&nbsp;" & "</td>")
+                    .AppendLine("               <td valign=" & Chr(34) & "top" & Chr(34) & ">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(rowIndex).Cells(1).Value.ToString) & "&nbsp;" & "</td>")
                     .AppendLine("           </tr>")
                 Next
 

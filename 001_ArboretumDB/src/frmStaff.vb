@@ -396,8 +396,8 @@ Public Class frmStaff
                 For intPosition = 0 To grdData.Rows.Count - 1
                     .AppendLine("           <tr>")
                     ' The trailing &nbsp; keeps an empty cell from collapsing in the report.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intPosition).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intPosition).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intPosition).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intPosition).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
                 .AppendLine("       </table>")

@@ -620,8 +620,8 @@ Public Class frmTimeframe
                 For i = 0 To Me.grdData.Rows.Count - 1
                     .AppendLine("           <tr>")
                     ' The &nbsp; keeps an empty value from collapsing its table cell.
-                    .AppendLine("               <td valign=""top"">" & Me.grdData.Rows(i).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & Me.grdData.Rows(i).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(i).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(Me.grdData.Rows(i).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
 

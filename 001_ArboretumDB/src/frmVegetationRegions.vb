@@ -531,7 +531,7 @@ Public Class frmVegetationRegions
                     .AppendLine("           <tr>")
                     ' Column 1 is the name. The trailing &nbsp; keeps an empty name from
                     ' collapsing the cell.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(i).Cells(1).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(i).Cells(1).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
                 .AppendLine("       </table>")

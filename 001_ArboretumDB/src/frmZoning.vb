@@ -394,8 +394,8 @@ Public Class frmZoning
                 For intRow = 0 To grdData.Rows.Count - 1
                     .AppendLine("           <tr>")
                     ' Cells 1 and 2 are Code and Description, in grid column order.
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intRow).Cells(1).Value.ToString & "&nbsp;</td>")
-                    .AppendLine("               <td valign=""top"">" & grdData.Rows(intRow).Cells(2).Value.ToString & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(1).Value.ToString) & "&nbsp;</td>")
+                    .AppendLine("               <td valign=""top"">" & System.Net.WebUtility.HtmlEncode(grdData.Rows(intRow).Cells(2).Value.ToString) & "&nbsp;</td>")
                     .AppendLine("           </tr>")
                 Next
                 .AppendLine("       </table>")
