@@ -127,7 +127,7 @@ Public Class dlgPlantSummary
                 End If
                 ' ExcelPackage opens an existing file rather than starting a new one, so the file
                 ' must be absent before this point for the workbook to start empty.
-                Dim oExcel As New ExcelPackage(oFile)
+                Using oExcel As New ExcelPackage(oFile)
 
                 ' The worksheet is named from RegisteredUserFilename.
                 Dim oExcelWorksheet As ExcelWorksheet = oExcel.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
@@ -147,6 +147,7 @@ Public Class dlgPlantSummary
                 oExcel.Workbook.Properties.Comments = ""
                 oExcel.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 oExcel.Save()
+                End Using
 
             Else
 

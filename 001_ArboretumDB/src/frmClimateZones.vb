@@ -353,7 +353,7 @@ Public Class frmClimateZones
             If FileName.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim fi As New IO.FileInfo(FileName)
                 If fi.Exists Then fi.Delete()
-                Dim pck As New OfficeOpenXml.ExcelPackage(fi)
+                Using pck As New OfficeOpenXml.ExcelPackage(fi)
 
                 ' The worksheet takes its name from RegisteredUserFilename.
                 Dim ws As OfficeOpenXml.ExcelWorksheet = pck.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
@@ -374,6 +374,7 @@ Public Class frmClimateZones
                 pck.Workbook.Properties.Comments = ""
                 pck.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 pck.Save()
+                End Using
 
             Else
                 'Write to file

@@ -312,7 +312,7 @@ Public Class frmFamily
                 If f.Exists Then
                     f.Delete()
                 End If
-                Dim p As New OfficeOpenXml.ExcelPackage(f)
+                Using p As New OfficeOpenXml.ExcelPackage(f)
                 Dim ws As OfficeOpenXml.ExcelWorksheet = p.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim tf As New OfficeOpenXml.ExcelTextFormat
                 tf.Delimiter = ","c
@@ -329,6 +329,7 @@ Public Class frmFamily
                 p.Workbook.Properties.Comments = ""
                 p.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 p.Save()
+                End Using
             Else
                 Dim file As New System.IO.FileStream(strFilename, IO.FileMode.Create, IO.FileAccess.Write)
                 ' GetEncoding(0) uses the system default ANSI code page, not UTF-8.

@@ -602,7 +602,7 @@ Public Class frmRiskAssessment
             If sPath.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                 Dim ExcelFile As New System.IO.FileInfo(sPath)
                 If (ExcelFile.Exists) Then ExcelFile.Delete()
-                Dim ep As New OfficeOpenXml.ExcelPackage(ExcelFile)
+                Using ep As New OfficeOpenXml.ExcelPackage(ExcelFile)
                 Dim sheet As OfficeOpenXml.ExcelWorksheet = ep.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim format As New OfficeOpenXml.ExcelTextFormat()
                 format.Delimiter = ","c
@@ -618,6 +618,7 @@ Public Class frmRiskAssessment
                 ep.Workbook.Properties.Comments = ""
                 ep.Workbook.Properties.Company = gobjSettings.RegisteredUserFilename
                 ep.Save()
+                End Using
             Else
                 Dim z As New System.IO.FileStream(sPath, IO.FileMode.Create, IO.FileAccess.Write)
                 ' Code page 0 is the system's default ANSI encoding, so the CSV is not written as
@@ -839,7 +840,7 @@ Public Class frmRiskAssessment
             Next iCount
             Dim ML As String = sline.ToString
             Dim ExcelFile As New System.IO.FileInfo(ExcelName)
-            Dim ep As New OfficeOpenXml.ExcelPackage(ExcelFile)
+            Using ep As New OfficeOpenXml.ExcelPackage(ExcelFile)
             Dim sheet As OfficeOpenXml.ExcelWorksheet = ep.Workbook.Worksheets.Add("MapLink")
             Dim format As New OfficeOpenXml.ExcelTextFormat()
             format.Delimiter = ","c
@@ -850,6 +851,7 @@ Public Class frmRiskAssessment
             ep.Workbook.Properties.Title = "MapLink"
             ep.Workbook.Properties.Author = "ArboretumDB"
             ep.Save()
+            End Using
             ' The argument is wrapped in quotes because it contains spaces. The tool is started
             ' and not waited for.
             System.Diagnostics.Process.Start(ML_Folder & "PT-MapLink.exe", """" & "ArboretumDB Risk Assessment Link" & """")

@@ -339,7 +339,7 @@ Public Class frmZoning
                 If fi.Exists Then
                     fi.Delete()
                 End If
-                Dim objExcel As New OfficeOpenXml.ExcelPackage(fi)
+                Using objExcel As New OfficeOpenXml.ExcelPackage(fi)
                 Dim objWorksheet As OfficeOpenXml.ExcelWorksheet = objExcel.Workbook.Worksheets.Add(gobjSettings.RegisteredUserFilename)
                 Dim objTextFormat As New OfficeOpenXml.ExcelTextFormat
                 objTextFormat.Delimiter = ","c
@@ -357,6 +357,7 @@ Public Class frmZoning
                     .Company = gobjSettings.RegisteredUserFilename
                 End With
                 Call objExcel.Save()
+                End Using
             Else
                 Dim fs As New System.IO.FileStream(strFile, System.IO.FileMode.Create, IO.FileAccess.Write)
                 ' Code page 0 means the system default ANSI encoding, not UTF-8.
