@@ -284,7 +284,6 @@ Public Class frmRiskInspType
                 PopulateGrid()
             End If
 
-            ' 13/12/2011 TTD 546, 427
             ' Make sure return to edited/added row
             grdData.Focus()
             For i = 0 To grdData.Rows.Count - 1
@@ -389,7 +388,6 @@ Public Class frmRiskInspType
                 SetStatus(ListFormStatus.ListFormInitial)
             End If
 
-            ' 13/12/2011 TTD 546, 427
             ' Make sure return to edited/added row
             grdData.Focus()
             For i = 0 To grdData.Rows.Count - 1
@@ -445,7 +443,6 @@ Public Class frmRiskInspType
             strFilename = ""
 
             'Get filename to export to
-            '26/01/2012 TTD 554
             'Reinstated xlsx file extension - files saved from Excel have xlsx extension, not xls
             mdiMain.SaveFileDialog.Filter = "Microsoft Office Excel Workbook (*.xlsx)|*.xlsx|CSV (Comma delimited) (*.csv)|*.csv"
             mdiMain.SaveFileDialog.Title = "Export File to"
@@ -522,7 +519,6 @@ Public Class frmRiskInspType
                 ' Fits columns to their content with no minimum width.
                 ws.Cells.AutoFitColumns(0)
 
-                ' 26/01/2012 TTD 554
                 pck.Workbook.Properties.Title = "Risk Inspection Types"
                 pck.Workbook.Properties.Author = "ArboretumDB"
                 pck.Workbook.Properties.Comments = ""
