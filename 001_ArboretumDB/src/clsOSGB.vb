@@ -251,7 +251,7 @@ Public Class clsOSGB
 
     Public Function validateOSGridReference(ByVal Text As String) As String
 
-        Dim ValidEastingNothings As String = "SV,SW,SX,SY,SZ,SR,SS,ST,SU,SM,SN,SO,SP,SH,SJ,SK,SC,SD,SE,TV,TQ,TR,TL,TM,TF,TG,TA,NW,NX,NY,NZ,NR,NS,NT,NU,NL,NM,NN,NO,NF,NG,NH,NJ,NK,NA,NB,NC,ND,OV,HW,HX,HY,HZ,HT,HU,HP,"
+        Dim ValidGridSquares As String = "SV,SW,SX,SY,SZ,SR,SS,ST,SU,SM,SN,SO,SP,SH,SJ,SK,SC,SD,SE,TV,TQ,TR,TL,TM,TF,TG,TA,NW,NX,NY,NZ,NR,NS,NT,NU,NL,NM,NN,NO,NF,NG,NH,NJ,NK,NA,NB,NC,ND,OV,HW,HX,HY,HZ,HT,HU,HP,"
 
         Dim Bits() As String = Text.Split(" ")
         ' Exactly three space-separated parts are required, so a double space fails.
@@ -260,7 +260,7 @@ Public Class clsOSGB
         If Bits(0).Length <> 2 Then Return ""
 
         ' IndexOf is case-sensitive, so lowercase letters are rejected.
-        If ValidEastingNothings.IndexOf(Bits(0)) < 0 Then Return ""
+        If ValidGridSquares.IndexOf(Bits(0)) < 0 Then Return ""
 
         If IsNumeric(Bits(1)) And IsNumeric(Bits(2)) Then
             'OK got to this point
