@@ -249,14 +249,14 @@ Public Class frmSupport
             Dim FC As New ICSharpCode.SharpZipLib.Zip.FastZip
             FC.ExtractZip(BackupFileName, TempPath & "\arboretumdb", "")
 
-            Dim badList As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
-            badList = My.Computer.FileSystem.GetFiles(TempPath & "\arboretumdb", FileIO.SearchOption.SearchTopLevelOnly, "*.mdb")
-            If badList.Count <> 1 Then
+            Dim databaseFiles As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
+            databaseFiles = My.Computer.FileSystem.GetFiles(TempPath & "\arboretumdb", FileIO.SearchOption.SearchTopLevelOnly, "*.mdb")
+            If databaseFiles.Count <> 1 Then
                 MessageBox.Show("too many databases in the zip file")
                 Exit Sub
             End If
 
-            Dim BackupDatabase As String = badList(0)
+            Dim BackupDatabase As String = databaseFiles(0)
             Dim ConnectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BackupDatabase
             Dim BackupLastUpdated As Date = GetLastUpdated(ConnectionString)
             ' The target takes the file name stored in the zip, not the configured name. For
