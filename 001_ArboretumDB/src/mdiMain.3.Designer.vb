@@ -1,4 +1,0 @@
-Partial Class mdiMain
-    Inherits System.Windows.Forms.Form
-
-End Class
