@@ -71,6 +71,9 @@ Public Class ListTests
                    Assert.Equal(rows, grd.RowCount)
                    Find(Of Button)(frm, "cmdReset").PerformClick()
                    Assert.Equal(0, grd.RowCount)
+                   ' an Add cancelled on the emptied list leaves Edit off
+                   Click(Of TDialog)(frm, "cmdAdd", Sub(dlg) Find(Of Button)(dlg, "cmdCancel").PerformClick())
+                   Assert.False(Find(Of Button)(frm, "cmdEdit").Enabled)
                    Find(Of Button)(frm, "cmdFind").PerformClick()
                    Assert.Equal(rows, grd.RowCount)
 

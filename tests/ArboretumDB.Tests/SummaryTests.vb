@@ -240,6 +240,8 @@ Public Class SummaryTests
                    Dim ws As ExcelWorksheet = Sheet(xlsx)
                    Assert.Equal("Observation", ws.Cells(1, 7).Text)
                    Assert.Equal("Bark ""split"" low down", ws.Cells(3, 7).Text)
+                   ' Save leaves the window unlocked
+                   Assert.True(obs.cmdFind.Enabled)
 
                    Assert.Equal(2, Ui.Messages.Where(Function(m) m = "Export of Observations Complete").Count)
                    main.Close()
@@ -350,6 +352,22 @@ Public Class SummaryTests
                        dlgExport.clbColumns.SetItemChecked(i, {"Plant Ref", "Block", "Botanical Name", "Dead"}.Contains(dlgExport.clbColumns.Items(i).ToString))
                    Next
                    dlgExport.cboCollections.SelectedIndex = dlgExport.cboCollections.FindStringExact("Conifers")
+                   ' with nothing chosen an existing file is kept (Mono's overwrite question would come from within
+                   ' the tick that answers the file dialog)
+                   main.SaveFileDialog.OverwritePrompt = False
+                   IO.File.WriteAllText(csv, "kept")
+                   Dim chosen As Object() = dlgExport.clbColumns.CheckedItems.Cast(Of Object).ToArray
+                   For Each item As Object In chosen
+                       dlgExport.clbColumns.SetItemChecked(dlgExport.clbColumns.Items.IndexOf(item), False)
+                   Next
+                   Ui.FileAnswers.Enqueue(csv)
+                   dlgExport.cmdExport.PerformClick()
+                   Assert.Equal({"Please select at least one item to export"}, Ui.Messages.ToArray)
+                   Assert.Equal("kept", IO.File.ReadAllText(csv))
+                   Ui.Messages.Clear()
+                   For Each item As Object In chosen
+                       dlgExport.clbColumns.SetItemChecked(dlgExport.clbColumns.Items.IndexOf(item), True)
+                   Next
                    dlgExport.chkDead.Checked = True
                    Ui.FileAnswers.Enqueue(csv)
                    dlgExport.cmdExport.PerformClick()
