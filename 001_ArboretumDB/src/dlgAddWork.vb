@@ -246,8 +246,6 @@ Public Class dlgAddWork
 
             ProcessError(ex, Me.Name, "CheckForUniqueID")
 
-            If CN.State <> ConnectionState.Closed Then CN.Close()
-
             Return -1
 
         Finally
@@ -469,7 +467,6 @@ Public Class dlgAddWork
 
         Catch ex As Exception
             ProcessError(ex, Me.Name, "cmdSelect_Click")
-            If CN.State <> ConnectionState.Closed Then CN.Close()
 
         Finally
             If CN.State <> ConnectionState.Closed Then CN.Close()

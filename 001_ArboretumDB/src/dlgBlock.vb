@@ -282,7 +282,6 @@ Public Class dlgBlock
 
         Catch ex As Exception
             ProcessError(ex, Me.Name, "CheckForUniqueID")
-            If cnn.State Then cnn.Close()
             ' A failure returns -1. The caller tests the result with If, where any non-zero value
             ' is True, so a failed lookup is reported as a code already in use and the save is
             ' blocked.

@@ -228,9 +228,6 @@ Public Class dlgFamily
             Return intCount
         Catch ex As System.Exception
             ProcessError(ex, Me.Name, "CheckForUniqueID")
-            If objConnection.State <> ConnectionState.Closed Then
-                objConnection.Close()
-            End If
             Return -1
         Finally
             If objConnection.State <> ConnectionState.Closed Then

@@ -309,7 +309,6 @@ Public Class dlgRiskInspType
 
     Catch ex As Exception
       ProcessError(ex, Me.Name, "CheckForUniqueID")
-      If cnTemp.State <> ConnectionState.Closed Then cnTemp.Close()
       Return -1
     Finally
       If cnTemp.State <> ConnectionState.Closed Then cnTemp.Close()

@@ -241,7 +241,6 @@ Public Class dlgSoilType
             Return intCount
         Catch ex As Exception
             modGlobal.ProcessError(ex, Me.Name, "CheckForUniqueID")
-            If conOpen.State <> ConnectionState.Closed Then conOpen.Close()
             Return -1
         Finally
             If conOpen.State <> ConnectionState.Closed Then conOpen.Close()
