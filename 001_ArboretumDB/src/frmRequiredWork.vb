@@ -336,11 +336,7 @@ Public Class frmRequiredWork
             Else
                 ' The cancel path restores the status that matches the rows shown. The loop below
                 ' still tries to reposition.
-                If grdData.RowCount > 0 Then
-                    SetStatus(ListFormStatus.ListFormList)
-                Else
-                    SetStatus(ListFormStatus.ListFormInitial)
-                End If
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             'reposition on record that has been added

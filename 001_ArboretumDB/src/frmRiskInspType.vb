@@ -382,10 +382,8 @@ Public Class frmRiskInspType
                 'Fill list to the grid
                 PopulateGrid()
                 SetStatus(ListFormStatus.ListFormList)
-            ElseIf grdData.RowCount > 0 Then
-                SetStatus(ListFormStatus.ListFormList)
             Else
-                SetStatus(ListFormStatus.ListFormInitial)
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             ' Make sure return to edited/added row

@@ -290,11 +290,7 @@ Public Class frmSoilTypes
             Else
                 ' Cancelling an add leaves the grid as it was, but it still restores the status
                 ' and enabled buttons that match what the grid holds.
-                If grdData.RowCount > 0 Then
-                    SetStatus(ListFormStatus.ListFormList)
-                Else
-                    SetStatus(ListFormStatus.ListFormInitial)
-                End If
+                SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             ' Find and display the new record

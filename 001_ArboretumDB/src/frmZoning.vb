@@ -253,11 +253,7 @@ Public Class frmZoning
                 Call SetStatus(ListFormStatus.ListFormList)
             Else
                 ' A cancelled add leaves the list as it was and sets the status from the row count.
-                If grdData.RowCount > 0 Then
-                    Call SetStatus(ListFormStatus.ListFormList)
-                Else
-                    Call SetStatus(ListFormStatus.ListFormInitial)
-                End If
+                Call SetStatus(If(grdData.RowCount > 0, ListFormStatus.ListFormList, ListFormStatus.ListFormInitial))
             End If
 
             grdData.Focus()
