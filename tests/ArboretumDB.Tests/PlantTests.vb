@@ -163,6 +163,7 @@ Public Class PlantTests
                    Assert.Equal("", p.cboSoilType.Text)
                    Assert.Equal("", p.txtCommonName.Text)
                    Assert.Equal(0, p.grdData.Rows.Count)
+                   Assert.Equal("", p.lblRecords.Text)
                    Assert.Empty(Ui.Messages)
                    main.Close()
                End Sub)
